@@ -1,0 +1,53 @@
+Partial Class f_39Assesse2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lInfo1 As System.Windows.Forms.Label
+    Friend WithEvents lInfo0 As System.Windows.Forms.Label
+    Friend WithEvents lTime As System.Windows.Forms.Label
+    Friend WithEvents lName1 As System.Windows.Forms.Label
+    Friend WithEvents lName0 As System.Windows.Forms.Label
+    Friend WithEvents iFace1 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace0 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents p1 As System.Windows.Forms.Panel
+    Friend WithEvents i1 As System.Windows.Forms.PictureBox
+    Friend WithEvents p0 As System.Windows.Forms.Panel
+    Friend WithEvents i0 As System.Windows.Forms.PictureBox
+    Friend WithEvents l0 As System.Windows.Forms.Label
+    Friend WithEvents l1 As System.Windows.Forms.Label
+    Friend WithEvents lCredit As System.Windows.Forms.Label
+    Friend WithEvents lCredit0 As System.Windows.Forms.Label
+    Friend WithEvents lCredit1 As System.Windows.Forms.Label
+    Friend WithEvents iCredit1 As System.Windows.Forms.PictureBox
+    Friend WithEvents iCredit0 As System.Windows.Forms.PictureBox
+    Friend WithEvents buKInfo As System.Windows.Forms.Button
+    Friend WithEvents buNext As System.Windows.Forms.Button
+    Friend WithEvents iVic0 As System.Windows.Forms.PictureBox
+    Friend WithEvents iVic1 As System.Windows.Forms.PictureBox
+    Friend WithEvents buReset As System.Windows.Forms.Button
+    Friend WithEvents l001 As System.Windows.Forms.Label
+    Friend WithEvents iLine As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace045 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace145 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace044 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace144 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace043 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace143 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace042 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace142 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace041 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace141 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace035 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace135 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace034 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace134 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace033 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace133 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace032 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace132 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace031 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace131 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace025 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace125 As System.Windows.Forms.PictureBox
+    Friend WithEvents iFace024 As System.Windows.Forms.PictureBox
+End Class
