@@ -132,11 +132,11 @@ Public Class f_0TList
         If FirstSet_SArr() = False Then
             Dim fMsg As String
             fMsg = "任命可能な提督が着任していません。"
-            frmShow.Show_fMsg(fMsg, 0, 0, -1, -1, "002", 0, "", 1, "")
+            m_frmShow.Show_fMsg(fMsg, 0, 0, -1, -1, "002", 0, "", 1, "")
             Dispose()
             rFlg = False
         Else
-            frmShow.BGaDraw_Bef(Me, "bg09")
+            m_frmShow.BGaDraw_Bef(Me, "bg09")
             SetZero()
             Set_Slide()
 
@@ -245,7 +245,7 @@ Public Class f_0TList
 
                 buCode = "0"
 
-                frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg ")
+                m_frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg ")
 
                 mu_Qui("03", 1)
                 If TestTlflg2 <> 0 Then
@@ -1071,7 +1071,7 @@ Public Class f_0TList
 
                                 ftMsg_i = ""
                                 ftMsg_i = retName_AUID(AUID, 0, "") + "でよろしいですか？"
-                                frmShow.Show_fMsg(ftMsg_i, 1, 1, -1, -1, "001", 0, "", 1, "")
+                                m_frmShow.Show_fMsg(ftMsg_i, 1, 1, -1, -1, "001", 0, "", 1, "")
                                 ' When the player declines, the form stays open for another
                                 ' choice.
                                 If fMsgP.rOkFlg = 1 Then
@@ -1207,7 +1207,7 @@ Public Class f_0TList
         If tRank > minRank Then
 
             T2 = "要職 " & IPMst(tSide).b(tIPn).Name & "に就任するには " & RMst(minRank).A_Name & "以上の階級が必要です。"
-            frmShow.Show_fMsg(T2, 0, 0, -1, -1, "001", 0, "", 1, "")
+            m_frmShow.Show_fMsg(T2, 0, 0, -1, -1, "001", 0, "", 1, "")
         Else
             Dim itsuiAi(UBound(IPMst(tSide).b)) As Integer
             Dim itsuiAttr(UBound(itsuiAi)) As Integer
@@ -1268,7 +1268,7 @@ Public Class f_0TList
                     End If
                 Next A
                 stKa(T2, "を解任し " & retName_Ai(rn, 1) & "を " & mpst.Name & "に着任させますか？")
-                frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
+                m_frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
                 If fMsgP.rOkFlg = 1 Then
                     itsuimsgFlg = True
                 Else
@@ -1314,7 +1314,7 @@ Public Class f_0TList
                             stKa(T2, pMst.b(bakuryouSAi).Name & "を辞し " & pMst.b(tIPn).Name & "に就任しますか？")
                     End Select
 
-                    frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
+                    m_frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
                     If fMsgP.rOkFlg = 1 Then
                         ' The old post is cleared only after the last prompt is answered yes. A no
                         ' at any prompt returns False with nothing changed.
@@ -1329,7 +1329,7 @@ Public Class f_0TList
                         stKa(T2, "（二つ兼務で1/2、三つ兼務で1/3になります。能力が低い場合、二つ兼務で２倍、三つ兼務で３倍のマイナス効果）" & NL(2))
                         stKa(T2, mpst.Name & "も兼務しますか？")
 
-                        frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
+                        m_frmShow.Show_fMsg(T2, 1, 1, -1, -1, "001", 0, "", 1, "")
                         If fMsgP.rOkFlg = 1 Then
                         Else
                             GoTo yAfter
@@ -1384,13 +1384,13 @@ yAfter:
                     ' Commander rank IDs above 4 are refused; slots 1 to 3 need 8 or below, and
                     ' slots 4 and 5 have no limit.
                     If AMst(tAttrib(SelFoi)).B_RankID(1) > 4 Then
-                        frmShow.Show_fMsg("艦隊司令官には少将以上の階級が必要です。", 0, 0, -1, -1, "001", 0, "", 1, "")
+                        m_frmShow.Show_fMsg("艦隊司令官には少将以上の階級が必要です。", 0, 0, -1, -1, "001", 0, "", 1, "")
                         FRegi = False
                         GoTo yAfter
                     End If
                 Case 1, 2, 3
                     If AMst(tAttrib(SelFoi)).B_RankID(1) > 8 Then
-                        frmShow.Show_fMsg("主任幕僚には少佐以上の階級が必要です。", 0, 0, -1, -1, "001", 0, "", 1, "")
+                        m_frmShow.Show_fMsg("主任幕僚には少佐以上の階級が必要です。", 0, 0, -1, -1, "001", 0, "", 1, "")
                         FRegi = False
                         GoTo yAfter
 
@@ -1439,7 +1439,7 @@ yAfter:
         Dim NyuusyokuFlg As Boolean = False
 
         If msg2 <> "" Then
-            frmShow.Show_fMsg(msg2, 1, 1, -1, -1, "001", 0, "", 1, "")
+            m_frmShow.Show_fMsg(msg2, 1, 1, -1, -1, "001", 0, "", 1, "")
             If fMsgP.rOkFlg = 1 Then
                 SarasuFlg = True
             Else
@@ -1480,7 +1480,7 @@ yAfter:
             sKa(msg2, reSyokusekiName(SelSide, SelFi(SelSide), SelFoi, 1) + "に任命。" + NL(2) + "よろしいですか？")
 
             If caFlg = True Then
-                frmShow.Show_fMsg(msg2, 1, 1, -1, -1, "001", 0, "", 1, "")
+                m_frmShow.Show_fMsg(msg2, 1, 1, -1, -1, "001", 0, "", 1, "")
                 If fMsgP.rOkFlg = 1 Then
 
                     NyuusyokuFlg = True
@@ -1830,7 +1830,7 @@ yAfter:
     End Sub
     Private Sub buReset_Click(ByVal sender As Object, ByVal e As EventArgs) Handles buReset.Click
         Me.Dispose()
-        frmShow.f_0Show()
+        m_frmShow.f_0Show()
     End Sub
     Private Sub f_0TList_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Only the width can change; the height stays at the size set in Slide_NumSet.
@@ -1842,7 +1842,7 @@ yAfter:
 
         Wait(pWaitN)
         ReadtutoRenzokumsg(pmsgNo)
-        frmShow.Show_fMsg("", pOKBuCode, 0, -1, 300, "001", 0, "", 1, "")
+        m_frmShow.Show_fMsg("", pOKBuCode, 0, -1, 300, "001", 0, "", 1, "")
     End Sub
     Private Sub f_0TList_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Board input is blocked while the tutorial messages are open.
@@ -1878,7 +1878,7 @@ yAfter:
     End Sub
     Private Sub f_0Tuto0(ByVal pOkID As Integer, ByVal pMsgID As String)
         ReadtutoRenzokumsg(pMsgID)
-        frmShow.Show_fMsg("", pOkID, 0, -1, 300, "001", 0, "", 1, "")
+        m_frmShow.Show_fMsg("", pOkID, 0, -1, 300, "001", 0, "", 1, "")
 
     End Sub
     Private Sub budSort_Click(sender As Object, e As EventArgs) Handles budSort.Click

@@ -202,7 +202,7 @@ Public Class f_14dispatch
         For i = LBound(oBu) To UBound(oBu)
             oBu(i).visible = False
             If i <= FlN Then
-                formPic = New Bitmap(oBu(i).Width, oBu(i).Height)
+                formPic = New Bitmap(CInt(oBu(i).Width), CInt(oBu(i).Height))
 
                 m_Graphics.g = Graphics.FromImage(formPic)
                 m_Graphics.p = New Pen(Color.White, 1)

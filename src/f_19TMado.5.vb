@@ -76,7 +76,7 @@ Partial Public Class f_19TMado
 
             Dim ctrPos As vXyz = fJoPos(cPos, 0.5)
 
-            iCanvas = New Bitmap(cPos.x, cPos.y)    '仮想キャンパスを作成
+            iCanvas = New Bitmap(CInt(cPos.x), CInt(cPos.y))    '仮想キャンパスを作成
             g = Graphics.FromImage(iCanvas)         '仮想キャンパスのGraphicオブジェクト
 
             Com_SimpleDisp2(g, DrImg, ctrPos, 1, 0)

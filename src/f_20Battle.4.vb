@@ -67,7 +67,7 @@ Partial Public Class f_20Battle
         ReDim eC_Ref(UBound(bfBlo))
         st = 0
         Dim eC_iRef As Long = 0
-        For io = 0 To UBound(TS)
+        For io As Long = 0 To UBound(TS)
             ' Only blocks holding more than one object get a span, since a lone object has nothing
             ' to pair with.
             If TS(io) > 1 Then

@@ -7,7 +7,6 @@ Imports privaza.m_Utility
 Partial Public Class f_20Battle
     Inherits System.Windows.Forms.Form
 
-    Dim prIFn As Object(,)
 
     ''' <summary>
     ''' Recomputes combat stats, drive powers and speed limits for every fleet in FD, or for one

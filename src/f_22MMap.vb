@@ -171,7 +171,7 @@ Public Class f_22MMap
         Dim pf As m_3DMapJikken.vXyz
         DoubleBuffered = True
 
-        Dim bmp As New Bitmap(disSize.x, disSize.y)
+        Dim bmp As New Bitmap(CInt(disSize.x), CInt(disSize.y))
         m_Graphics.g = Graphics.FromImage(bmp)
 
         ' The zoom handlers keep Dfby at 0.05 or more, so prby is at most 20.

@@ -568,4 +568,10 @@ Partial Public Class f_EditAd
 
     End Sub
 
+    Private Sub ChkColorReset()
+        chk0.BackColor = AColor(2)
+        chk1.BackColor = AColor(2)
+        If chk0.Checked Then chk0.BackColor = AColor(0)
+        If chk1.Checked Then chk1.BackColor = AColor(1)
+    End Sub
 End Class

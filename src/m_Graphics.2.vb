@@ -44,6 +44,14 @@ Partial Module m_Graphics
         pg.DrawPolygon(pp, Line4)
     End Sub
 
+    ''' <summary>
+    ''' Turns the positions pPos into the points rPt that Com_DrawPorigon draws.
+    ''' </summary>
+    Sub rePoint_fromPosArr(ByRef rPt() As Point, pPos() As vXyz)
+        For i As Integer = 0 To UBound(pPos)
+            rPt(i) = New Point(CInt(pPos(i).x), CInt(pPos(i).y))
+        Next
+    End Sub
     Sub Com_DrawPorigon(pg As Graphics, pPoint() As Point, Optional pImg As Image = Nothing)
 
         Dim Rinkaku As Point()

@@ -1176,7 +1176,7 @@ Konk:
     ''' at up to 45 degrees off. Its speed is cut to 50–80% of its previous value, with a floor of
     ''' 0.5.
     ''' </summary>
-    Public Function RetRndSoto(ByRef pVec As VectorD, pArea) As Single
+    Public Function RetRndSoto(ByRef pVec As VectorD, pArea As Control) As Single
         Dim beyAng As Single
         Dim Wid As Single = pArea.Width
         Dim Hei As Single = pArea.Height
@@ -1955,7 +1955,7 @@ RTR:
         NPS_ToBe = 10000
         For i = UCoi0(prFNo).st To UCoi0(prFNo).st + UCoi0(prFNo).cnt
             With UD(i)
-                For p = 0 To 10
+                For p As Integer = 0 To 10
                     xy1_2toKyoriNomi(.oVec.Vec.Now, NPS_FD.D_RDat.Pos(p), NPS_Beyo)
                     If NPS_ToBe > NPS_Beyo Then
                         NPS_ToBe = NPS_Beyo
@@ -1979,7 +1979,7 @@ RTR:
             NPSU_FD = FD(.A_rFNo)
             NPSU_ToBe = 10000
 
-            For p = 0 To 10
+            For p As Integer = 0 To 10
                 xy1_2toKyoriNomi(.oVec.Vec.Now, NPSU_FD.D_RDat.Pos(p), NPSU_Beyo)
                 If NPSU_ToBe > NPSU_Beyo Then
                     NPSU_ToBe = NPSU_Beyo

@@ -1,6 +1,32 @@
 Imports privaza.m_Utility
 
 Module m_frm19
+    ''' <summary>
+    ''' Kinds of consumable icon (B_IM.A_SyuID of A_YID 5), as GetLosIcName names them.
+    ''' </summary>
+    Public Enum iSAi As Integer
+        Lv = 1
+        Rank = 3
+        Yosan = 5
+        Eq = 8
+        Bui = 10
+        MaxRev = 15
+        Icon_Rev = 17
+        Icon_Run = 18
+        Icon_Kanntei = 19
+        Icon_Usou = 20
+        Icon_Use = 21
+    End Enum
+    ''' <summary>
+    ''' Icon categories (B_IM.A_YID), as GetIcYName names them.
+    ''' </summary>
+    Public Enum iAI As Integer
+        Abi = 1
+        Hojo = 2
+        Brs = 3
+        Ship = 4
+        Use = 5
+    End Enum
     Public Structure CateBetuIcon
         Public id() As sArray
         Public ind As Integer

@@ -12,7 +12,7 @@ Module m_frm3_4
     Public FlPos(5) As vXyz, FlP(4, 4) As Integer
 
     Public VicFlg As Integer
-    Public preGItem() As GetItemData, GetItem() As GetItemData, GetID(), GetI As Integer, G_Money As Long, G_MEP As Long
+    Public preGItem() As GetItemData, GetItem() As GetItemData, GetID() As Object, GetI As Integer, G_Money As Long, G_MEP As Long
     Function Get_GoukeiBCnt(Optional pflg As Integer = 0) As Long
         Dim o, gs
         ' A pflg of 1 sums A_GBCnt instead of A_BCnt. An empty collection gives 0.

@@ -25,6 +25,7 @@ Module m_l_mapEdit
     Public lmAstD() As m_Common.ObjVec
 #Region "外部ファイルの読み込みなど"
     Const feAst As String = "eAst.dat"
+    Const fmFold As String = folfm & "/"
     Public eAstM() As eAstData
     ''' <summary>
     ''' pDrP needs at least two elements. The second line of the label shows the scaled position
