@@ -8,6 +8,12 @@ Partial Class f_20Battle
     End Sub
 End Class
 Module m_Pending
+    ''' <summary>
+    ''' The sortie: builds the battle of GC.SelStage from the fleets deployed there and opens it (the hub's sortie button).
+    ''' </summary>
+    Public Sub Syutugeki()
+        Throw New NotImplementedException("issue 5: Sortie and battle")
+    End Sub
     Public Sub CountIniShips()
         Throw New NotImplementedException("issue 5: Sortie and battle")
     End Sub
