@@ -1,0 +1,165 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs the program as a player does: every test body runs on one UI thread (the program's forms are
+''' per-thread default instances), in a fresh copy of the shipped data, started by the program's own Main
+''' steps and f_Pass; modal boxes are answered by rules that a test sets before the click that opens them.
+''' </summary>
+Module Game
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private UiThread As Thread
+    Private Answerer As System.Windows.Forms.Timer
+    Private ReadOnly Rules As New List(Of Rule)
+    Private ReadOnly Acting As New HashSet(Of Form)
+    ''' <summary>Texts of the message boxes (MsgBox) that the answerer closed, oldest first.</summary>
+    Public ReadOnly MsgBoxes As New List(Of String)
+    ''' <summary>Texts of the fMsg boxes that the answerer answered, oldest first.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Public Folder As String
+
+    ''' <summary>The program's default form instances (My.Forms of privaza).</summary>
+    Public ReadOnly Property Forms As privaza.My.MyProject.MyForms
+        Get
+            Return privaza.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private Class Rule
+        Public Match As Func(Of Form, Boolean)
+        Public Act As Action(Of Form)
+    End Class
+
+    ''' <summary>Runs pBody on the UI thread and rethrows what it throws.</summary>
+    Public Sub Run(pBody As Action)
+        If UiThread Is Nothing Then
+            UiThread = New Thread(Sub()
+                                      Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+                                      For Each a In Work.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+            UiThread.SetApartmentState(ApartmentState.STA)
+            UiThread.IsBackground = True
+            UiThread.Start()
+        End If
+        Dim err As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         pBody()
+                     Catch ex As Exception
+                         err = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ''' <summary>
+    ''' A fresh copy of the shipped data, then Main's readers and the licence form f_Pass with the saved
+    ''' (empty) key, up to the title with its story skipped. pKeep keeps the save data of the last start.
+    ''' </summary>
+    Public Sub StartTitle(Optional pKeep As Boolean = False)
+        CloseAll()
+        If Not pKeep Then
+            Folder = Path.Combine(Path.GetTempPath(), "privaza-" & Guid.NewGuid().ToString("N"))
+            Dim src = AppDomain.CurrentDomain.BaseDirectory
+            For Each d In Directory.GetDirectories(src)
+                CopyDir(d, Path.Combine(Folder, Path.GetFileName(d)))
+            Next
+            Directory.CreateDirectory(Path.Combine(Folder, "SaveD"))
+        End If
+        Environment.CurrentDirectory = Folder
+        ReadMsgData()
+        ReadCo(GC, 0)
+        ReadCo(GC, 1)
+        Dim pass As New f_Pass
+        pass.Show()
+        Pump(Function() Forms.f_00Title.Visible)
+    End Sub
+
+    Private Sub CopyDir(pFrom As String, pTo As String)
+        Directory.CreateDirectory(pTo)
+        For Each f In Directory.GetFiles(pFrom)
+            File.Copy(f, Path.Combine(pTo, Path.GetFileName(f)))
+        Next
+        For Each d In Directory.GetDirectories(pFrom)
+            CopyDir(d, Path.Combine(pTo, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>Disposes every open form and forgets the rules and boxes of the last test.</summary>
+    Public Sub CloseAll()
+        Rules.Clear()
+        MsgBoxes.Clear()
+        Messages.Clear()
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Lets the program run until pCond holds; fails after pSeconds.</summary>
+    Public Sub Pump(pCond As Func(Of Boolean), Optional pSeconds As Double = 30)
+        StartAnswerer()
+        Dim limit = DateTime.Now.AddSeconds(pSeconds)
+        Do Until pCond()
+            If DateTime.Now > limit Then Throw New TimeoutException("the program did not get there in " & pSeconds & " s")
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+    End Sub
+
+    ''' <summary>Lets the program run for pSeconds.</summary>
+    Public Sub Idle(pSeconds As Double)
+        Dim limit = DateTime.Now.AddSeconds(pSeconds)
+        Pump(Function() DateTime.Now > limit, pSeconds + 5)
+    End Sub
+
+    ''' <summary>The next time a visible form of type T is open (modal or not), pAct runs on it once.</summary>
+    Public Sub OnForm(Of T As Form)(pAct As Action(Of T), Optional pWhen As Func(Of T, Boolean) = Nothing)
+        Rules.Add(New Rule With {
+            .Match = Function(f) TypeOf f Is T AndAlso (pWhen Is Nothing OrElse pWhen(DirectCast(f, T))),
+            .Act = Sub(f) pAct(DirectCast(f, T))})
+    End Sub
+
+    ''' <summary>The next fMsg box is answered with OK (or Cancel when pOk is False).</summary>
+    Public Sub AnswerMsg(Optional pOk As Boolean = True)
+        OnForm(Of fMsg)(Sub(f)
+                            Messages.Add(fMsgP.msgStr)
+                            If pOk Then f.buOk.PerformClick() Else f.buCancel.PerformClick()
+                        End Sub)
+    End Sub
+
+    Private Sub StartAnswerer()
+        If Answerer IsNot Nothing Then Return
+        Answerer = New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Answerer.Tick, AddressOf Answer
+        Answerer.Start()
+    End Sub
+
+    Private Sub Answer(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Acting.Contains(f) Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                MsgBoxes.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.Close()
+                Continue For
+            End If
+            Dim r = Rules.FirstOrDefault(Function(x) x.Match(f))
+            If r Is Nothing Then Continue For
+            Rules.Remove(r)
+            Acting.Add(f)
+            Try
+                r.Act(f)
+            Finally
+                Acting.Remove(f)
+            End Try
+        Next
+    End Sub
+End Module
