@@ -928,7 +928,7 @@ Module m_Utility
     ''' missing.
     ''' </summary>
     Function LoadImg(pFol As String, pFile As String) As Image
-        Return Image.FromFile(pFol & "\" & pFile)
+        Return Image.FromFile(pFol & "/" & pFile)
     End Function
 
 

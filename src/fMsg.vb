@@ -370,7 +370,7 @@ Public Class fMsg
 
     Private Sub Pic_GazoChange(pGazoFile As String)
 
-        Dim tGazoFile As String = "TutoG\" & pGazoFile
+        Dim tGazoFile As String = "TutoG/" & pGazoFile
 
 
         If FileUmuChk(tGazoFile) = True Then
@@ -457,7 +457,7 @@ Public Class fMsg
 
         If pGazoFile <> "" Then
             Dim tGazoFile As String
-            tGazoFile = "Face\" & pGazoFile
+            tGazoFile = "Face/" & pGazoFile
             If FileUmuChk(tGazoFile) = True Then
                 nGazoFile = pGazoFile
             Else
@@ -477,7 +477,7 @@ Public Class fMsg
             nGazoFile = AMst(pAi).C_FaceFile
         End If
 
-        iOpe.BackgroundImage = Image.FromFile("Face\" & nGazoFile)
+        iOpe.BackgroundImage = Image.FromFile("Face/" & nGazoFile)
 
 
     End Sub

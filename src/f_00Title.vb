@@ -25,11 +25,11 @@ Public Class f_00Title
     Dim syuutanPos() As vXyz = New vXyz(1) {}
     Dim tmpV As vXyz
     Dim pr_3Dflg As Boolean = False
-    Dim img0 As Image = Image.FromFile("gazo\logo00.gif")
-    Dim img1 As Image = Image.FromFile("gazo\logo01.gif")
-    Dim img2 As Image = Image.FromFile("gazo\logo02.gif")
-    Dim img3 As Image = Image.FromFile("gazo\logo03.gif")
-    Dim img4 As Image = Image.FromFile("gazo\logoLine.gif")
+    Dim img0 As Image = Image.FromFile("Gazo/logo00.gif")
+    Dim img1 As Image = Image.FromFile("Gazo/logo01.gif")
+    Dim img2 As Image = Image.FromFile("Gazo/logo02.gif")
+    Dim img3 As Image = Image.FromFile("Gazo/logo03.gif")
+    Dim img4 As Image = Image.FromFile("Gazo/logoLine.gif")
     Const minSokudo As Double = 0.1
     Dim mcCnt As Integer = 5
 
@@ -383,7 +383,7 @@ Public Class f_00Title
 
     '--------------------------------------------------------ス ト ー リ ー 処 理------------------------------------
     Private Sub StoryRead()
-        Dim SideFile As New StreamReader("fm\Story.dat", System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim SideFile As New StreamReader("fm/Story.dat", System.Text.Encoding.GetEncoding("shift_jis"))
         Dim list As New ArrayList
 
         Do While SideFile.Peek() > -1

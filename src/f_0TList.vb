@@ -255,7 +255,7 @@ Public Class f_0TList
 
             Case 1
         End Select
-        bimg = Image.FromFile("Gazo\iBall.gif")
+        bimg = Image.FromFile("Gazo/iBall.gif")
         bPos.X = iMD.Width - 10
         bPos.Y = 5
 

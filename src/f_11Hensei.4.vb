@@ -297,7 +297,7 @@ Partial Public Class f_11Hensei
         Next
         Dim IBall As Image
         ' The relative path resolves against the current working directory.
-        IBall = System.Drawing.Image.FromFile("Gazo\iball.gif")
+        IBall = System.Drawing.Image.FromFile("Gazo/iBall.gif")
         Dim atCo(2) As Integer
         Dim img As Image = Nothing
         For j As Integer = 0 To 9
@@ -385,7 +385,7 @@ Partial Public Class f_11Hensei
             sKa(sBg, NL(1))
         Next
         ' The whole preset table is rewritten in Shift_JIS, replacing the file.
-        My.Computer.FileSystem.WriteAllText("fm\JMst.dat", sBg, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        My.Computer.FileSystem.WriteAllText("fm/JMst.dat", sBg, False, System.Text.Encoding.GetEncoding("shift_jis"))
         ReadJinMst()
         Disp_SJ_bef(0)
     End Sub
@@ -430,7 +430,7 @@ Partial Public Class f_11Hensei
             sKa(sBg, NL(1))
         Next
 
-        My.Computer.FileSystem.WriteAllText("SaveD\JDatA.dat", sBg, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        My.Computer.FileSystem.WriteAllText("SaveD/JDatA.dat", sBg, False, System.Text.Encoding.GetEncoding("shift_jis"))
         ReadJinDat(1)
         ' The list is rebuilt only when an entry was added, and the previous selection index is
         ' restored.

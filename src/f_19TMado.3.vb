@@ -145,10 +145,10 @@ Partial Public Class f_19TMado
 
             ' The paths are relative to the working directory. A missing file throws, and the
             ' three arrays must already hold at least 3 elements each.
-            markG(i) = Image.FromFile("Icon\icm" & CStr(i) & ".gif")
+            markG(i) = Image.FromFile("Icon/icm" & CStr(i) & ".gif")
 
-            LvG(i) = Image.FromFile("Icon\icL" & CStr(i) & ".gif")
-            BChkG(i) = Image.FromFile("Icon\IcChk" & CStr(i) & ".jpg")
+            LvG(i) = Image.FromFile("Icon/icL" & CStr(i) & ".gif")
+            BChkG(i) = Image.FromFile("Icon/IcChk" & CStr(i) & ".jpg")
 
         Next i
 

@@ -96,15 +96,15 @@ Partial Public Class f_19TMado
     ''' to the current directory, and a missing file throws, so the form is never created. GDI+
     ''' keeps each file open while its image lives.
     ''' </summary>
-    Dim EqG As Image = Image.FromFile("Icon\icEq0.gif")
+    Dim EqG As Image = Image.FromFile("Icon/icEq0.gif")
     Dim EqPos(1, 5) As vXyz
     Dim EqCnt(1) As Integer
 
-    Dim SellG As Image = Image.FromFile("Icon\sell.gif")
-    Dim SiyouG As Image = Image.FromFile("Icon\siyou.gif")
-    Dim EqKaraG As Image = Image.FromFile("Icon\ic900.gif")
-    Dim EqBG As Image = Image.FromFile("Icon\eqB.gif")
-    Dim icBrankG As Image = Image.FromFile("Icon\icBrank.gif")
+    Dim SellG As Image = Image.FromFile("Icon/sell.gif")
+    Dim SiyouG As Image = Image.FromFile("Icon/siyou.gif")
+    Dim EqKaraG As Image = Image.FromFile("Icon/ic900.gif")
+    Dim EqBG As Image = Image.FromFile("Icon/eqB.gif")
+    Dim icBrankG As Image = Image.FromFile("Icon/icBrank.gif")
 
     Dim drAll As cDrug
     Dim drIc, drL, drT, drE As Integer

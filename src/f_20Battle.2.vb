@@ -212,7 +212,7 @@ Partial Public Class f_20Battle
     End Sub
 
     Private Sub Set_lz()
-        iKirikae0.BackgroundImage = Image.FromFile("gazo\turn.gif")
+        iKirikae0.BackgroundImage = Image.FromFile("Gazo/turn.gif")
         iKirikae0.Tag = 0
         Dim xx As Integer = (iZoom0.Width - lz00.Width) * 0.5
         Dim kx As Integer = (iZoom0.Width - iKirikae0.Width) * 0.5

@@ -50,10 +50,10 @@ Partial Public Class f_20Battle
         iZoom0.BackgroundImage = iKirikae0.BackgroundImage
 
         If iKirikae0.Tag = 0 Then
-            iKirikae0.BackgroundImage = Image.FromFile("gazo\turn.gif")
+            iKirikae0.BackgroundImage = Image.FromFile("Gazo/turn.gif")
             iKirikae0.Height = 30
         Else
-            iKirikae0.BackgroundImage = Image.FromFile("gazo\zoomG.gif")
+            iKirikae0.BackgroundImage = Image.FromFile("Gazo/zoomG.gif")
             iKirikae0.Height = 45
         End If
 
@@ -348,8 +348,8 @@ Partial Public Class f_20Battle
 
             Dim bmp2 As New Bitmap(.Width, .Height)
             g = Graphics.FromImage(bmp2)
-            Dim iBar As Image = Image.FromFile("gazo\bar2_10.gif")
-            Dim iKnobU As Image = Image.FromFile("gazo\knob.gif")
+            Dim iBar As Image = Image.FromFile("Gazo/Bar2_10.gif")
+            Dim iKnobU As Image = Image.FromFile("Gazo/knob.gif")
 
             GDraw_SimplePos_W3(g, ks, iBar, tKs)
 

@@ -215,7 +215,7 @@ Partial Public Class f_20Battle
     ''' the form is being constructed. Image.FromFile keeps the file locked while this Image lives,
     ''' and Dispose below releases only components.
     ''' </summary>
-    Private Gchk = Image.FromFile("Gazo\chk000.gif")
+    Private Gchk = Image.FromFile("Gazo/chk000.gif")
 
     ''' <summary>
     ''' Upper bound 5 gives six slots, matching iFace0 to iFace5.
@@ -241,7 +241,7 @@ Partial Public Class f_20Battle
     '広域
     Private YobunN As Integer
     ''艦隊
-    Private mG = Image.FromFile("Icon\icm" & 0 & ".gif")
+    Private mG = Image.FromFile("Icon/icm" & 0 & ".gif")
     Private pr_ParaPos As m_3DMapJikken.vXyz
     Private pr_DsSide As Integer
     Private pr_DsFno As Integer

@@ -50,7 +50,7 @@ Public Class f_22MMap
 
             .Top = 0
             .Height = SZ.y
-            .BackgroundImage = Image.FromFile("gazo\zoomG.gif")
+            .BackgroundImage = Image.FromFile("Gazo/zoomG.gif")
             .BorderStyle = BorderStyle.None
             .Visible = False
         End With

@@ -130,16 +130,16 @@ Public Class f_49Kakutoku2
     Sub GazoRead()
         ' These are relative paths, resolved against the current directory. FromFile keeps each
         ' file locked until its image is disposed.
-        GcUra = System.Drawing.Image.FromFile("Card\cUra.gif")
-        GcKara = System.Drawing.Image.FromFile("Card\cKara.gif")
-        GMoney = System.Drawing.Image.FromFile("Gazo\money.gif")
-        G3000 = System.Drawing.Image.FromFile("Icon\ic3000.gif")
-        GAll = System.Drawing.Image.FromFile("Gazo\All.gif")
-        GGet = System.Drawing.Image.FromFile("Gazo\GGet.gif")
+        GcUra = System.Drawing.Image.FromFile("Card/cUra.gif")
+        GcKara = System.Drawing.Image.FromFile("Card/cKara.gif")
+        GMoney = System.Drawing.Image.FromFile("Gazo/money.gif")
+        G3000 = System.Drawing.Image.FromFile("Icon/Ic3000.gif")
+        GAll = System.Drawing.Image.FromFile("Gazo/All.gif")
+        GGet = System.Drawing.Image.FromFile("Gazo/GGet.gif")
         For i = 0 To 2
-            LvG(i) = System.Drawing.Image.FromFile("Icon\icL" & i & ".gif")
+            LvG(i) = System.Drawing.Image.FromFile("Icon/icL" & i & ".gif")
         Next
-        EqG = System.Drawing.Image.FromFile("Icon\icEq0.gif")
+        EqG = System.Drawing.Image.FromFile("Icon/icEq0.gif")
     End Sub
 
     ''' <summary>

@@ -368,7 +368,7 @@ Partial Public Class f_EditAd
     ''' Fields are positional, so a missing column shifts every field after it.
     ''' </summary>
     Public Sub ReadEADat(pFolName As String, pFileName As String)
-        Dim objReader As New StreamReader(pFolName & "\" & pFileName,
+        Dim objReader As New StreamReader(pFolName & "/" & pFileName,
             System.Text.Encoding.GetEncoding("shift_jis"))
 
         Dim decFile As New ArrayList()

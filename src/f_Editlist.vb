@@ -459,6 +459,6 @@ Public Class f_Editlist
                 End If
             End With
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\NAMst.dat", mSS, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        My.Computer.FileSystem.WriteAllText("SaveD/NAMst.dat", mSS, False, System.Text.Encoding.GetEncoding("shift_jis"))
     End Sub
 End Class

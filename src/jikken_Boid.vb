@@ -28,7 +28,7 @@ Public Class jikken_Boid
         g = Graphics.FromImage(pic_G)
         Dim pic2 As Image
 
-        pic2 = Image.FromFile("Icon\ic104_0.gif")
+        pic2 = Image.FromFile("Icon/ic104_0.gif")
         GDraw_Custam_Pos(g, ePos, pic2, 0.3, False)
 
         Dim gifS As Single = 0.12

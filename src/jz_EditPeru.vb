@@ -1,5 +1,5 @@
 ''' <summary>
-''' Edits the commander list read from fm\AMst.dat; EditAMst holds every record, while EdAID maps
+''' Edits the commander list read from fm/AMst.dat; EditAMst holds every record, while EdAID maps
 ''' each CmbT_s row to its EditAMst index.
 ''' </summary>
 Public Class jz_EditPeru
@@ -115,7 +115,7 @@ Public Class jz_EditPeru
     End Sub
 
     Public Sub ReadEditAMst()
-        Dim cFName As String = "fm\AMst.dat"
+        Dim cFName As String = "fm/AMst.dat"
         Dim cTextArray() As String
         Dim j As Integer
 
@@ -205,9 +205,9 @@ Public Class jz_EditPeru
 
     Public Function LoadFaceImg(ByVal pFaceFile As String, ByVal pSide As Integer) As Image
         Dim tr As String = ""
-        tr = "Face\" & pFaceFile
+        tr = "Face/" & pFaceFile
         If Not FileUmuChk(tr) Then
-            tr = "Face\" & pSide & RetStr0(rRndCI(Ff_dum, 0), 3) & Ff_Ext
+            tr = "Face/" & pSide & RetStr0(rRndCI(Ff_dum, 0), 3) & Ff_Ext
         End If
 
         ' Image.FromFile keeps the file open until the image is disposed.
@@ -305,7 +305,7 @@ Public Class jz_EditPeru
         Next
 
         ' Replaces the whole file.
-        My.Computer.FileSystem.WriteAllText("fm\AMst.dat", tText, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        My.Computer.FileSystem.WriteAllText("fm/AMst.dat", tText, False, System.Text.Encoding.GetEncoding("shift_jis"))
     End Sub
 
 End Class

@@ -1308,7 +1308,7 @@ Public Class l_mapEdit
         Dim s1 As SaveFileDialog = New SaveFileDialog()
         Dim ts As String = "AstD" & RetStr0(eGC.SelStage, 2) & ".dat"
         s1.FileName = ts
-        s1.InitialDirectory = "C:\Users\sample\Documents\privaza\bin\Debug\fm"
+        s1.InitialDirectory = "C:/Users/sample/Documents/privaza/bin/Debug/fm"
         s1.FilterIndex = 2
         If s1.ShowDialog() = DialogResult.OK Then
             strMsg = "飛来物情報ファイル " & ts & " を保存します。よろしいですか？"
@@ -1341,7 +1341,7 @@ Public Class l_mapEdit
         Dim s1 As OpenFileDialog = New OpenFileDialog()
 
         s1.FileName = "AstD" & RetStr0(eGC.SelStage, 2) & ".dat"
-        s1.InitialDirectory = "C:\Users\sample\Documents\privaza\bin\Debug\fm"
+        s1.InitialDirectory = "C:/Users/sample/Documents/privaza/bin/Debug/fm"
         s1.FilterIndex = 2
         If s1.ShowDialog() = DialogResult.OK Then
             strMsg = "飛来物情報ファイル " & s1.SafeFileName & " を読み込みます。よろしいですか？"

@@ -32,9 +32,9 @@ Partial Module m_Data
             Select Case nYID
                 ' YIDs 3 and 4 share one image instead of a file per item.
                 Case 3, 4
-                    GIcon(sZai).img(sKo) = Image.FromFile("Icon\Ic3000.gif")
+                    GIcon(sZai).img(sKo) = Image.FromFile("Icon/Ic3000.gif")
                 Case Else
-                    GIcon(sZai).img(sKo) = Image.FromFile("Icon\Ic" + fName + ".gif")
+                    GIcon(sZai).img(sKo) = Image.FromFile("Icon/Ic" + fName + ".gif")
             End Select
 
             tYID = nYID
@@ -46,29 +46,29 @@ Partial Module m_Data
         ' GPla(i) is the image of PlaMst(i), so PlaMst must be loaded first.
         ReDim GPla(UBound(PlaMst))
         For i1 As Integer = 0 To UBound(GPla)
-            GPla(i1) = Image.FromFile("Pla\plane" + RetStr0(PlaMst(i1).A_ID, 2) + ".gif")
+            GPla(i1) = Image.FromFile("Pla/plane" + RetStr0(PlaMst(i1).A_ID, 2) + ".gif")
         Next i1
     End Sub
     Private Sub G_Atb_Read()
         ReDim G_Atb(5)
         For i1 As Integer = 0 To UBound(G_Atb)
-            G_Atb(i1) = Image.FromFile("Icon\Atb" + RetStr0(i1, 2) + ".gif")
+            G_Atb(i1) = Image.FromFile("Icon/Atb" + RetStr0(i1, 2) + ".gif")
         Next i1
     End Sub
     Private Sub G_Abi_Read()
         ReDim G_Abi(5)
         For i1 As Integer = 0 To UBound(G_Abi)
-            G_Abi(i1) = Image.FromFile("Gazo\Abi" + CStr(i1) + ".gif")
+            G_Abi(i1) = Image.FromFile("Gazo/Abi" + CStr(i1) + ".gif")
         Next i1
     End Sub
     Private Sub GPin_Read()
         ReDim G_Pin(1)
         For i1 As Integer = 0 To UBound(G_Pin)
-            G_Pin(i1) = Image.FromFile("Gazo\Pin" + CStr(i1) + ".gif")
+            G_Pin(i1) = Image.FromFile("Gazo/Pin" + CStr(i1) + ".gif")
         Next i1
     End Sub
     Private Sub GAsYa_Read()
-        GAsYa = Image.FromFile("Turn\astya000.gif")
+        GAsYa = Image.FromFile("Turn/astya000.gif")
     End Sub
     Public Sub CreateFile(ByVal pPathFName As String)
         ' File.Create truncates an existing file to zero length.
@@ -78,7 +78,7 @@ Partial Module m_Data
     End Sub
     Public Sub ReadIPMst()
 
-        Dim sr As New IO.StreamReader("fm\IPMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sr As New IO.StreamReader("fm/IPMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim r As String
         Dim aList As New ArrayList()
         Do While sr.Peek() > -1
@@ -116,7 +116,7 @@ Partial Module m_Data
     End Sub
     Public Sub ReadIcMst()
 
-        Dim sr As New IO.StreamReader("fm\IcMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sr As New IO.StreamReader("fm/IcMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim r As String
         Dim aList As New ArrayList()
         Do While sr.Peek() > -1
@@ -173,7 +173,7 @@ Partial Module m_Data
     End Sub
     Public Sub ReadIcGrow()
 
-        Dim sr As New IO.StreamReader("fm\IcGrow.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sr As New IO.StreamReader("fm/IcGrow.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim r As String
         Dim aList As New ArrayList()
         Do While sr.Peek() > -1
@@ -211,9 +211,9 @@ Partial Module m_Data
     End Sub
     Public Sub ReadIPDat()
 
-        If FileUmuChk_Nai_Create("SaveD\IPDat.dat") = False Then Exit Sub
+        If FileUmuChk_Nai_Create("SaveD/IPDat.dat") = False Then Exit Sub
 
-        Dim sr As New IO.StreamReader("SaveD\IPDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sr As New IO.StreamReader("SaveD/IPDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim r As String
         Dim aList As New ArrayList()
         Do While sr.Peek() > -1
@@ -248,9 +248,9 @@ Partial Module m_Data
         End With
 
 
-        If FileUmuChk_Nai_Create("SaveD\IcDat.dat") = False Then Exit Sub
+        If FileUmuChk_Nai_Create("SaveD/IcDat.dat") = False Then Exit Sub
 
-        Dim sr As New IO.StreamReader("SaveD\IcDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sr As New IO.StreamReader("SaveD/IcDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim r As String
         Dim aList As New ArrayList()
         Do While sr.Peek() > -1

@@ -31,8 +31,8 @@ Partial Module m_Data
         End If
         ' A missing file is created, and the sub then returns without reading. The array and
         ' pStartN are left unchanged.
-        If FileUmuChk_Nai_Create(Folder & "\" & fl) = False Then Exit Sub
-        Dim Rfile As New System.IO.StreamReader(Folder & "\" & fl,
+        If FileUmuChk_Nai_Create(Folder & "/" & fl) = False Then Exit Sub
+        Dim Rfile As New System.IO.StreamReader(Folder & "/" & fl,
         System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim Listcsv As New ArrayList()
         ' The whole file is buffered before parsing, so the reader stays open until the end of the
@@ -102,9 +102,9 @@ Partial Module m_Data
                 .C_FaceFile = str(ha) : sKa(ha, 1)
                 ' The face image is looked up in Face first, then in SaveFace. Only if both are
                 ' missing is a name built from the side, the last character of the ID, and Ff_Ext.
-                pass = "Face\" & .C_FaceFile
+                pass = "Face/" & .C_FaceFile
                 If FileUmuChk(pass) = False Then
-                    pass = "SaveFace\" & .C_FaceFile
+                    pass = "SaveFace/" & .C_FaceFile
                     If FileUmuChk(pass) = False Then
                         .C_FaceFile = .A_Side & RetStr0(Right(.A_UniID, 1), 3) & Ff_Ext
                     End If
@@ -164,8 +164,8 @@ Partial Module m_Data
         Dim ha As Integer
         Dim Hi As Integer
         Dim Head As Integer
-        If FileUmuChk_Nai_Create("SaveD\ADat.dat") = False Then Exit Sub
-        Dim Rfile As New System.IO.StreamReader("SaveD\ADat.dat",
+        If FileUmuChk_Nai_Create("SaveD/ADat.dat") = False Then Exit Sub
+        Dim Rfile As New System.IO.StreamReader("SaveD/ADat.dat",
         System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim Listcsv As New ArrayList()
         Do While Rfile.Peek() > -1
@@ -227,7 +227,7 @@ Partial Module m_Data
         Dim i As Integer
         ' Unlike the save files, the ship master has no existence check, and blank lines do not
         ' end the loop.
-        Dim Rfile As New System.IO.StreamReader("fm\SMst.dat",
+        Dim Rfile As New System.IO.StreamReader("fm/SMst.dat",
         System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim Listcsv As New ArrayList()
         Do While Rfile.Peek() > -1
@@ -290,8 +290,8 @@ Partial Module m_Data
         Dim t As Integer
         Dim s As Integer
 
-        If FileUmuChk_Nai_Create("SaveD\SDat.dat") = False Then Exit Sub
-        Dim Rfile As New System.IO.StreamReader("SaveD\SDat.dat",
+        If FileUmuChk_Nai_Create("SaveD/SDat.dat") = False Then Exit Sub
+        Dim Rfile As New System.IO.StreamReader("SaveD/SDat.dat",
         System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim Listcsv As New ArrayList()
         Do While Rfile.Peek() > -1

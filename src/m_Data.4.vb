@@ -12,7 +12,7 @@ Partial Module m_Data
 
         ' The relative path resolves against the current directory, so "fm" must sit under the
         ' working directory.
-        Dim objr As New System.IO.StreamReader("fm\SMst2.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/SMst2.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
 
         Dim Akey As String
         Dim ArrParam() As String
@@ -57,7 +57,7 @@ Partial Module m_Data
         Dim Akey As String
         Dim ArrParam() As String
 
-        Dim objr As New System.IO.StreamReader("fm\RMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/RMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()   '可変配列の作成()
 
         While objr.Peek() > -1
@@ -92,7 +92,7 @@ Partial Module m_Data
         Dim Akey As String
         Dim ArrParam() As String
 
-        Dim objr As New System.IO.StreamReader("fm\BMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/BMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()   '可変配列の作成()
 
         While objr.Peek() > -1
@@ -130,7 +130,7 @@ Partial Module m_Data
         Dim ArrParam(), ArrParam2() As String
 
         Dim addb As Integer
-        Dim objr As New System.IO.StreamReader("fm\PlaMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/PlaMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()
 
         While objr.Peek() > -1
@@ -181,10 +181,10 @@ Partial Module m_Data
 
         Dim addb As Integer
         ' When the check returns False, the master values stay as loaded.
-        If FileUmuChk_Nai_Create(folSaveD & "\PlaDat.dat") = False Then
+        If FileUmuChk_Nai_Create(folSaveD & "/PlaDat.dat") = False Then
             Exit Sub
         End If
-        Dim objr As New System.IO.StreamReader(folSaveD & "\PlaDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader(folSaveD & "/PlaDat.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()
 
         While objr.Peek() > -1
@@ -212,7 +212,7 @@ Partial Module m_Data
 
         Dim addb, m As Integer
 
-        Dim objr As New System.IO.StreamReader("fm\AtbMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/AtbMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()
 
         While objr.Peek() > -1
@@ -257,7 +257,7 @@ Partial Module m_Data
         Dim Akey As String
         Dim ArrParam() As String
 
-        Dim objr As New System.IO.StreamReader("fm\JMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/JMst.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()   '可変配列の作成()
 
         While objr.Peek() > -1
@@ -297,7 +297,7 @@ Partial Module m_Data
         objr.Close()
     End Sub
     ''' <summary>
-    ''' The default pflg 1 reads SaveD\JDatA.dat, and any other value reads fm\JMstA.dat. Both fill
+    ''' The default pflg 1 reads SaveD/JDatA.dat, and any other value reads fm/JMstA.dat. Both fill
     ''' JDat, not JMst, and use the JMst layout.
     ''' </summary>
     Sub ReadJinDat(Optional ByVal pflg As Integer = 1)
@@ -311,10 +311,10 @@ Partial Module m_Data
             foldernomei = folSaveD
             fnomei = fJDatA
         End If
-        If FileUmuChk_Nai_Create(foldernomei & "\" & fnomei) = False Then
+        If FileUmuChk_Nai_Create(foldernomei & "/" & fnomei) = False Then
             Exit Sub
         End If
-        Dim objr As New System.IO.StreamReader(foldernomei & "\" & fnomei, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader(foldernomei & "/" & fnomei, System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim alist As New ArrayList()   '可変配列の作成()
 
         While objr.Peek() > -1
@@ -353,7 +353,7 @@ Partial Module m_Data
         Dim stbuf As String
 
         Dim abun() As String
-        Dim objr As New System.IO.StreamReader("fm\Hosei.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim objr As New System.IO.StreamReader("fm/Hosei.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
 
         Dim alist As New ArrayList()   '可変配列の作成()
 

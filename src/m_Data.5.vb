@@ -15,14 +15,14 @@ Partial Module m_Data
             d = ffAlloDat : e = folSaveD
             ' When the check returns False, the saved file is not read. SaveffiAlloD runs and
             ' rAlloD is left exactly as passed in, without the reset below.
-            If FileUmuChk_Nai_Create(e & "\" & d) = False Then
+            If FileUmuChk_Nai_Create(e & "/" & d) = False Then
                 SaveffiAlloD()
                 Exit Sub
             End If
         End If
         ' pi = 1 reads the saved layout from SaveD. Any other value reads the master layout from
         ' fm.
-        Dim sr As New System.IO.StreamReader(e & "\" & d, System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader(e & "/" & d, System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
         ' Every slot is reset before reading, so slots with no matching line keep their
         ' initialized values.
         For i As Integer = 0 To UBound(rAlloD, 1)
@@ -74,11 +74,11 @@ Partial Module m_Data
         If pi = 1 Then
             d = ffFleetDat : e = folSaveD
             ' When the check returns False, rffFD is left exactly as passed in.
-            If FileUmuChk_Nai_Create(e & "\" & d) = False Then Exit Sub
+            If FileUmuChk_Nai_Create(e & "/" & d) = False Then Exit Sub
         End If
 
 
-        Dim sr As New System.IO.StreamReader(e & "\" & d, System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader(e & "/" & d, System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1
@@ -128,8 +128,8 @@ Partial Module m_Data
     Public Sub ReadAssDataG()
         ' AssDat must already hold a list here, or Clear throws.
         AssDat.Clear()
-        If FileUmuChk_Nai_Create("SaveD\AssA.dat") = True Then
-            Dim CAssDat As New System.IO.StreamReader("SaveD\AssA.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        If FileUmuChk_Nai_Create("SaveD/AssA.dat") = True Then
+            Dim CAssDat As New System.IO.StreamReader("SaveD/AssA.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
             Do While CAssDat.Peek() > -1
                 AssDat.Add(CAssDat.ReadLine())
             Loop
@@ -145,8 +145,8 @@ Partial Module m_Data
     Public Sub ReadAlloDataG()
         AlloDat.Clear()
         Dim sr
-        If FileUmuChk_Nai_Create("SaveD\AlloA.dat") = True Then
-            sr = New System.IO.StreamReader("SaveD\AlloA.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        If FileUmuChk_Nai_Create("SaveD/AlloA.dat") = True Then
+            sr = New System.IO.StreamReader("SaveD/AlloA.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
             Do While sr.Peek() > -1
                 AlloDat.Add(sr.ReadLine())
@@ -160,7 +160,7 @@ Partial Module m_Data
             AlloMst.Clear()
             ' This reads AlloMst.dat, which is a different file from the ffAlloMst.dat layout
             ' file.
-            sr = New System.IO.StreamReader("fm\AlloMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+            sr = New System.IO.StreamReader("fm/AlloMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
             Do While sr.Peek() > -1
                 AlloMst.Add(sr.ReadLine())
@@ -176,7 +176,7 @@ Partial Module m_Data
 
     Public Sub ReadAssMstG()
         AssMst.Clear()
-        Dim sr As New System.IO.StreamReader("fm\AssMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/AssMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
         Do While sr.Peek() > -1
             AssMst.Add(sr.ReadLine())
@@ -193,7 +193,7 @@ Partial Module m_Data
 
     Public Sub ReadAstData(pLoadfName As String)
 
-        ReadAstData_Aft("fm\" & pLoadfName)
+        ReadAstData_Aft("fm/" & pLoadfName)
 
     End Sub
 
@@ -243,7 +243,7 @@ Partial Module m_Data
     End Sub
 
     Public Sub ReadMsgData()
-        Dim sr As New System.IO.StreamReader("fm\msg1.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/msg1.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1
             s_Arr.Add(sr.ReadLine())
@@ -299,7 +299,7 @@ Partial Module m_Data
     End Sub
 
     Public Sub ReadtutoRenzokumsg(pID As String)
-        Dim sr As New System.IO.StreamReader("fm\Tuto.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/Tuto.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1
             s_Arr.Add(sr.ReadLine())
@@ -342,7 +342,7 @@ LB:
         sr.Close()
     End Sub
     Public Sub ReadHelpmsg()
-        Dim sr As New System.IO.StreamReader("fm\hlp.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/hlp.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1
             s_Arr.Add(sr.ReadLine())
@@ -376,7 +376,7 @@ LB:
         sr.Close()
     End Sub
     Sub ReadmuMst()
-        Dim sr As New System.IO.StreamReader("fm\muMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/muMst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1
@@ -401,7 +401,7 @@ LB:
         sr.Close()
     End Sub
     Public Function Readst2Mst(pStID As Integer) As String
-        Dim sr As New System.IO.StreamReader("fm\st2Mst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
+        Dim sr As New System.IO.StreamReader("fm/st2Mst.dat", System.Text.Encoding.GetEncoding(m_Data.EnSh_Jis))
 
         Dim s_Arr As New ArrayList
         Do While sr.Peek() > -1

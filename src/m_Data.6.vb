@@ -45,8 +45,8 @@ Partial Module m_Data
 
         ' A missing file leaves pGC exactly as passed in, because defaults are only applied
         ' further down.
-        If FileUmuChk_Nai_Create(fld & "\" & fnam) = False Then Exit Sub
-        Dim sR As New IO.StreamReader(fld & "\" & fnam, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        If FileUmuChk_Nai_Create(fld & "/" & fnam) = False Then Exit Sub
+        Dim sR As New IO.StreamReader(fld & "/" & fnam, System.Text.Encoding.GetEncoding(EnSh_Jis))
         ' An empty file triggers SaveCoTxt and returns before the defaults are applied.
         If sR.Peek = -1 Then
             sR.Close()
@@ -206,7 +206,7 @@ L0:
 
     Public Sub Readf39_F()
         ' There is no error handling here, so a missing file or a short line raises to the caller.
-        Dim sR As New IO.StreamReader("fm\39_F.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
+        Dim sR As New IO.StreamReader("fm/39_F.dat", System.Text.Encoding.GetEncoding(EnSh_Jis))
         Dim sBuf As New ArrayList
 
         While sR.Peek > -1
@@ -262,7 +262,7 @@ L0:
             Next
         Next
         ' The whole file is overwritten, using the same shift_jis encoding that the readers use.
-        My.Computer.FileSystem.WriteAllText("SaveD\ffAlloD.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/ffAlloD.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
 
     Public Sub SaveffiFD()
@@ -290,7 +290,7 @@ L0:
                 stKa(s, NL(1))
             Next
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\ffFleetD.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/ffFleetD.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Public Sub SavetoAssData()
         Dim s As String = ""
@@ -300,7 +300,7 @@ L0:
             stKa(s, rS & NL(1))
         Next
 
-        My.Computer.FileSystem.WriteAllText("SaveD\AssA.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/AssA.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Public Sub SavetoAlloData()
         Dim s As String = ""
@@ -309,7 +309,7 @@ L0:
             stKa(s, rS & NL(1))
         Next
 
-        My.Computer.FileSystem.WriteAllText("SaveD\AlloA.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/AlloA.dat", s, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
 
 End Module

@@ -63,7 +63,7 @@ Partial Module m_Data
         stKa(sbO, NL(1))
         ' With append set to False, the whole file is overwritten. The SaveD path is relative, so
         ' it resolves against the current directory, which is also written into this file.
-        My.Computer.FileSystem.WriteAllText("SaveD\CoD.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/CoD.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_SDat()
         Dim sbO As String = ""
@@ -81,7 +81,7 @@ Partial Module m_Data
                 End With
             Next
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\SDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/SDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_PlaDat()
         Dim sbO As String = ""
@@ -93,7 +93,7 @@ Partial Module m_Data
                 stKa(sbO, NL(1))
             End With
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\PlaDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/PlaDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_IPDat()
         Dim sbO As String = ""
@@ -109,7 +109,7 @@ Partial Module m_Data
                 End With
             Next
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\IPDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/IPDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_IcDat()
         ' If the first entry has no ID, the method returns before writing, so the previous
@@ -139,7 +139,7 @@ Partial Module m_Data
                 End If
             End With
         Next
-        My.Computer.FileSystem.WriteAllText("SaveD\IcDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
+        My.Computer.FileSystem.WriteAllText("SaveD/IcDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     ''' <summary>
     ''' The file is replaced, not appended to, so only entries pst through ped (both inclusive) end
@@ -179,7 +179,7 @@ Partial Module m_Data
                 End With
             Next
         End With
-        My.Computer.FileSystem.WriteAllText("fm\AMst.dat", sbO, False,
+        My.Computer.FileSystem.WriteAllText("fm/AMst.dat", sbO, False,
                                             System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
 
@@ -222,7 +222,7 @@ Partial Module m_Data
                 End With
             Next
         End With
-        My.Computer.FileSystem.WriteAllText("SaveD\ADat.dat", sbO, False,
+        My.Computer.FileSystem.WriteAllText("SaveD/ADat.dat", sbO, False,
                                             System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_PlaMst()
@@ -253,7 +253,7 @@ Partial Module m_Data
                 stKa(sbO, NL(1))
             End With
         Next
-        My.Computer.FileSystem.WriteAllText("fm\PlaMst.dat", sbO, False,
+        My.Computer.FileSystem.WriteAllText("fm/PlaMst.dat", sbO, False,
                                             System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_BMst()
@@ -270,7 +270,7 @@ Partial Module m_Data
                 stKa(sbO, NL(1))
             End With
         Next
-        My.Computer.FileSystem.WriteAllText("fm\BMst.dat", sbO, False,
+        My.Computer.FileSystem.WriteAllText("fm/BMst.dat", sbO, False,
                                             System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     ''' <summary>

@@ -14,7 +14,7 @@ Partial Module m_Data
     Public Const folCard = "Card"
     Public Const folIcon = "Icon"
     Public Const folPla = "Pla"
-    Public Const folmusic = "music"
+    Public Const folmusic = "Music"
     Public Const folse = "se"
     Public Const folTutoG = "TutoG"
     Private Const fRankmst = "RMst.dat"
@@ -172,8 +172,8 @@ Partial Module m_Data
     ''' relative to the current directory, before any member of m_Data is used. If it is missing,
     ''' the error surfaces as a type initialisation failure, not at this line.
     ''' </summary>
-    Public GArrow As Image = Image.FromFile(folTurn & "\w00.gif")
-    Public GRout As Image = Image.FromFile(folTurn & "\w02_2.gif")
+    Public GArrow As Image = Image.FromFile(folTurn & "/w00.gif")
+    Public GRout As Image = Image.FromFile(folTurn & "/w02_2.gif")
     Public GAt() As Image
     Public GFace() As Image
     Public Const BomAniMax = 6
@@ -401,7 +401,7 @@ Partial Module m_Data
     Private Sub GMis_Read()
         For i = 0 To UBound(GMis, 1)
             For j = 0 To UBound(GMis, 2)
-                GMis(i, j) = Image.FromFile(folTurn & "\Missile" & i & j & ".gif")
+                GMis(i, j) = Image.FromFile(folTurn & "/Missile" & i & j & ".gif")
             Next
         Next
     End Sub
@@ -412,7 +412,7 @@ Partial Module m_Data
     Private Sub GBomb_Read()
         For i = 0 To UBound(GBomb, 1)
             For j = 0 To UBound(GBomb, 2)
-                GBomb(i, j) = Image.FromFile(folBom & "\b" & i & j & ".gif")
+                GBomb(i, j) = Image.FromFile(folBom & "/b" & i & j & ".gif")
             Next
         Next
     End Sub
@@ -424,7 +424,7 @@ Partial Module m_Data
         'ビットマップの読み込み
         For i = 0 To UBound(GShaFace, 1)
             For j = 0 To UBound(GShaFace, 2)
-                GShaFace(i, j) = Image.FromFile(folFace & "\" & i & RetStr0(j, 3) & Ff_Ext)
+                GShaFace(i, j) = Image.FromFile(folFace & "/" & i & RetStr0(j, 3) & Ff_Ext)
             Next
         Next
 
@@ -432,11 +432,11 @@ Partial Module m_Data
 
         ' Lookup order is the Face folder, then the SaveFace folder, then a shared face.
         For i = 0 To UBound(GFace)
-            fff = folFace & "\" & AMst(i).C_FaceFile
+            fff = folFace & "/" & AMst(i).C_FaceFile
             If FileUmuChk(fff) Then
                 GFace(i) = Image.FromFile(fff)
             Else
-                fff = folSFace & "\" & AMst(i).C_FaceFile
+                fff = folSFace & "/" & AMst(i).C_FaceFile
                 If FileUmuChk(fff) Then
                     GFace(i) = Image.FromFile(fff)
                 Else
@@ -454,14 +454,14 @@ Partial Module m_Data
 
         For i = 0 To 1
             For j = 0 To UBound(GGrade, 2)
-                GGrade(i, j) = Image.FromFile(folGrade & "\Grade" & i & RetStr0(j, 2) & ".gif")
+                GGrade(i, j) = Image.FromFile(folGrade & "/Grade" & i & RetStr0(j, 2) & ".gif")
             Next
         Next
     End Sub
     Private Sub GAt_Read()
         ReDim GAt(2)
         For i = 0 To UBound(GAt)
-            GAt(i) = Image.FromFile(folGazo & "\At" & i & ".gif")
+            GAt(i) = Image.FromFile(folGazo & "/At" & i & ".gif")
         Next
     End Sub
     Private Sub GFlag_Read()
@@ -472,10 +472,10 @@ Partial Module m_Data
                 ' Here i + 3 is evaluated before the string join, so side 0 reads "f3..." and side
                 ' 1 reads "f4...". This keeps these files apart from the ship images, which use
                 ' "f0" and "f1".
-                GFlag(i, j) = Image.FromFile(folTurn & "\f" & i + 3 & RetStr0(j, 3) & ".gif")
+                GFlag(i, j) = Image.FromFile(folTurn & "/f" & i + 3 & RetStr0(j, 3) & ".gif")
             Next
         Next
-        GEmp = Image.FromFile(folTurn & "\emp.gif")
+        GEmp = Image.FromFile(folTurn & "/emp.gif")
         GFlag(0, 0) = GEmp
         GFlag(1, 0) = GEmp
     End Sub
@@ -483,9 +483,9 @@ Partial Module m_Data
 
         For i = 0 To UBound(GShip, 1)
             For j = 0 To UBound(GShip, 2)
-                GShip(i, j) = Image.FromFile(folTurn & "\f" & i & RetStr0(j, 2) & ".gif")
+                GShip(i, j) = Image.FromFile(folTurn & "/f" & i & RetStr0(j, 2) & ".gif")
                 ' G3dFl is filled in the same loop, so it must keep the same bounds as GShip.
-                G3dFl(i, j) = Image.FromFile(folGazo & "\3dfl" & i & j & ".gif")
+                G3dFl(i, j) = Image.FromFile(folGazo & "/3dfl" & i & j & ".gif")
             Next
         Next
     End Sub
@@ -494,25 +494,25 @@ Partial Module m_Data
         For i = 0 To UBound(G_1Ship, 1)
             For j = 0 To UBound(G_1Ship, 2)
                 ' This array has three rows, while GShip has two.
-                G_1Ship(i, j) = Image.FromFile(folTurn & "\" & folfm & i & RetStr0(j, 2) & ".gif")
+                G_1Ship(i, j) = Image.FromFile(folTurn & "/" & folfm & i & RetStr0(j, 2) & ".gif")
             Next
         Next
         For i = 0 To 5
-            GSCard(i) = Image.FromFile(folCard & "\S" & RetStr0(i, 3) & ".gif")
+            GSCard(i) = Image.FromFile(folCard & "/S" & RetStr0(i, 3) & ".gif")
         Next
 
     End Sub
     Private Sub GBar_Read()
         For i = 0 To UBound(GBar, 1)
             For j = 0 To UBound(GBar, 2)
-                GBar(i, j) = Image.FromFile(folGazo & "\Bar" & i & j & ".gif")
+                GBar(i, j) = Image.FromFile(folGazo & "/Bar" & i & j & ".gif")
             Next
         Next
     End Sub
     Private Sub GBar200_Read()
         For i = 0 To UBound(GBar2, 1)
             For j = 0 To UBound(GBar2, 2)
-                GBar2(i, j) = Image.FromFile(folGazo & "\Bar2_" & i & j & ".gif")
+                GBar2(i, j) = Image.FromFile(folGazo & "/Bar2_" & i & j & ".gif")
             Next
         Next
     End Sub
@@ -553,14 +553,14 @@ Partial Module m_Data
     End Sub
     Private Sub GSideM_Read()
         For i = 0 To UBound(GLast)
-            GSideM(i) = Image.FromFile(folGazo & "\mimgc" & i & ".gif")
+            GSideM(i) = Image.FromFile(folGazo & "/mimgc" & i & ".gif")
         Next
     End Sub
 
     Private Sub GLast_Read()
         For i = 0 To UBound(GLast, 1)
             For j = 0 To UBound(GLast, 2)
-                GLast(i, j) = Image.FromFile(folTurn & "\T" & i & RetStr0(j, 1) & ".gif")
+                GLast(i, j) = Image.FromFile(folTurn & "/T" & i & RetStr0(j, 1) & ".gif")
             Next
         Next
     End Sub
@@ -570,7 +570,7 @@ Partial Module m_Data
         ' which has the same value as folAst.
         ReDim GAst(19)
         For i = 0 To UBound(GAst)
-            GAst(i) = Image.FromFile("ast\Ast" & RetStr0(i, 2) & ".gif")
+            GAst(i) = Image.FromFile("ast/Ast" & RetStr0(i, 2) & ".gif")
         Next
     End Sub
 #End Region

@@ -233,12 +233,12 @@ L0:
     ''' left unchanged. Both paths are relative to the current directory.
     ''' </summary>
     Sub PicLoadFace(pFaceFile As String, rPicBox As PictureBox)
-        Dim pp = "Face\" & pFaceFile
+        Dim pp = "Face/" & pFaceFile
         If m_Data.FileUmuChk(pp) = True Then
             GoTo L0
         End If
 
-        pp = "SaveFace\" & pFaceFile
+        pp = "SaveFace/" & pFaceFile
         If m_Data.FileUmuChk(pp) = True Then
             GoTo L0
         End If

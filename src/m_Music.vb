@@ -92,15 +92,15 @@ Module m_Music
         If GC.SEflg = 1 And f_00Title.Visible = False Then
             Exit Sub
         End If
-        ' pStr is the whole file name stem, so "x" plays se\x.wav.
-        SePlay("se\" & pStr & ".wav", pSnd)
+        ' pStr is the whole file name stem, so "x" plays se/x.wav.
+        SePlay("se/" & pStr & ".wav", pSnd)
     End Sub
     Public Sub se_Qui(pCon As String, Optional pSnd As Integer = 1)
         If GC.SEflg = 1 And f_00Title.Visible = False Then
             Exit Sub
         End If
-        ' Codes get an "se" prefix, so C_se_pi plays se\se001.wav.
-        SePlay("se\se" & pCon & ".wav", pSnd)
+        ' Codes get an "se" prefix, so C_se_pi plays se/se001.wav.
+        SePlay("se/se" & pCon & ".wav", pSnd)
     End Sub
     Private Sub SePlay(ByVal waveFile As String, pSnd As Integer)
         ' A missing file only shows a warning, and nothing plays.
@@ -135,7 +135,7 @@ Module m_Music
         If GC.BGMflg = 1 And f_00Title.Visible = False Then
             Exit Sub
         End If
-        MuPlay("Music\m" & pCon & ".mp3")
+        MuPlay("Music/m" & pCon & ".mp3")
     End Sub
     Public Sub MuPlay(ByVal pMp3File As String)
         If DirChk(pMp3File) = False Then

@@ -34,11 +34,11 @@ Module m_frm12
         Dim ArC As New ArrayList
 
         ' When the check returns False the array is left as it was.
-        If FileUmuChk_Nai_Create("SaveD\AssFlD.dat") = False Then
+        If FileUmuChk_Nai_Create("SaveD/AssFlD.dat") = False Then
             Exit Sub
         End If
 
-        sr = New System.IO.StreamReader("SaveD\AssFlD.dat",
+        sr = New System.IO.StreamReader("SaveD/AssFlD.dat",
             System.Text.Encoding.GetEncoding("shift_jis"))
 
         '末尾まで繰り返す'
@@ -92,7 +92,7 @@ Module m_frm12
 
         ' False overwrites the file; no line break follows the last line.
         My.Computer.FileSystem.WriteAllText(
-            "SaveD\AssFlD.dat",
+            "SaveD/AssFlD.dat",
             st, False,
             System.Text.Encoding.GetEncoding("shift_jis"))
     End Sub

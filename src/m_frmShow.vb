@@ -159,8 +159,8 @@ Module m_frmShow
     ''@基盤部分 mMap共通で使う
 
     Sub BGaDraw_Bef(pFrm As Control, pFileName As String)
-        ' For example, "sky" loads "BGa\sky.jpg", relative to the working directory.
-        BGDraw(pFrm, "BGa\" & pFileName & ".jpg")
+        ' For example, "sky" loads "BGa/sky.jpg", relative to the working directory.
+        BGDraw(pFrm, "BGa/" & pFileName & ".jpg")
     End Sub
     Sub BGDraw(pObj As Control, pFileName As String)
         pObj.BackgroundImage = Image.FromFile(pFileName)
@@ -168,10 +168,10 @@ Module m_frmShow
 
     'gif
     Sub GazoDraw(pFrm As Control, pFileName As String, pFileProp As String)
-        Call GifDraw(pFrm, "gazo", pFileName, pFileProp)
+        Call GifDraw(pFrm, "Gazo", pFileName, pFileProp)
     End Sub
     Sub GifDraw(pFrm As Control, pFolderName As String, pFileName As String, pFileProp As String)
-        Call GDraw(pFrm, pFolderName & "\" & pFileName & "." & pFileProp)
+        Call GDraw(pFrm, pFolderName & "/" & pFileName & "." & pFileProp)
     End Sub
 
     Sub GDraw(pObj As Control, pFileName As String)
