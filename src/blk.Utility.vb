@@ -772,7 +772,7 @@ Module m_Utility
         If GC.IntCnt Mod pModN = 0 Then Return True
     End Function
     Public Function reTiming(pModN As Integer) As Boolean
-        If Environment.TickCount Mod pModN = 0 Then Return True
+        If timeGetTime() Mod pModN = 0 Then Return True
     End Function
     Public Function reTim() As Integer
         Return Environment.TickCount

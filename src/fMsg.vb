@@ -20,7 +20,7 @@ Public Class fMsg
     ''' </summary>
     Private Sub fMsg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Not IsDisposed Then
             ' 終了処理をキャンセルする
             e.Cancel = True
             If buCancel.Visible = True Then
