@@ -78,9 +78,37 @@ Module Game
         ReadMsgData()
         ReadCo(GC, 0)
         ReadCo(GC, 1)
+        SkipStory()
         Dim pass As New f_Pass
         pass.Show()
-        Pump(Function() Forms.f_00Title.Visible)
+        Pump(Function() f0_TFlg = 2)
+    End Sub
+
+    ''' <summary>The next title's story scroll is skipped by a click on its picture, as a player does (the scroll sets DoubleBuffered first).</summary>
+    Public Sub SkipStory()
+        OnForm(Of f_00Title)(Sub(f) Mouse(f.iBack, "Up", 10, 10),
+                             Function(f) CBool(GetType(Control).GetProperty("DoubleBuffered", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+    End Sub
+
+    ''' <summary>Raises a mouse event ("Down", "Move" or "Up", which clicks too) on pCtrl at (pX, pY), as the pointer does.</summary>
+    Public Sub Mouse(pCtrl As Control, pKind As String, pX As Integer, pY As Integer, Optional pButton As MouseButtons = MouseButtons.Left)
+        Dim e As New MouseEventArgs(pButton, 1, pX, pY, 0)
+        Invoke(pCtrl, "OnMouse" & pKind, e)
+        If pKind = "Up" Then
+            Invoke(pCtrl, "OnClick", e)
+            Invoke(pCtrl, "OnMouseClick", e)
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks pCtrl, a button, label or picture, as the pointer does.</summary>
+    Public Sub Click(pCtrl As Control)
+        Mouse(pCtrl, "Down", 5, 5)
+        Mouse(pCtrl, "Up", 5, 5)
+    End Sub
+
+    Private Sub Invoke(pCtrl As Control, pMethod As String, e As EventArgs)
+        GetType(Control).GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCtrl, New Object() {e})
     End Sub
 
     Private Sub CopyDir(pFrom As String, pTo As String)
