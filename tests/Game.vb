@@ -151,6 +151,7 @@ Module Game
 
     ''' <summary>The next time a visible form of type T is open (modal or not), pAct runs on it once.</summary>
     Public Sub OnForm(Of T As Form)(pAct As Action(Of T), Optional pWhen As Func(Of T, Boolean) = Nothing)
+        StartAnswerer()
         Rules.Add(New Rule With {
             .Match = Function(f) TypeOf f Is T AndAlso (pWhen Is Nothing OrElse pWhen(DirectCast(f, T))),
             .Act = Sub(f) pAct(DirectCast(f, T))})
