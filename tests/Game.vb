@@ -103,6 +103,11 @@ Module Game
 
     ''' <summary>Clicks pCtrl, a button, label or picture, as the pointer does.</summary>
     Public Sub Click(pCtrl As Control)
+        If TypeOf pCtrl Is Button Then
+            DirectCast(pCtrl, Button).PerformClick()
+            Application.DoEvents()
+            Return
+        End If
         Mouse(pCtrl, "Down", 5, 5)
         Mouse(pCtrl, "Up", 5, 5)
     End Sub
