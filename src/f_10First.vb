@@ -317,14 +317,14 @@ Public Class f_10First
     ''' <summary>
     ''' Draws the battlefield of GC.SelStage into pPic: the background pBack, then for both sides
     ''' each fleet dispatched there (ffiAlloD) as its flagship at the start point and its end mark at
-    ''' the end point, faint while it has no commander. Positions are pPic's pixels, the scale that
-    ''' l_mapEdit converts from. pFlg frames the flagships.
+    ''' the end point, faint while it has no commander. Positions are battle units (0 to C_MapWH
+    ''' across). pFlg frames the flagships.
     ''' </summary>
     Public Sub f_10_BackImageDispBef(ByVal pPic As PictureBox, ByVal pBack As Image, ByVal pFlg As Boolean)
         Dim Pic As New Bitmap(pPic.ClientSize.Width, pPic.ClientSize.Height)
         g = Graphics.FromImage(Pic)
         GDraw_SimplePos_W3(g, Pic.Width, pBack, Pic.Height)
-        Dim fi As Integer, tTo As Single
+        Dim fi As Integer, tTo As Single, tBy As Single = Pic.Width / C_MapWH
         For s As Integer = 0 To 1
             p = New Pen(AColor(s), 1)
             For k As Integer = 0 To 4
@@ -333,8 +333,8 @@ Public Class f_10First
                     If fi > -1 Then
                         tTo = 1
                         If rAUIDtoAi(ffiFD(s, fi).AUID(0)) = -1 Then tTo = 0.5
-                        Common_GifDisp_Pos(g, GShip(s, ffiFD(s, fi).UD(0).B_SID), .oVec.Vec.Now, .oVec.Vec.Ang, 0.075, dPos, pFlg, tTo, 1, 1, 1)
-                        Common_GifDisp_Pos(g, GLast(s, k), .oVec.Vec.Last, .oVec.Vec.LAng, 0.15, dPos, False, tTo, 1, 1, 1)
+                        Common_GifDisp_Pos(g, GShip(s, ffiFD(s, fi).UD(0).B_SID), fJoPos(.oVec.Vec.Now, tBy), .oVec.Vec.Ang, 0.075, dPos, pFlg, tTo, 1, 1, 1)
+                        Common_GifDisp_Pos(g, GLast(s, k), fJoPos(.oVec.Vec.Last, tBy), .oVec.Vec.LAng, 0.15, dPos, False, tTo, 1, 1, 1)
                     End If
                 End With
             Next
