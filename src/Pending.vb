@@ -1,29 +1,4 @@
 ' Members that later issues write. Each body throws until its issue writes it; this file goes once all are written.
-Partial Class f_20Battle
-    Public Sub comGifDispBef()
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-    Sub SenkyouDisp()
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-End Class
-Module m_Pending
-    ''' <summary>
-    ''' The sortie: builds the battle of GC.SelStage from the fleets deployed there and opens it (the hub's sortie button).
-    ''' </summary>
-    Public Sub Syutugeki()
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-    Public Sub CountIniShips()
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-    Public Sub CountAllShips()
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-    Public Sub JinkeiHenkou(pFi As Integer, pJi As Long)
-        Throw New NotImplementedException("issue 5: Sortie and battle")
-    End Sub
-End Module
 Partial Class f_19TMado
     Public Sub Disp_IcBook()
         Throw New NotImplementedException("issue 7: Commander window f_19TMado")

@@ -537,7 +537,7 @@ Partial Public Class f_20Battle
             ' The countdown starts only when the previous one has reached zero.
             If clNML = 2 And pr_HougakuCnt = 0 Then
                 pr_HougakuCnt = 40
-                pr_HC_FNo = clFNo
+                pr_HC_FNo = clrFno
             End If
 
             ' The anchor moves only if the release point lies inside the map area.
@@ -573,6 +573,116 @@ Partial Public Class f_20Battle
         pr_haPos = fJoPos(disPos, pr_1_Dfby)
     End Sub
 
+    ''' <summary>
+    ''' The battle view drawn into iBack: obstacles, ships and flags, the player's routes and destinations, missiles, beams,
+    ''' explosions and the zoom anchor. A point is drawn at (map - (DGen - pr_haPos)) × Dfby, the inverse of iBack_MouseMove.
+    ''' The animation counters of beams, bombs and missiles run down here; a missile at -1 leaves the collision table.
+    ''' </summary>
+    Public Sub comGifDispBef()
+        Dim bm As New Bitmap(iBack.Width, iBack.Height)
+        Dim old As Image = iBack.Image
+        Dim Gen As vXyz
+        g = Graphics.FromImage(bm)
+
+        '追跡
+        If GC.A_ChaseUID > -1 Then
+            GC.DGen = UD(GC.A_ChaseUID).oVec.Vec.Now
+            DGenTotonoe()
+            AnchorD.Pos = GC.DGen
+        End If
+        pr_tP = fKaPos(GC.DGen, pr_haPos, -1)                                   '画面左上のマップ座標
+        Gen = fJoPos(pr_tP, GC.Dfby)
+        '目的地ドラッグの自動ズーム用　外側は画面の9割　内側は6割
+        pr_tBP = fJoPos(disWH, pr_1_Dfby)
+        pr_LOutPos.LT = fKaPos(pr_tP, fJoPos(pr_tBP, 0.05))
+        pr_LOutPos.WH = fJoPos(pr_tBP, 0.9)
+        pr_LInPos.LT = fKaPos(pr_tP, fJoPos(pr_tBP, 0.2))
+        pr_LInPos.WH = fJoPos(pr_tBP, 0.6)
+
+        '障害物
+        For i As Integer = 0 To UBound(AstD)
+            With AstD(i)
+                If .GID > -1 Then
+                    If .GID > 1 Then .Vec.Ang = fPlMod(.Vec.Ang, .Vec.nAng * .Vec.mAng, 360)
+                    Common_GifDisp_Pos(g, GAst(.GID), fJoPos(.Vec.Now, GC.Dfby), .Vec.Ang, GC.Dfby, Gen)
+                End If
+            End With
+        Next
+
+        '艦と旗 全滅した部隊は薄く
+        For i As Integer = 0 To UBound(UD)
+            With UD(i)
+                If .D_Ships(0) > 0 Then
+                    pr_P0 = fJoPos(.oVec.Vec.Now, GC.Dfby)
+                    pr_by = pr_sby * reByMin(.D_Ships(1), .D_Ships(0), Minby)
+                    pr_toukado = 1
+                    If .D_Ships(1) = 0 Then pr_toukado = 0.3
+                    Common_GifDisp_Pos(g, GShip(.A_Side, .oVec.GID), pr_P0, .oVec.Vec.Ang, pr_by, Gen, False, pr_toukado)
+                    If .oVec.FlagID > -1 Then Common_GifDisp_Pos(g, GFlag(.A_Side, .oVec.FlagID), pr_P0, .oVec.Vec.Ang, pr_by, Gen, False, pr_toukado)
+                End If
+            End With
+        Next
+
+        '命令できる艦隊の航路と目的地
+        For i As Integer = 0 To UBound(FD)
+            With UD(UCoi0(i).st)
+                If (.A_Side = GC.PSide Or zPMode = 2) And FlShips(.A_Side, .A_FNo, 1) > 0 Then
+                    For j As Integer = 1 To 9
+                        Common_GifDisp_Pos(g, GRout, fJoPos(FD(i).D_RDat.Pos(j), GC.Dfby), FD(i).D_RDat.neAng(j), pr_fby, Gen)
+                    Next
+                    Common_GifDisp_Pos(g, GLast(.A_Side, .A_FNo), fJoPos(.oVec.Vec.Last, GC.Dfby), .oVec.Vec.LAng, pr_fby, Gen)
+                End If
+            End With
+        Next
+        '攻撃向きの矢印　目的地を選んだ後しばらくとドラッグ中
+        If pr_HougakuCnt > 0 Then
+            With UD(UCoi0(pr_HC_FNo).st).oVec.Vec
+                pr_P1 = fKaPos(.Last, fJoPos(Dxy(CInt(.LAng)), AroBey))
+                Common_GifDisp_Pos(g, GArrow, fJoPos(pr_P1, GC.Dfby), .LAng, pr_fby, Gen)
+            End With
+            sKa(pr_HougakuCnt, -1)
+        End If
+
+        'ミサイル
+        For i As Integer = 0 To UBound(MisD)
+            With MisD(i)
+                If .AniID > -1 Then
+                    Common_GifDisp_Pos(g, GMis(.Side, .MiID), fJoPos(.oVec.Vec.Now, GC.Dfby), .oVec.Vec.Ang, GC.Dfby, Gen)
+                    sKa(.AniID, -1)
+                    If .AniID = -1 Then KoAr(MisStI + i).rflg = False
+                End If
+            End With
+        Next
+        'ビーム
+        For i As Integer = 0 To UBound(beD)
+            With beD(i)
+                If .AniID > -1 Then
+                    p = New Pen(beColor(.Side, rRndCI(1, 0)), 1)
+                    Com_Line(g, p, fKaPos(fJoPos(.Pos, GC.Dfby), Gen, -1), fKaPos(fJoPos(.Pos2, GC.Dfby), Gen, -1))
+                    sKa(.AniID, -1)
+                End If
+            End With
+        Next
+        '爆発
+        For i As Integer = 0 To UBound(bomD)
+            With bomD(i)
+                If .AniID > -1 Then
+                    Common_GifDisp_Pos(g, GBomb(.BomID, .AniID), fJoPos(.Pos, GC.Dfby), rRndCI(45, 0), pr_sby, Gen)
+                    sKa(.AniID, -1)
+                End If
+            End With
+        Next
+
+        'ズームの中心
+        Common_GifDisp_Pos(g, AnchorD.img, fJoPos(AnchorD.Pos, GC.Dfby), 0, 1, Gen)
+
+        g.Dispose()
+        iBack.Image = bm
+        If old IsNot Nothing Then old.Dispose()
+
+        If f_22MMap.Visible Then f_22MMap.f_22mmapDisp()
+    End Sub
+
     Private Sub f2_BarDisp(ByVal pBar As Object, ByVal pX As Single, ByVal gimg As Image)
         Dim p As PictureBox = pBar
         Dim mX As Integer = CInt(pX)
@@ -582,6 +692,18 @@ Partial Public Class f_20Battle
 
         GDraw_SimplePos_W(g, mX, gimg)
         p.Image = gimg2
+    End Sub
+
+    ''' <summary>戦況バー iYuui_w　左に陣営0、右に陣営1の残り隻数を開戦時の両軍合計に対する幅で。間の空きが失われた艦</summary>
+    Sub SenkyouDisp()
+        Dim bm As New Bitmap(CInt(iYuui.Width), CInt(iYuui.Height))
+        Dim w0 As Single = reBarWidth_Bef(FlSide(0, 1), prYuui_wMax)
+        Dim w1 As Single = reBarWidth_Bef(FlSide(1, 1), prYuui_wMax)
+        g = Graphics.FromImage(bm)
+        g.FillRectangle(New SolidBrush(AColor(0)), 0, 0, w0, bm.Height)
+        g.FillRectangle(New SolidBrush(AColor(1)), bm.Width - w1, 0, w1, bm.Height)
+        g.Dispose()
+        iYuui.Image = bm
     End Sub
 
     Private Sub lz_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lz00.Click, lz01.Click, lz02.Click, lz03.Click, lz13.Click, lz12.Click, lz11.Click, lz10.Click

@@ -447,6 +447,7 @@ Partial Public Class f_20Battle
 
         ' The form is disposed before the next screen is shown.
         Dispose()
+        f_22MMap.Dispose()
 
         f_10Show()
 

@@ -31,7 +31,7 @@ Partial Public Class f_20Battle
                 en = mUID + UCoi0(i).cnt
                 For u = mUID To en
                     With UD(u)
-                        Dim sip = SMst1(pSide, .B_SID)
+                        Dim sip = SMst1(FD(i).A_Side, .B_SID)
                         .C_Mobility = (sip.C_Gene(0) + FD(i).D_JHosei(0) * 10) * FD(i).D_Hosei(3)
                         .C_AttackS = (sip.C_RangeS(0) + FD(i).D_JHosei(1)) * FD(i).D_Hosei(4)
                         .C_AttackL = (sip.C_RangeL(0) + FD(i).D_JHosei(1)) * FD(i).D_Hosei(4)
@@ -158,7 +158,7 @@ Partial Public Class f_20Battle
         If pSide = GC.PSide Then
             clJFNo = FDst(pSide).st + pFNo
             prSelSide = pSide
-            prSelFn = clJFNo
+            prSelFn = pFNo
 
             If paJin.Visible = True Then
                 DispJin()

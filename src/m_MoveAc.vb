@@ -204,16 +204,17 @@ Module m_MoveAc
     End Sub
 
     ''' <summary>
-    ''' Each side loses when its first unit has no ships. Side 0 losing gives VicFlg 2 (defeat), and
-    ''' side 1 losing gives 0 (victory). The timer is stopped before GameSet so no further tick
-    ''' starts.
+    ''' Each side loses when its first unit has no ships. The player's side (GC.PSide) losing gives
+    ''' VicFlg 2 (defeat), the other side losing gives 0 (victory). The timer is stopped before
+    ''' GameSet so no further tick starts, and the battle ends only once.
     ''' </summary>
     Public Sub SyuusenChk()
         For i = 0 To 1
             If UD(UDst(i).st).D_Ships(1) = 0 Then
-                VicFlg = 2 - i * 2
+                VicFlg = IIf(i = GC.PSide, 2, 0)
                 My.Forms.f_20Battle.bTimer.Enabled = False
                 GameSet()
+                Exit Sub
             End If
         Next
     End Sub
@@ -225,6 +226,7 @@ Module m_MoveAc
         My.Forms.f_20Battle.paVs.Visible = False
         My.Forms.f_20Battle.paCom.Visible = False
         My.Forms.f_20Battle.Dispose()
+        f_22MMap.Dispose()
 
         f_49EnFlg = 0
         Call f_39Show()
@@ -497,6 +499,18 @@ Konk:
         Dim ran As Long = rRndCI(cnt \ mahw - rRndCI(mahw, 0), 0)
         rMinMax(ran, 0, cnt)
         JinkeiHenkou(pFi, ran)
+    End Sub
+    ''' <summary>COM艦隊の陣形変更 f_20Battle.dispJinBefと同じ　pJiはjDataのindex</summary>
+    Public Sub JinkeiHenkou(pFi As Integer, pJi As Long)
+        Dim st As Integer = UCoi0(pFi).st
+        For u = st To st + UCoi0(pFi).cnt
+            With UD(u)
+                .oVec.Vec.relPos = jData(pJi).B_Pos(u - st)
+                If u <> st Then JinSet(UD(st).oVec.Vec, UD(st).oVec.Vec.Last, .oVec.Vec, UD(st).oVec.Vec.LAng, .oVec.Vec.Last, 1.5F)
+                xy1_2toAngleNomi_Pos(.oVec.Vec.Now, .oVec.Vec.Last, .oVec.Vec.mAng)
+            End With
+        Next
+        My.Forms.f_20Battle.SetRoutData(pFi)
     End Sub
     Dim pr_Mikata As Long, pr_Teki As Long
     ''' <summary>

@@ -23,6 +23,121 @@ Module m_frm2
     Public SortJ(2) As JSortA
 
     Public FlSide(1, 1), FlShips(1, 4, 1)
+
+    ''' <summary>
+    ''' The sortie: builds the battle of GC.SelStage from the fleets deployed there and opens it (the hub's sortie button).
+    ''' Each deployed fleet brings all its AssDMax slots, so a unit's place in its fleet is its formation slot. Side 0 comes first.
+    ''' </summary>
+    Public Sub Syutugeki()
+        Dim nF As Integer = -1, ui As Integer = -1, nU As Integer = -1
+        Dim tFD(1, 4) As FleetData
+        Dim al As UnitData
+        MuStop()
+        ReadAstD_Bef(GC.SelStage)
+        For s = 0 To 1
+            For k = 0 To 4
+                If ffiAlloD(s, GC.SelStage).Dat(k).FID > -1 Then sKa(nF, 1)
+            Next
+        Next
+        ReDim FD(nF), UCoi0(nF), UD((nF + 1) * AssDMax - 1), UDi2(UBound(UD))
+        FD_Initialize(tFD)
+        nF = -1
+        For s = 0 To 1
+            FDst(s).st = nF + 1
+            UDst(s).st = ui + 1
+            For k = 0 To 4
+                al = ffiAlloD(s, GC.SelStage).Dat(k)
+                If al.FID = -1 Then Continue For
+                sKa(nF, 1)
+                FD(nF) = tFD(s, k)
+                Set_ffFDtoFD(ffiFD(s, al.FID), FD(nF))
+                FD(nF).D_RDat.initialize()                                  '航路はffiFDと共有しない
+                FD(nF).A_FNo = nF - FDst(s).st                              'その陣営の何番目の艦隊か
+                UCoi0(nF).st = ui + 1
+                UCoi0(nF).cnt = AssDMax - 1
+                For u = 0 To AssDMax - 1
+                    sKa(ui, 1)
+                    UD(ui).Initialize()
+                    UnitDataCopy(UD(ui), ffiFD(s, al.FID).UD(u))
+                    With UD(ui)
+                        .A_Side = s : .A_FNo = FD(nF).A_FNo : .A_UNo = u
+                        .A_rFNo = nF : .A_rUNo = ui
+                        .D_Ships(1) = .D_Ships(0)
+                        SetData_sDat(UD(ui))
+                        .oVec.GID = .B_SID
+                        If .D_Ships(0) > 0 Then .oVec.Vec.r = Get_AorB(GShip(s, .B_SID).Width, GShip(s, .B_SID).Height, "small")
+                        FDfromffiAlloD(.oVec, al.oVec)
+                        If u > 0 Then JinSet(UD(UCoi0(nF).st).oVec.Vec, al.oVec.Vec.Now, .oVec.Vec, al.oVec.Vec.Ang, .oVec.Vec.Now, 1.5)
+                        If s <> GC.PSide Then .A_Auto = 0.5                 'COM側は委任
+                    End With
+                Next
+            Next
+            FDst(s).cnt = nF - FDst(s).st
+            UDst(s).cnt = ui - UDst(s).st
+        Next
+        For i = 0 To UBound(UD)
+            If UD(i).D_Ships(0) > 0 Then sKa(nU, 1) : UDi2(nU) = i
+        Next
+        ReDim Preserve UDi2(nU)
+        UComi = UDi2
+
+        m_frm1.pSpecby = 1
+        f_20Battle.ResetFleetSpec()
+        UDRndSyokika()
+        With GC
+            .TimCntInterval = 100
+            .IntCnt = 0
+            .Dfby = 1
+            .BattleStart = .GTIME
+            .BNowTime = .GTIME
+            .B_ActPMax = ActPby * C_RangN
+            .B_AttPMax = AttPby * C_RangN
+            .B_DecPMax = DecPby * C_RangN
+        End With
+        VicFlg = -1
+
+        f_10First.Visible = False
+        f_20Show()
+        f_22Show()
+    End Sub
+
+    ''' <summary>開戦時の隻数 FlSide(,0) FlShips(,,0)。f_39で減っていく隻数D_Ships(2)も開戦時から</summary>
+    Public Sub CountIniShips()
+        For s = 0 To 1
+            FlSide(s, 0) = 0
+            For f = 0 To 4
+                FlShips(s, f, 0) = 0
+            Next
+        Next
+        For i = 0 To UBound(UD)
+            With UD(i)
+                .D_Ships(2) = .D_Ships(0)
+                sKa(FlShips(.A_Side, .A_FNo, 0), .D_Ships(0))
+                sKa(FlSide(.A_Side, 0), .D_Ships(0))
+            End With
+        Next
+        CountAllShips()
+    End Sub
+
+    ''' <summary>現在の隻数。撃沈はsDatのplat1だけを減らすので、各ユニットのD_Ships(1)をここで合わせる</summary>
+    Public Sub CountAllShips()
+        For s = 0 To 1
+            FlSide(s, 1) = 0
+            For f = 0 To 4
+                FlShips(s, f, 1) = 0
+            Next
+        Next
+        For i = 0 To UBound(UD)
+            With UD(i)
+                .D_Ships(1) = 0
+                For Each sd As ShipsData In .sDat
+                    sKa(.D_Ships(1), sd.plat1)
+                Next
+                sKa(FlShips(.A_Side, .A_FNo, 1), .D_Ships(1))
+                sKa(FlSide(.A_Side, 1), .D_Ships(1))
+            End With
+        Next
+    End Sub
     Structure W_Max
         Dim W As Integer, Max As Object
     End Structure
