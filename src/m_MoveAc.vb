@@ -618,7 +618,7 @@ Konk:
             End If
 
             ' The same test is applied to fleet 0 of the side.
-            Dim fyun As UnitData = UD(FDst(.A_Side).st)
+            Dim fyun As UnitData = UD(UCoi0(FDst(.A_Side).st).st)
             swid = FlShips(.A_Side, 0, 0)
             sdat = FlShips(.A_Side, 0, 1)
             If (0.4 > (fyun.D_Ships(1) / fyun.D_Ships(0))) Or (0.4 > (sdat / swid)) Then
