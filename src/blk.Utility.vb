@@ -772,7 +772,7 @@ Module m_Utility
         If GC.IntCnt Mod pModN = 0 Then Return True
     End Function
     Public Function reTiming(pModN As Integer) As Boolean
-        If Environment.TickCount Mod pModN = 0 Then Return True
+        If timeGetTime() Mod pModN = 0 Then Return True
     End Function
     Public Function reTim() As Integer
         Return Environment.TickCount
@@ -928,7 +928,7 @@ Module m_Utility
     ''' missing.
     ''' </summary>
     Function LoadImg(pFol As String, pFile As String) As Image
-        Return Image.FromFile(pFol & "\" & pFile)
+        Return Image.FromFile(pFol & "/" & pFile)
     End Function
 
 
