@@ -35,17 +35,6 @@ Partial Class f_19TMado
         Throw New NotImplementedException("issue 7: Commander window f_19TMado")
     End Sub
 End Class
-Partial Class f_11Hensei
-    Public Sub DispZansuu()
-        Throw New NotImplementedException("issue 6: Fleet screens")
-    End Sub
-    Public Function SentaiJouhou_2(pSide As Integer, pFi As Integer, pUI As Integer) As String
-        Throw New NotImplementedException("issue 6: Fleet screens")
-    End Function
-    Public Sub DispInfo_ShipComent(pSide As Integer, pSID As Integer)
-        Throw New NotImplementedException("issue 6: Fleet screens")
-    End Sub
-End Class
 Partial Class f_39Assesse2
     Private Sub Set_Zero()
         Throw New NotImplementedException("issue 8: Assessment f_39Assesse2")

@@ -151,6 +151,14 @@ Partial Public Class f_11Hensei
         DispZansuu()
         lBuS.Text = m_Data.SMst1(SelSide, f11_SID(SelSide)).C_Hoyuu(2) & " " & NL(1) & "/" & m_Data.SMst1(SelSide, f11_SID(SelSide)).C_Hoyuu(0)
     End Sub
+    ''' <summary>
+    ''' Shows on each ship-type button the stock left of its type, C_Hoyuu(2) as ZansuuCount leaves it.
+    ''' </summary>
+    Public Sub DispZansuu()
+        For hc As Integer = 0 To 5
+            oBu_S(hc).Text = m_Data.SMst1(SelSide, pr_HaveShips(hc)).C_Hoyuu(2)
+        Next
+    End Sub
     Public Sub DispiFSpec(pPow() As Long)
         Dim bmp As Bitmap = New Bitmap(iFSpec.Width, iFSpec.Height)
         g = Graphics.FromImage(bmp)

@@ -43,6 +43,13 @@ Partial Public Class f_11Hensei
     Private Function SentaiJouhou(ByVal pSIde As Integer, ByVal pFi As Integer, ByVal pUI As Integer)
         Return SentaiJouhou_2(pSIde, pFi, pUI)
     End Function
+    ''' <summary>
+    ''' Builds the squadron text of SentaiInfo, shows it in iInfo and returns it; the caller places iInfo.
+    ''' </summary>
+    Public Function SentaiJouhou_2(pSide As Integer, pFi As Integer, pUI As Integer) As String
+        SentaiJouhou_2 = SentaiInfo(pSide, pFi, pUI)
+        iInfoDisp(SentaiJouhou_2)
+    End Function
     Private Sub iJin_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles iJin.MouseMove
         Dim MaxShips As Integer
         If panShips.Visible = True Then panShips.Visible = False

@@ -378,6 +378,27 @@ Partial Public Class f_11Hensei
         GetShipComent = s6
 
     End Function
+    ''' <summary>
+    ''' Shows the ship type's GetShipComent text in iInfo; the caller places iInfo.
+    ''' </summary>
+    Public Sub DispInfo_ShipComent(pSide As Integer, pSID As Integer)
+        iInfoDisp(GetShipComent(pSide, pSID))
+    End Sub
+    ''' <summary>
+    ''' Paints pStr into iInfo.BackgroundImage in lpName's font and sizes iInfo to the text.
+    ''' </summary>
+    Private Sub iInfoDisp(pStr As String)
+        fnt = lpName.Font
+        sf = New StringFormat
+        Dim sz As Size = TextRenderer.MeasureText(pStr, fnt)
+        rect = New RectangleF(2, 2, sz.Width, sz.Height)
+        iInfo.Size = New Size(sz.Width + 4, sz.Height + 4)
+        Dim bmp As New Bitmap(iInfo.Width, iInfo.Height)
+        g = Graphics.FromImage(bmp)
+        g.DrawString(pStr, fnt, Brushes.Black, rect, sf)
+        g.Dispose()
+        iInfo.BackgroundImage = bmp
+    End Sub
 
     Public Function GetName_Ship(ByVal pSide As Integer, ByVal pSID As Integer, Optional ByVal pFlg As Integer = 0) As String
         Dim s3 As String, cost As Long, crew As Long, s2 As String, s5 As String, flex As Long
