@@ -24,17 +24,6 @@ Module m_Pending
         Throw New NotImplementedException("issue 5: Sortie and battle")
     End Sub
 End Module
-Partial Class f_19TMado
-    Public Sub Disp_IcBook()
-        Throw New NotImplementedException("issue 7: Commander window f_19TMado")
-    End Sub
-    Public Sub Disp_LosBook()
-        Throw New NotImplementedException("issue 7: Commander window f_19TMado")
-    End Sub
-    Public Sub Disp_TBook()
-        Throw New NotImplementedException("issue 7: Commander window f_19TMado")
-    End Sub
-End Class
 Partial Class f_39Assesse2
     Private Sub Set_Zero()
         Throw New NotImplementedException("issue 8: Assessment f_39Assesse2")

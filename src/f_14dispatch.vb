@@ -180,8 +180,6 @@ Public Class f_14dispatch
     Public Sub f14_AssignSet(Optional pFlg As Integer = -1)
         Dim pSID As Integer = m_Common.GC.SelStage
         Dim pSide As Integer = m_Common.SelSide
-        Dim pPowStage As Integer
-        Dim pPowSide As Integer
 
         Dim aData As String = ""
 
@@ -323,7 +321,7 @@ Public Class f_14dispatch
             End If
         Next
 
-        Call m_frm0.CalcFleetPow(pPowStage, pPowSide)
+        Call m_frm0.CalcFleetPow(pSide, m_Common.SelFi(pSide))
     End Sub
 
 
@@ -621,13 +619,11 @@ Public Class f_14dispatch
 
 
             Else
-                ' Dropped outside the frame: the fleet leaves its slot. AkiI is changed only when
-                ' the fleet was found in a slot.
-                Call Sagasu_ffiAlloDtoDrIDwo()
+                ' Dropped outside the frame: the fleet leaves its slot, if it held one.
                 '空いている枠を当てる
                 If AkiI > -1 Then
 
-                    SetGoFleet(AkiI, -1)
+                    If Sagasu_ffiAlloDtoDrIDwo() > -1 Then SetGoFleet(AkiI, -1)
                     '本来の位置に戻す
                     m_Utility.setObjPos_PosGaCe(pBu, prFlPos(drID), m_Common.dPos)
                     m_Music.se_Gasyan()

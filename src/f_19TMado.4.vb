@@ -438,6 +438,135 @@ Partial Public Class f_19TMado
         EqBook.Image = EqCanvas
 
     End Sub
+    ''' <summary>
+    ''' Draws one icon centred on pPos into g with its flag, attribute, level and fit marks, as
+    ''' Disp_EqBook does for a slot.
+    ''' </summary>
+    Private Sub Disp_IcCell(pIci As Integer, pPos As vXyz)
+        With IcDat(pIci)
+            Common_GifDisp_Pos(g, GIcon(.B_IM.A_YID).img(.B_IM.A_SyuID), pPos, 0, 0.91, dPos, False, 1, 1, 1, 1)
+            Select Case .B_IM.A_YID
+                Case 3, 4
+                    Com_SimpleDisp2(g, GFlag(.B_IM.A_YID - 3, .B_IM.A_SyuID), pPos, 0.2275, 270)
+            End Select
+            tPos = fKaPos(pPos, fJoPos(Dxy(225), AtbP.bey * 0.6), 1)
+            GDraw_Custam_Pos(g, tPos, G_Atb(.C_Atb \ 7), 0.8, ChkAtbKeitou(.C_Atb, AMst(pr_Ai).C_Atb))
+            tPos = fKaPos(pPos, fJoPos(Dxy(135), LvP.bey * 0.7), 1)
+            reDivMod(reIcitoLv(pIci), 5, diI, moI)
+            If diI <> 0 Then GDraw_Custam_Pos(g, tPos, LvG(diI), 0.5, False)
+            tPos.x = tPos.x + (LvG(0).Width * 0.2)
+            tPos.y = tPos.y + (LvG(0).Height * 0.2)
+            tPos2 = tPos
+            For i As Integer = 1 To moI
+                If diI > 0 Or i > 1 Then tPos2 = fKaPos(tPos2, plPos, 1)
+                GDraw_Custam_Pos(g, tPos2, LvG(0), 0.5, False)
+            Next
+            If .C_Fit > -1 Then
+                Get360_nKakkei(pPos, EqP.bey * 0.91, tPos, EqP.ang, .C_Fit - 1, 5)
+                GDraw_Custam_Pos(g, tPos, EqG, 0.455, False)
+            End If
+        End With
+    End Sub
+    ''' <summary>
+    ''' Draws the catalogue: the cell at column x, row y shows item ColIc(IcSor(IcCatei + YobunN +
+    ''' x).n).id(ind + YobunN + y) centred on I_En.LT + I_En.WH * (x, y) + I_En.Ce, with its sale box
+    ''' at ChkBPG, as Chk_Now_IcBook reads them back. Sold icons are left out. While the book is
+    ''' dragged or slides, the columns follow the drag and the dragged column also its rows.
+    ''' </summary>
+    Public Sub Disp_IcBook()
+        SetIconCount()
+        lIcCnt.Text = pr_IconCnt(prC_Ic) & "個"
+        IcCanvas = New Bitmap(IcBook.Width, IcBook.Height)
+        g = Graphics.FromImage(IcCanvas)
+        fnt = lMD.Font
+        sf = New StringFormat
+        sf.Alignment = StringAlignment.Center
+        Dim dP As vXyz
+        If (drIc = 1 And DrNML < 0) Or pr_IcmFlg Then dP = fKaPos(drPIc(1).Pos, drPIc(0).Pos, -1)
+        If pr_IconCnt(prC_Ic) > 0 Then
+            For x As Integer = -YobunN To I_Dn.WH.x - YobunN
+                Dim cIx As Integer = IcCatei + YobunN + x
+                If cIx < 0 Or cIx >= ColIc.Length Then Continue For
+                With ColIc(IcSor(cIx).n)
+                    For y As Integer = -YobunN To I_Dn.WH.y - YobunN
+                        Dim cIy As Integer = .ind + YobunN + y
+                        If cIy < 0 Or cIy >= .id.Length Then Continue For
+                        Ici = .id(cIy).n
+                        If IcDat(Ici).D_Baikyaku Then Continue For
+                        tp.x = I_En.LT.x + I_En.WH.x * x + I_En.Ce.x + dP.x
+                        tp.y = I_En.LT.y + I_En.WH.y * y + I_En.Ce.y
+                        If x = clXY(0).x Then tp.y = tp.y + dP.y
+                        Disp_IcCell(Ici, tp)
+                        g.DrawImage(SellG, tp.x + ChkBPG.LT.x, tp.y + ChkBPG.LT.y, ChkBPG.WH.x, ChkBPG.WH.y)
+                        Dim st As String = GetEqA(IcDat(Ici).A_UniID, 1)
+                        If st <> "" Then st = "装）" & st & NL(1)
+                        rect = New RectangleF(tp.x - I_En.Ce.x, tp.y - I_En.Ce.y + iMD.Height, lMD.Width, lMD.Height)
+                        g.DrawString(st & reIcName(Ici), fnt, Brushes.White, rect, sf)
+                    Next
+                End With
+            Next
+        End If
+        g.Dispose()
+        IcBook.Image = IcCanvas
+    End Sub
+    ''' <summary>
+    ''' Draws the owned consumables: row y, column x shows LosSor(LRowI + L_Dn.WH.x * (y + YobunL) +
+    ''' x) centred on L_En.LT + L_En.WH * (x, y) + L_En.Ce, with its sale box where Chk_Now_LosBook
+    ''' looks for it; row 0 is the one the hit test reads. Sold and used items are left out.
+    ''' </summary>
+    Public Sub Disp_LosBook()
+        lLosCnt.Text = pr_IconCnt(prC_Los) & "個"
+        Dim bmp As New Bitmap(LosBook.Width, LosBook.Height)
+        g = Graphics.FromImage(bmp)
+        fnt = lMD.Font
+        sf = New StringFormat
+        sf.Alignment = StringAlignment.Center
+        Dim dP As vXyz
+        If (drL = 1 And DrNML < 0) Or pr_IcmFlg Then dP = fJoPosByPos(fKaPos(drPL(1).Pos, drPL(0).Pos, -1), L_C)
+        If pr_IconCnt(prC_Los) > 0 Then
+            For y As Integer = -YobunL To L_Dn.WH.y - 1 - YobunL
+                For x As Integer = 0 To L_Dn.WH.x - 1
+                    Dim ci As Integer = LRowI + L_Dn.WH.x * (y + YobunL) + x
+                    If ci < 0 Or ci > UBound(LosSor) Then Continue For
+                    Ici = LosSor(ci).n
+                    If IcDat(Ici).D_Baikyaku Or IcDat(Ici).D_SiyouZumi Then Continue For
+                    tp.x = L_En.LT.x + L_En.WH.x * x + L_En.Ce.x + dP.x
+                    tp.y = L_En.LT.y + L_En.WH.y * y + L_En.Ce.y + dP.y
+                    Disp_IcCell(Ici, tp)
+                    g.DrawImage(SellG, tp.x + L_En.WH.x * 0.4F - ChkLBPG.WH.x * 0.5F, tp.y - iLD.Height * 0.33333F - ChkLBPG.WH.y * 0.5F, ChkLBPG.WH.x, ChkLBPG.WH.y)
+                    rect = New RectangleF(tp.x - L_En.Ce.x, tp.y - L_En.Ce.y + iLD.Height, L_En.WH.x, L_En.WH.y - iLD.Height)
+                    g.DrawString(GetLosIcName(Ici, 1), fnt, Brushes.White, rect, sf)
+                Next
+            Next
+        End If
+        g.Dispose()
+        LosBook.Image = bmp
+    End Sub
+    ''' <summary>
+    ''' Draws the commander strip: row y shows DispT(TRowI + YobunT + 1 + y), so row 0 holds the
+    ''' commander cmbT selects and the rows above and below its neighbours. Each row is the face at
+    ''' iFD's width with the rank badge at RankP; the selected pr_Ai is framed. The rows follow a
+    ''' drag and the slide after it.
+    ''' </summary>
+    Public Sub Disp_TBook()
+        Dim bmp As New Bitmap(TBook.Width, TBook.Height)
+        g = Graphics.FromImage(bmp)
+        Dim dP As vXyz
+        If drflg.Flg = 1 Or pr_TmFlg Then dP = fKaPos(drPT(1).Pos, drPT(0).Pos, -1)
+        For y As Integer = -YobunT To T_Dn.WH.y - 1 - YobunT
+            Dim di As Integer = TRowI + YobunT + 1 + y
+            If di < 0 Or di > UBound(DispT) Then Continue For
+            Dim ai As Integer = CInt(DispT(di).n)
+            tp.x = T_En.LT.x
+            tp.y = T_En.LT.y + T_En.WH.y * y + dP.y
+            tp2 = fKaPos(tp, T_En.Ce, 1)
+            GDraw_Custam_Pos(g, tp2, GFace(ai), iFD.Width / GFace(ai).Width, False)
+            GDraw_Custam_Pos(g, fKaPos(tp2, fJoPos(Dxy(CInt(RankP.ang)), RankP.bey), 1), GGrade(f19_SelSide, AMst(ai).B_RankID(1)), 0.25, False)
+            If ai = pr_Ai Then com_SimpleSquare(g, tp, T_En.WH, New Pen(AColor(f19_SelSide), 3))
+        Next
+        g.Dispose()
+        TBook.Image = bmp
+    End Sub
 
     ''' <summary>
     ''' Sectionのどの機能なのかをStringに格納
