@@ -441,7 +441,7 @@ Public Class f_12Assign
         Show_fMsg(msg, 1, 1, -1, -1, "001", 0, "", 1.0!, "")
         ' Only a reply with rOkFlg = 1 overwrites the preset.
         If fMsgP.rOkFlg = 1 Then
-            AssFlD(SelSide, Di).AUID = NowAss(SelSide).AUID
+            AssFlD(SelSide, Di).AUID = NowAss(SelSide).AUID.Clone()
             se_Gasyan()
         Else
             se_Pyui()
@@ -461,10 +461,9 @@ Public Class f_12Assign
     End Function
     Private Sub buLoad_Click(sender As Object, e As EventArgs) Handles buLoad.Click
         paSelect_Kesu()
-        NowAss(SelSide) = prAssDat
-        For I = 0 To 5
-            fiFD(SelSide, SelFi(SelSide)).AUID = prAssDat.AUID
-        Next
+        ' The preset's names go into the fleet's own array, which fiFD and ffiFD share.
+        prAssDat.AUID.CopyTo(NowAss(SelSide).AUID, 0)
+        f_10First.ZenKanKeisan()
 
         AssignSet()
 

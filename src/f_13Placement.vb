@@ -100,6 +100,23 @@ Public Class f_13Placement
             rbDat(i).BackColor = cl
         Next
         se_pi()
+        LoadHaichi()
+    End Sub
+
+    ''' <summary>
+    ''' Loads the placement the checked button names into the chosen side's placement on the chosen
+    ''' stage: Now the one last saved (SaveD), 初期化 the initial one (fm). No1 to No7 have no data
+    ''' behind them and load nothing.
+    ''' </summary>
+    Private Sub LoadHaichi()
+        prSelDi(SelSide) = GetSelDi(rbDat)
+        Dim fAllD(1, 9) As fAllocateData
+        Select Case prSelDi(SelSide)
+            Case 0 : ReadffAlloD(1, fAllD)
+            Case rbMax : ReadffAlloD(0, fAllD)
+            Case Else : Exit Sub
+        End Select
+        ffiAlloD(SelSide, cmbStage.SelectedIndex) = fAllD(SelSide, cmbStage.SelectedIndex)
     End Sub
 
 End Class
