@@ -46,11 +46,6 @@ Partial Class f_11Hensei
         Throw New NotImplementedException("issue 6: Fleet screens")
     End Sub
 End Class
-Partial Class f_39Assesse2
-    Private Sub Set_Zero()
-        Throw New NotImplementedException("issue 8: Assessment f_39Assesse2")
-    End Sub
-End Class
 Partial Class f_EditAd
     Public Sub DispAdmiral(pAi As Integer)
         Throw New NotImplementedException("issue 9: Register your own commanders")

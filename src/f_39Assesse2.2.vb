@@ -13,8 +13,12 @@ Partial Public Class f_39Assesse2
         End If
     End Sub
 
+    ''' <summary>
+    ''' The battle count, stage progress and the budget after the reparations live in GC, which
+    ''' SaveCoTxt writes to CoD.dat. Merit and ranks are already saved by Set_CreditDiv.
+    ''' </summary>
     Public Sub f30_DataSet_Save()
-
+        SaveCoTxt()
     End Sub
 
     Public Sub f_39Music()
@@ -67,6 +71,57 @@ Partial Public Class f_39Assesse2
         DataSet()
 
         DispFleet000()
+    End Sub
+
+    ''' <summary>
+    ''' Binds the control arrays to the designer's controls (as f_20Battle's VSAreaSet does), sums
+    ''' each side's ships, fleets and admirals from UD and FD, and sets the bar maxima.
+    ''' </summary>
+    Private Sub Set_Zero()
+        SetDebObj()
+        lpName.Left = Me.Width
+
+        For s = 0 To 1
+            iF_B(s) = Me.Controls("iFace" & s) : iF_B(s).Tag = s & "00"
+            lName(s) = Me.Controls("lName" & s)
+            lInfo(s) = Me.Controls("lInfo" & s)
+            prPF(s) = Me.Controls("p" & s)
+            prIF(s) = prPF(s).Controls("i" & s)
+            prl(s) = Me.Controls("l" & s)
+            prIC(s) = Me.Controls("iCredit" & s)
+            prlI(s) = Me.Controls("lCredit" & s)
+            ' The tag is side, fleet and slot, which the portrait tooltip reads back.
+            For f = 0 To 4
+                For o = 0 To 5
+                    iFace(s, f, o) = Me.Controls("iFace" & s & f & o)
+                    iFace(s, f, o).Tag = s & f & o
+                    DivCre(s, f, o).UpRID = -1
+                Next
+            Next
+            FlSide(s, 0) = 0 : FlSide(s, 1) = 0 : f39FlC(s) = 0 : f39AdC(s) = 0
+        Next
+
+        ' D_Ships(0) is the count at the start, D_Ships(1) the survivors. D_Ships(2) is the count
+        ' shown, which DispFleet002 brings down towards the survivors.
+        For i = 0 To UBound(UD)
+            With UD(i)
+                .D_Ships(2) = .D_Ships(0)
+                sKa(FlSide(.A_Side, 0), .D_Ships(0))
+                sKa(FlSide(.A_Side, 1), .D_Ships(1))
+            End With
+        Next
+        For i = 0 To UBound(FD)
+            sKa(f39FlC(FD(i).A_Side), 1)
+            For o = 0 To UBound(FD(i).AUID)
+                If rAUIDtoAi(FD(i).AUID(o)) > -1 Then sKa(f39AdC(FD(i).A_Side), 1)
+            Next
+        Next
+
+        ' The larger side fills the ship bar. Neither maximum may be 0, as reBarWidth divides by it.
+        prPF_wMax.W = prPF(0).Width
+        prPF_wMax.Max = Get_AorB(Get_AorB(FlSide(0, 0), FlSide(1, 0)), 1)
+        prIC_wMax.W = prIC(0).Width
+        prIC_wMax.Max = 1000000
     End Sub
 
     Public Sub DispFleet000()

@@ -10,7 +10,7 @@ Partial Public Class f_39Assesse2
         End If
 
         Dim buf As String = ""
-        sKa(buf, BMst(1).A_Name + "　　")
+        sKa(buf, BMst(GC.SelStage).A_Name + "　　")
         sKa(buf, "開戦 " + RetYMD(GC.BattleStart, 2) + _
                  "" + retTime(GC.BattleStart, "HHmm 時") + _
                  "　　　")
@@ -310,6 +310,7 @@ Partial Public Class f_39Assesse2
 
         Call Ensyutu_000()
         Call BaisyougakuMsg()
+        Call f30_DataSet_Save()
 
         If Not f_3ENFlg Then Call f_3Ensyutu()
     End Sub
