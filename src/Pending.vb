@@ -46,23 +46,6 @@ Partial Class f_11Hensei
         Throw New NotImplementedException("issue 6: Fleet screens")
     End Sub
 End Class
-Partial Class f_EditAd
-    Public Sub DispAdmiral(pAi As Integer)
-        Throw New NotImplementedException("issue 9: Register your own commanders")
-    End Sub
-    Public Sub ResetBonusAbi(pN As Integer)
-        Throw New NotImplementedException("issue 9: Register your own commanders")
-    End Sub
-    Public Sub ResetAbi(pN As Integer)
-        Throw New NotImplementedException("issue 9: Register your own commanders")
-    End Sub
-    Public Sub ResetBonusFs(pN As Integer)
-        Throw New NotImplementedException("issue 9: Register your own commanders")
-    End Sub
-    Public Sub ResetFs(pN As Integer)
-        Throw New NotImplementedException("issue 9: Register your own commanders")
-    End Sub
-End Class
 Partial Class f_10First
     Inherits System.Windows.Forms.Form
     Friend WithEvents iBMap As New PictureBox With {.Size = New Size(800, 600)}

@@ -12,9 +12,10 @@ Partial Public Class f_EditAd
         If e.CloseReason = CloseReason.UserClosing Then
             msg = "提督情報を保存せずに登録画面を閉じます。" & NL(1) & "よろしいですか？"
             Show_fMsg(msg, 1, 1, -1, -1, "001", 0, "", 1, "")
-            ' When the message dialog reports 2, this returns before the checkbox states are
-            ' stored and before Dispose runs.
+            ' When the message dialog reports 2, the close is cancelled before the checkbox
+            ' states are stored and before Dispose runs.
             If fMsgP.rOkFlg = 2 Then
+                e.Cancel = True
                 Exit Sub
             End If
 
@@ -68,9 +69,8 @@ Partial Public Class f_EditAd
             Case 0
             Case 1
                 ReadEADHensyu(EA_SelAi)
-                For i = 0 To UBound(prAbi, 2)
-                    prAbi(1, i) = 0
-                Next i
+                ResetAbi(0)
+                ResetFs(0)
 
                 ' Example: C_Credit(0)=500 and C_Credit(1)=800 give 300.
                 pr_CreSa = AMst(EA_SelAi).C_Credit(1) - AMst(EA_SelAi).C_Credit(0)
@@ -354,7 +354,7 @@ Partial Public Class f_EditAd
 
             FaceChange()
 
-            .C_FaceFile = buFaceFile.Text
+            buFaceFile.Text = .C_FaceFile
             .C_GetCnt = 0
             .C_GetPer = 0
             .C_History = ""
@@ -484,7 +484,7 @@ Partial Public Class f_EditAd
                 prAbi(0, 4) = .B_Att(0)
                 prAbi(0, 5) = .B_Def(0)
                 For i = 0 To UBound(prAbi, 2)
-                    prAbi(1, i) = 0
+                    prAbi(1, i) = prAbi(0, i)
                 Next
                 ABonus(0) = 0
                 ABonus(1) = 0
@@ -500,6 +500,7 @@ Partial Public Class f_EditAd
 
                 For i = 0 To UBound(.D_SSkill)
                     .D_SSkill(i) = AMst(pAi).D_SSkill(i)
+                    prFs(0, i) = .D_SSkill(i) : prFs(1, i) = prFs(0, i)
                 Next
                 FsBonus(0) = 0
                 FsBonus(1) = 0

@@ -481,9 +481,10 @@ Start:
     End Sub
 
     Private Sub buAmstSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buAmstSave.Click
+        ' EADat holds the one record being edited, AMst(EA_SelAi). Only a master one is copied.
         For p1 = 0 To UBound(EdAID)
-            If EdAID(SelCmbID) < NAMstStartN Then _
-                AMst(EdAID(p1)) = EADat(EdAID(p1))
+            If EA_SelAi > -1 And EA_SelAi < NAMstStartN Then _
+                AMst(EA_SelAi) = EADat(EdAID(p1))
         Next
         ' Only master entries below NAMstStartN are written.
         SaveAMst(0, NAMstStartN - 1)

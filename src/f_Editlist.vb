@@ -292,8 +292,9 @@ Public Class f_Editlist
 
     Private Sub buAdd_Click(sender As Object, e As EventArgs) Handles buAdd.Click
         Dim mSS As String
-        ' When zPMode is 0, adding stops once DCnt reaches 8, the limit quoted in the message.
-        If (zPMode = 0 And DCnt >= 8) Then
+        ' When zPMode is 0, adding stops once 8 commanders are registered, the limit quoted in the
+        ' message. DCnt counts only the side shown, so the records after the masters are counted.
+        If (zPMode = 0 And UBound(AMst) + 1 - NAMstStartN >= 8) Then
             mSS = ""
             stKa(mSS, "軍人事システムへのデータ登録権限を超えた操作を行なっています。" & NL(1))
             stKa(mSS, "ライセンスキーを用意して再度ログインしてください。" & NL(1))
