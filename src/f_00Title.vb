@@ -228,7 +228,7 @@ Public Class f_00Title
         For i = 0 To UBound(PlaMst)
             With PlaMst(i)
                 If .D_Side = GC.PSide Then
-                    rIsMoney = GetApp(.appR, .D_Side) * .Eco1
+                    sKa(rIsMoney, GetApp(.appR, .D_Side) * .Eco1)
                 End If
             End With
         Next
@@ -1027,7 +1027,9 @@ Public Class f_00Title
     End Sub
 
     Private Sub lWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lWeb.Click
-        Process.Start("http://game-site.example/")
+        ' Mono's shell execute does not pass an address on to the desktop, so the URL opener is
+        ' started by name.
+        Process.Start("xdg-open", "http://game-site.example/")
     End Sub
 
     Private Sub bu2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bu2.Click

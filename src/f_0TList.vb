@@ -216,6 +216,9 @@ Public Class f_0TList
             Case Else
                 pr_ToukRank = 15
         End Select
+        ' Picks and right clicks close the list by Dispose, which raises no FormClosing, so the
+        ' caller's list ID is cleared here once it has been read.
+        TListID = 0
         ' The rank badge sits at the left edge, 11 px above the bottom of the portrait, at quarter
         ' scale.
         TgPos.Pos.X = 1

@@ -50,7 +50,7 @@ Public Class f_18Board
         lRank.Text = rtn
 
     End Sub
-    Private Sub lRank_Click(sender As Object, e As EventArgs)
+    Private Sub lRank_Click(sender As Object, e As EventArgs) Handles lRank.Click
         SetSyoukyuuhyou()
     End Sub
     Private Sub buSize_Click(sender As Object, e As EventArgs) Handles buSize.Click

@@ -268,6 +268,10 @@ Public Class jz_EditPeru
 
     Private Sub buSave_Click(sender As System.Object, e As System.EventArgs) Handles buSave.Click
         SaveEditAMst()
+        Dispose()
+    End Sub
+    Private Sub buCancel_Click(sender As System.Object, e As System.EventArgs) Handles buCancel.Click
+        Dispose()
     End Sub
     Public Sub SaveEditAMst()
         Dim tText As String = ""

@@ -155,13 +155,13 @@ Public Class l_mapEdit
                     lmUD(i1, i2, i3).B_AtcNo = itm(i4) : sKa(i4, 1)
 
                     lmUD(i1, i2, i3).D_Ships(0) = itm(i4) : sKa(i4, 1)
+                    'Ｂ_SID（種類（無人機・輸送船 ）
+                    lmUD(i1, i2, i3).B_SID = itm(i4) : sKa(i4, 1)
+                    lmUD(i1, i2, i3).oVec.GID = lmUD(i1, i2, i3).B_SID
                     If i3 < 3 Then
                         lmUD(i1, i2, i3).D_Ships(0) = SMst1(i1, lmUD(i1, i2, i3).B_SID).C_Fleet(0)
                         lmUD(i1, i2, i3).D_Ships(1) = lmUD(i1, i2, i3).D_Ships(0)
                     End If
-                    'Ｂ_SID（種類（無人機・輸送船 ）
-                    lmUD(i1, i2, i3).B_SID = itm(i4) : sKa(i4, 1)
-                    lmUD(i1, i2, i3).oVec.GID = lmUD(i1, i2, i3).B_SID
                     ''座標データ挿入（初期位置）
                     lmUD(i1, i2, i3).oVec.Vec.Now.x = itm(i4) : sKa(i4, 1)
                     lmUD(i1, i2, i3).oVec.Vec.Now.y = itm(i4) : sKa(i4, 1)
@@ -1313,7 +1313,7 @@ Public Class l_mapEdit
         If s1.ShowDialog() = DialogResult.OK Then
             strMsg = "飛来物情報ファイル " & ts & " を保存します。よろしいですか？"
             Show_fMsg(strMsg, 1, 1, -1, -1, "001", 0, "", 1, "")
-            If fMsgP.rOkFlg Then
+            If fMsgP.rOkFlg = 1 Then
                 Save_AstD_2(s1.FileName, lmAstD)
             End If
         End If
@@ -1346,7 +1346,7 @@ Public Class l_mapEdit
         If s1.ShowDialog() = DialogResult.OK Then
             strMsg = "飛来物情報ファイル " & s1.SafeFileName & " を読み込みます。よろしいですか？"
             Show_fMsg(strMsg, 1, 1, -1, -1, "001", 0, "", 1, "")
-            If fMsgP.rOkFlg Then
+            If fMsgP.rOkFlg = 1 Then
                 ReadAstData_Aft(s1.FileName)
                 ' The file is read into AstD and copied into the working layout, the same path
                 ' used at startup.

@@ -112,15 +112,14 @@ Partial Module m_Data
         My.Computer.FileSystem.WriteAllText("SaveD\IPDat.dat", sbO, False, System.Text.Encoding.GetEncoding(EnSh_Jis))
     End Sub
     Sub Save_IcDat()
-        ' If the first entry has no ID, the method returns before writing, so the previous
-        ' IcDat.dat stays on disk unchanged.
-        If IcDat(0).A_UniID = Nothing Then Exit Sub
+        ' An emptied list (one entry with no ID, as IconReset leaves it) is written as an empty
+        ' file, so the reset holds after the next start.
         Dim sbO As String = ""
         Dim sCnt As Integer = 0
         For I1 As Integer = LBound(IcDat) To UBound(IcDat)
             With IcDat(I1)
                 ' Only items that are neither sold nor used are saved.
-                If .D_Baikyaku = False And .D_SiyouZumi = False Then
+                If .D_Baikyaku = False And .D_SiyouZumi = False And .A_UniID <> "" Then
                     ' Lines are separated by counting written records rather than using the loop
                     ' index, so skipped items never leave a blank line and the file has no
                     ' trailing newline.
