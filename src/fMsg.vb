@@ -86,6 +86,8 @@ Public Class fMsg
 
             Case -1 'レ点用
                 Call ObjExDisp(False)
+                ' The picture handed to Show_fMsg is shown as a tutorial page's picture is.
+                If fMsgP.Gazofile <> "" Then Call Pic_GazoChange(fMsgP.Gazofile)
             Case 120, 121
                 buOk100.BringToFront()
                 Call Disp_lEx0()

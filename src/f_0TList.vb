@@ -248,7 +248,7 @@ Public Class f_0TList
 
                 buCode = "0"
 
-                m_frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg ")
+                m_frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg")
 
                 mu_Qui("03", 1)
                 If TestTlflg2 <> 0 Then
