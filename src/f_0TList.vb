@@ -1188,7 +1188,7 @@ Public Class f_0TList
         End If
 
     End Sub
-    Private Function TyakuninChk_Yousyoku(ByVal pAUID As Long) As Boolean
+    Private Function TyakuninChk_Yousyoku(ByVal pAUID As String) As Boolean
         Dim rFlg As Boolean = False
         Dim ddyFlg As Boolean = False
         Dim tSide As Integer = GC.PSide
