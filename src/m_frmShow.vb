@@ -22,46 +22,46 @@ Module m_frmShow
     End Sub
     Sub f_01Show()
         f_01Reset.StartSettei()
-        f_01Reset.ShowDialog()
+        ShowDialog_Bef(f_01Reset)
 
     End Sub
     Sub f_0Show()
         ' The list opens only when its setup returns True.
         If f_0TList.f_0TListStartSettei = True Then
-            f_0TList.ShowDialog()
+            ShowDialog_Bef(f_0TList)
         End If
 
     End Sub
 
     Sub f_11Show()
         f_11Hensei.StartSettei()
-        f_11Hensei.ShowDialog()
+        ShowDialog_Bef(f_11Hensei)
     End Sub
     Sub f_12Show()
         f_12Assign.StartSettei()
-        f_12Assign.ShowDialog()
+        ShowDialog_Bef(f_12Assign)
     End Sub
     Sub f_13Show()
         f_13Placement.StartSettei()
-        f_13Placement.ShowDialog()
+        ShowDialog_Bef(f_13Placement)
     End Sub
     Sub f_14Show()
         f_14dispatch.StartSettei()
-        f_14dispatch.ShowDialog()
+        ShowDialog_Bef(f_14dispatch)
     End Sub
 
     Sub f_15Show(pStID As Integer)
         f_15BStory.StartSettei(pStID)
-        f_15BStory.ShowDialog()
+        ShowDialog_Bef(f_15BStory)
 
     End Sub
     Sub f_18Show(Optional pTag As Integer = 0)
         f_18Board.StartSettei(pTag)
-        f_18Board.ShowDialog()
+        ShowDialog_Bef(f_18Board)
     End Sub
     Sub f_19Show(Optional pAUI As String = "")
         f_19TMado.StartSettei(pAUI)
-        f_19TMado.ShowDialog()
+        ShowDialog_Bef(f_19TMado)
     End Sub
 
     Sub f_20Show()
@@ -90,22 +90,34 @@ Module m_frmShow
         If f_49Kakutoku2.Visible = True Then
             Exit Sub
         End If
-        f_49Kakutoku2.ShowDialog()
+        ShowDialog_Bef(f_49Kakutoku2)
     End Sub
 
     Sub f_50Show()
         f_50music.StartSettei()
-        f_50music.ShowDialog()
+        ShowDialog_Bef(f_50music)
     End Sub
 
     Sub f_900Show()
         jz_EditPeru.StartSettei()
-        jz_EditPeru.ShowDialog()
+        ShowDialog_Bef(jz_EditPeru)
     End Sub
 
     Sub l_mapEditShow()
         l_mapEdit.StartSettei()
         l_mapEdit.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Shows pForm as a modal dialog. The forms that were enabled before are enabled again after it,
+    ''' also when the dialog ends by Dispose: Mono gives them back only on FormClosed.
+    ''' </summary>
+    Sub ShowDialog_Bef(pForm As Form)
+        Dim rEn = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Enabled).ToList()
+        pForm.ShowDialog()
+        For Each f In rEn
+            If Not f.IsDisposed Then f.Enabled = True
+        Next
     End Sub
 
     ''''メッセージフォーム　Start
@@ -137,18 +149,18 @@ Module m_frmShow
         End If
         '220515
         If fMsg.Visible = False Then
-            fMsg.ShowDialog()
+            ShowDialog_Bef(fMsg)
         End If
     End Sub
     Sub f_EditListShow()
         f_Editlist.Startsettei()
-        f_Editlist.ShowDialog()
+        ShowDialog_Bef(f_Editlist)
 
     End Sub
 
     Sub f_EditAdShow()
         f_EditAd.StartSettei()
-        f_EditAd.ShowDialog()
+        ShowDialog_Bef(f_EditAd)
 
     End Sub
 

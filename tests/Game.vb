@@ -19,6 +19,7 @@ Module Game
     ''' <summary>Texts of the fMsg boxes that the answerer answered, oldest first.</summary>
     Public ReadOnly Messages As New List(Of String)
     Public Folder As String
+    Private Deadline As DateTime
 
     ''' <summary>The program's default form instances (My.Forms of privaza).</summary>
     Public ReadOnly Property Forms As privaza.My.MyProject.MyForms
@@ -49,6 +50,7 @@ Module Game
         Dim done As New ManualResetEventSlim
         Work.Add(Sub()
                      Try
+                         Deadline = DateTime.Now.AddSeconds(120)
                          pBody()
                      Catch ex As Exception
                          err = ex
@@ -178,6 +180,10 @@ Module Game
     End Sub
 
     Private Sub Answer(sender As Object, e As EventArgs)
+        If DateTime.Now > Deadline Then
+            Deadline = DateTime.MaxValue
+            Throw New TimeoutException("stuck with open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name & If(x.Visible, "", "(hidden)"))))
+        End If
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Acting.Contains(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
@@ -186,14 +192,70 @@ Module Game
                 Continue For
             End If
             Dim r = Rules.FirstOrDefault(Function(x) x.Match(f))
-            If r Is Nothing Then Continue For
-            Rules.Remove(r)
+            If r IsNot Nothing Then Rules.Remove(r)
             Acting.Add(f)
             Try
-                r.Act(f)
+                If r IsNot Nothing Then
+                    r.Act(f)
+                ElseIf TypeOf f Is fMsg Then
+                    Messages.Add(fMsgP.msgStr)
+                    DirectCast(f, fMsg).buOk.PerformClick()
+                ElseIf TypeOf f Is f_49Kakutoku2 Then
+                    TurnCard(DirectCast(f, f_49Kakutoku2), 0)
+                End If
             Finally
                 Acting.Remove(f)
             End Try
         Next
+    End Sub
+End Module
+
+''' <summary>What a player does on the program's screens, through the pointer.</summary>
+Module Player
+    ''' <summary>A private field of the program's form or module, read as a test looks at it.</summary>
+    Public Function Field(pObj As Object, pName As String) As Object
+        Dim t As Type = If(TypeOf pObj Is Type, DirectCast(pObj, Type), pObj.GetType())
+        Dim fi = t.GetField(pName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static)
+        Return fi.GetValue(If(TypeOf pObj Is Type, Nothing, pObj))
+    End Function
+
+    ''' <summary>
+    ''' One step on the loot cards: the first click shuffles, then a click on card pCard (or the first
+    ''' one not turned) turns it, and once all allowed are turned a click closes the cards.
+    ''' </summary>
+    Public Sub TurnCard(f As f_49Kakutoku2, pCard As Integer)
+        If f_49EnFlg = 3 Then
+            Do While GetID.Contains(pCard) And pCard < UBound(preGItem)
+                pCard += 1
+            Loop
+            Dim pos = preGItem(pCard).vec.Now
+            Mouse(f.iBG, "Move", CInt(pos.x), CInt(pos.y))
+            Mouse(f.iBG, "Up", CInt(pos.x), CInt(pos.y))
+        ElseIf f_49EnFlg = 2 Or f_49EnFlg = 4 Then
+            Mouse(f.iBG, "Up", 5, 5)
+        End If
+    End Sub
+
+    ''' <summary>The next commander list, once its tutorial boxes are answered, picks the card at (pCol, pRow) with the pointer: hover over the portrait, press and release.</summary>
+    Public Sub PickCard(pCol As Integer, pRow As Integer)
+        OnForm(Of f_0TList)(Sub(f)
+                                Dim en = Field(f, "T_En"), md = Field(f, "MDwh")
+                                Dim x = CInt(en.LT.X + en.WH.X * pCol + md.WH.X / 2), y = CInt(en.LT.Y + en.WH.Y * pRow + md.WH.Y / 2)
+                                For i = 1 To 200
+                                    Mouse(f.iTBook, "Move", x, y)
+                                    If f.l1.Text.StartsWith("clNML:0") Then Exit For
+                                    Threading.Thread.Sleep(1)
+                                Next
+                                Mouse(f.iTBook, "Down", x, y)
+                                Mouse(f.iTBook, "Up", x, y)
+                            End Sub, Function(f) f.Visible AndAlso Not CBool(Field(f, "pr_TmFlg")) AndAlso f.iTBook.Height > 1)
+    End Sub
+
+    ''' <summary>はじめから on the title: the commander at (0, 0) is chosen and confirmed, the login bonus taken, and the hub opens.</summary>
+    Public Sub NewGame()
+        StartTitle()
+        PickCard(0, 0)
+        Click(Forms.f_00Title.bu0)
+        Pump(Function() Forms.f_10First.Visible)
     End Sub
 End Module
