@@ -5,7 +5,7 @@ cd "$(dirname "$0")"
 dotnet build tests/privaza.Tests.vbproj -nologo -v q
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
-xvfb-run -a mono "$runner" tests/bin/Debug/net48/privaza.Tests.dll -parallel none -noshadow -xml tests/bin/results.xml
+xvfb-run -a mono "$runner" tests/bin/Debug/net48/privaza.Tests.dll -parallel none -noshadow -noappdomain -xml tests/bin/results.xml
 rc=$?
 set -e
 python3 - <<'PY'

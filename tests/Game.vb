@@ -70,7 +70,7 @@ Module Game
         CloseAll()
         If Not pKeep Then
             Folder = Path.Combine(Path.GetTempPath(), "privaza-" & Guid.NewGuid().ToString("N"))
-            Dim src = AppDomain.CurrentDomain.BaseDirectory
+            Dim src = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location)
             For Each d In Directory.GetDirectories(src)
                 CopyDir(d, Path.Combine(Folder, Path.GetFileName(d)))
             Next
@@ -96,18 +96,16 @@ Module Game
     Public Sub Mouse(pCtrl As Control, pKind As String, pX As Integer, pY As Integer, Optional pButton As MouseButtons = MouseButtons.Left)
         Dim e As New MouseEventArgs(pButton, 1, pX, pY, 0)
         Invoke(pCtrl, "OnMouse" & pKind, e)
-        If pKind = "Up" Then
+        If pKind = "Up" And Not pCtrl.IsDisposed Then
             Invoke(pCtrl, "OnClick", e)
             Invoke(pCtrl, "OnMouseClick", e)
         End If
-        Application.DoEvents()
     End Sub
 
     ''' <summary>Clicks pCtrl, a button, label or picture, as the pointer does.</summary>
     Public Sub Click(pCtrl As Control)
         If TypeOf pCtrl Is Button Then
             DirectCast(pCtrl, Button).PerformClick()
-            Application.DoEvents()
             Return
         End If
         Mouse(pCtrl, "Down", 5, 5)
@@ -193,19 +191,23 @@ Module Game
             End If
             Dim r = Rules.FirstOrDefault(Function(x) x.Match(f))
             If r IsNot Nothing Then Rules.Remove(r)
+            If r Is Nothing And Not (TypeOf f Is fMsg Or TypeOf f Is f_49Kakutoku2) Then Continue For
             Acting.Add(f)
-            Try
-                If r IsNot Nothing Then
-                    r.Act(f)
-                ElseIf TypeOf f Is fMsg Then
-                    Messages.Add(fMsgP.msgStr)
-                    DirectCast(f, fMsg).buOk.PerformClick()
-                ElseIf TypeOf f Is f_49Kakutoku2 Then
-                    TurnCard(DirectCast(f, f_49Kakutoku2), 0)
-                End If
-            Finally
-                Acting.Remove(f)
-            End Try
+            ' Posted, not run in the tick: Mono fires no tick while one runs, and the action may open a dialog.
+            f.BeginInvoke(Sub()
+                              Try
+                                  If r IsNot Nothing Then
+                                      r.Act(f)
+                                  ElseIf TypeOf f Is fMsg Then
+                                      Messages.Add(fMsgP.msgStr)
+                                      DirectCast(f, fMsg).buOk.PerformClick()
+                                  Else
+                                      TurnCard(DirectCast(f, f_49Kakutoku2), 0)
+                                  End If
+                              Finally
+                                  Acting.Remove(f)
+                              End Try
+                          End Sub)
         Next
     End Sub
 End Module
