@@ -77,6 +77,9 @@ Module Game
             Directory.CreateDirectory(Path.Combine(Folder, "SaveD"))
         End If
         Environment.CurrentDirectory = Folder
+        ' A fresh process has these lists apart; a start without AssA/AlloA makes the save list the master list.
+        AssDat = New ArrayList
+        AlloDat = New ArrayList
         ReadMsgData()
         ReadCo(GC, 0)
         ReadCo(GC, 1)
