@@ -5,11 +5,12 @@ Partial Public Class f_EditAd
 
     ''' <summary>
     ''' Only a close started by the user asks for confirmation. Closes started by code or by Windows
-    ''' skip both the prompt and the checkbox write-back.
+    ''' skip both the prompt and the checkbox write-back, and so does the close that Mono raises
+    ''' after Dispose.
     ''' </summary>
     Public Sub form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim msg As String
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Not IsDisposed Then
             msg = "提督情報を保存せずに登録画面を閉じます。" & NL(1) & "よろしいですか？"
             Show_fMsg(msg, 1, 1, -1, -1, "001", 0, "", 1, "")
             ' When the message dialog reports 2, the close is cancelled before the checkbox
