@@ -3,14 +3,14 @@ Partial Public Class f_EditAd
 
     ''' <summary>
     ''' Shows record pAi and the point pools on every control. ClFlg keeps the combo handlers from
-    ''' writing back while the combos are set. DispBar draws each ability bar and its labels.
+    ''' writing back while the combos are set. DispBar draws each ability bar and its labels. The
+    ''' side combo is left to its own handler, which calls this before it stores the new side.
     ''' </summary>
     Public Sub DispAdmiral(pAi As Integer)
         ClFlg = 1
         With EADat(pAi)
             txtName0.Text = .A_Name(0)
             txtName1.Text = .A_Name(1)
-            cmbSide.SelectedIndex = .A_Side
             cmbRank.SelectedIndex = .B_RankID(0)
             cmbSex.SelectedIndex = .C_Gender
             cmbEMark.SelectedIndex = .D_GrowN
