@@ -1116,9 +1116,8 @@ Public Class f_49Kakutoku2
             buClose.Visible = True
         End If
         Dim hi As String = "①"
-        ' Asc and Chr use the system ANSI code page, so the numbering relies on the circled digits
-        ' being consecutive there.
-        Dim n As Integer = Asc(hi)
+        ' AscW and ChrW count in Unicode, where the circled digits ① to ⑳ are consecutive.
+        Dim n As Integer = AscW(hi)
 
         If preGItem(0).I_ID > -1 Then
             For i = 0 To UBound(preGItem)
@@ -1126,7 +1125,7 @@ Public Class f_49Kakutoku2
                 If i Mod 4 = 0 Then stKa(s, NL(1))
                 s2 = ""
                 If chkGetID(i) Then stKa(s, "【")
-                stKa(s, Chr(n + i) & "")
+                stKa(s, ChrW(n + i) & "")
 
                 With preGItem(i)
                     Select Case .I_ID
