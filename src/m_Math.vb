@@ -225,7 +225,7 @@ Module m_Math
 
         ' \ truncates toward zero before multiplying back: 37 and 10 gives 30, -37 gives -30. Then
         ' pSh is added.
-        reCutN = (pNum \ pCutN * pCutN) + pSh
+        reCutN = ((pNum \ pCutN) * pCutN) + pSh
     End Function
 
 
