@@ -101,7 +101,7 @@ Partial Public Class f_20Battle
             Dim u As Long = eaU.bID
             If u > -1 Then
                 If u > UBound(bfBlo) Then u = 624
-                l_koHaR(eC_Ref(u).stI + eC_Ref(u).n) = eaU.koID
+                If eC_Ref(u).Max > 1 Then l_koHaR(eC_Ref(u).stI + eC_Ref(u).n) = eaU.koID
                 sKa(eC_Ref(u).n, 1)
                 sKa(l_koHa_i, 1)
             End If

@@ -623,22 +623,22 @@ Partial Public Class f_20Battle
             End With
         Next
 
-        '命令できる艦隊の航路と目的地
+        '命令できる艦隊の航路と目的地　航路点は当たり判定と同じく画面上で一定の大きさ
         For i As Integer = 0 To UBound(FD)
             With UD(UCoi0(i).st)
                 If (.A_Side = GC.PSide Or zPMode = 2) And FlShips(.A_Side, .A_FNo, 1) > 0 Then
                     For j As Integer = 1 To 9
-                        Common_GifDisp_Pos(g, GRout, fJoPos(FD(i).D_RDat.Pos(j), GC.Dfby), FD(i).D_RDat.neAng(j), pr_fby, Gen)
+                        Common_GifDisp_Pos(g, GRout, fJoPos(FD(i).D_RDat.Pos(j), GC.Dfby), FD(i).D_RDat.neAng(j), 1, Gen)
                     Next
                     Common_GifDisp_Pos(g, GLast(.A_Side, .A_FNo), fJoPos(.oVec.Vec.Last, GC.Dfby), .oVec.Vec.LAng, pr_fby, Gen)
                 End If
             End With
         Next
-        '攻撃向きの矢印　目的地を選んだ後しばらくとドラッグ中
+        '攻撃向きの矢印　目的地を選んだ後しばらくとドラッグ中　これも画面上で一定の大きさ
         If pr_HougakuCnt > 0 Then
             With UD(UCoi0(pr_HC_FNo).st).oVec.Vec
                 pr_P1 = fKaPos(.Last, fJoPos(Dxy(CInt(.LAng)), AroBey))
-                Common_GifDisp_Pos(g, GArrow, fJoPos(pr_P1, GC.Dfby), .LAng, pr_fby, Gen)
+                Common_GifDisp_Pos(g, GArrow, fJoPos(pr_P1, GC.Dfby), .LAng, 1, Gen)
             End With
             sKa(pr_HougakuCnt, -1)
         End If

@@ -495,8 +495,8 @@ Konk:
         ' Avoids an integer division by zero below.
         If mahw = 0 Then mahw = 1
         ' With cnt 20 and mahw 4, cnt \ mahw is 5, and a random amount up to 4 is taken from it
-        ' before drawing. The result is clamped to 0..cnt.
-        Dim ran As Long = rRndCI(cnt \ mahw - rRndCI(mahw, 0), 0)
+        ' before drawing (a bound below 0 is taken as 0). The result is clamped to 0..cnt.
+        Dim ran As Long = rRndCI(Math.Max(cnt \ mahw - rRndCI(mahw, 0), 0), 0)
         rMinMax(ran, 0, cnt)
         JinkeiHenkou(pFi, ran)
     End Sub
@@ -680,7 +680,7 @@ Konk:
             cnt = UBound(SortJ(msuS).Sort)
 
             If msuH = 0 Then msuH = 1
-            Fsn = rRndCI(cnt \ msuH - rRndCI(msuH, 0), 0)
+            Fsn = rRndCI(Math.Max(cnt \ msuH - rRndCI(msuH, 0), 0), 0)
             rMinMax(Fsn, 0, cnt)
             JinkeiHenkou(pFi, Fsn)
             hen = True
