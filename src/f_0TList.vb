@@ -299,6 +299,8 @@ Public Class f_0TList
         FSiz.X = iTBook.Left + iTBook.Width + iTBook.Left
         FSiz.Y = iTBook.Top + iTBook.Height + iTBook.Left
 
+        ' The Resize handler holds the height at FormWH, so FormWH takes the new height first.
+        FormWH.WH.Y = FSiz.Y
         Me.ClientSize = New Size(CInt(FSiz.X), CInt(FSiz.Y))
         SetEnfromObj(FormWH, Me)
 
