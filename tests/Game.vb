@@ -103,6 +103,11 @@ Module Game
 
     ''' <summary>Clicks pCtrl, a button, label or picture, as the pointer does.</summary>
     Public Sub Click(pCtrl As Control)
+        If TypeOf pCtrl Is Button Then
+            DirectCast(pCtrl, Button).PerformClick()
+            Application.DoEvents()
+            Return
+        End If
         Mouse(pCtrl, "Down", 5, 5)
         Mouse(pCtrl, "Up", 5, 5)
     End Sub
@@ -151,6 +156,7 @@ Module Game
 
     ''' <summary>The next time a visible form of type T is open (modal or not), pAct runs on it once.</summary>
     Public Sub OnForm(Of T As Form)(pAct As Action(Of T), Optional pWhen As Func(Of T, Boolean) = Nothing)
+        StartAnswerer()
         Rules.Add(New Rule With {
             .Match = Function(f) TypeOf f Is T AndAlso (pWhen Is Nothing OrElse pWhen(DirectCast(f, T))),
             .Act = Sub(f) pAct(DirectCast(f, T))})
