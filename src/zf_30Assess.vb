@@ -11,8 +11,9 @@ Public Class zf_30Assess
 
     ''' <summary>
     ''' Activated fires each time the form regains focus, so the preview is rebuilt every time.
+    ''' Shown draws it too: under Mono with no window manager, Activated never comes.
     ''' </summary>
-    Private Sub f_30Assess_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Activated
+    Private Sub f_30Assess_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         Call f_StringDisp()
     End Sub
 
