@@ -299,7 +299,7 @@ Public Class f_0TList
         FSiz.X = iTBook.Left + iTBook.Width + iTBook.Left
         FSiz.Y = iTBook.Top + iTBook.Height + iTBook.Left
 
-        ' The Resize handler holds the height at FormWH, so FormWH takes the new height first.
+        ' The Resize handler keeps the height at FormWH, so it is known before the size is set.
         FormWH.WH.Y = FSiz.Y
         Me.ClientSize = New Size(CInt(FSiz.X), CInt(FSiz.Y))
         SetEnfromObj(FormWH, Me)
