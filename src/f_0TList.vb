@@ -216,6 +216,9 @@ Public Class f_0TList
             Case Else
                 pr_ToukRank = 15
         End Select
+        ' Picks and right clicks close the list by Dispose, which raises no FormClosing, so the
+        ' caller's list ID is cleared here once it has been read.
+        TListID = 0
         ' The rank badge sits at the left edge, 11 px above the bottom of the portrait, at quarter
         ' scale.
         TgPos.Pos.X = 1
@@ -245,7 +248,7 @@ Public Class f_0TList
 
                 buCode = "0"
 
-                m_frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg ")
+                m_frmShow.Show_fMsg(T, 0, 0, -1, -1, "001", 0, "", 1, buCode & ".jpg")
 
                 mu_Qui("03", 1)
                 If TestTlflg2 <> 0 Then
@@ -296,6 +299,8 @@ Public Class f_0TList
         FSiz.X = iTBook.Left + iTBook.Width + iTBook.Left
         FSiz.Y = iTBook.Top + iTBook.Height + iTBook.Left
 
+        ' The Resize handler keeps the height at FormWH, so it is known before the size is set.
+        FormWH.WH.Y = FSiz.Y
         Me.ClientSize = New Size(CInt(FSiz.X), CInt(FSiz.Y))
         SetEnfromObj(FormWH, Me)
 
@@ -1185,7 +1190,7 @@ Public Class f_0TList
         End If
 
     End Sub
-    Private Function TyakuninChk_Yousyoku(ByVal pAUID As Long) As Boolean
+    Private Function TyakuninChk_Yousyoku(ByVal pAUID As String) As Boolean
         Dim rFlg As Boolean = False
         Dim ddyFlg As Boolean = False
         Dim tSide As Integer = GC.PSide
