@@ -315,7 +315,7 @@ Public Class f_10First
     End Sub
 
     ''' <summary>
-    ''' Draws the battlefield of GC.SelStage into pPic: the background pBack, then for both sides
+    ''' Draws the battlefield of GC.SelStage into pPic: the background pBack, its obstacles, then for both sides
     ''' each fleet dispatched there (ffiAlloD) as its flagship at the start point and its end mark at
     ''' the end point, faint while it has no commander. Positions are battle units (0 to C_MapWH
     ''' across). pFlg frames the flagships.
@@ -325,6 +325,11 @@ Public Class f_10First
         g = Graphics.FromImage(Pic)
         GDraw_SimplePos_W3(g, Pic.Width, pBack, Pic.Height)
         Dim fi As Integer, tTo As Single, tBy As Single = Pic.Width / C_MapWH
+        ' The stage's obstacles, from its file as the sortie reads them.
+        ReadAstD_Bef(GC.SelStage)
+        For Each a As ObjVec In AstD
+            If a.GID > -1 Then Common_GifDisp_Pos(g, GAst(a.GID), fJoPos(a.Vec.Now, tBy), a.Vec.Ang, tBy, dPos, False, 1, 1, 1, 1)
+        Next
         For s As Integer = 0 To 1
             p = New Pen(AColor(s), 1)
             For k As Integer = 0 To 4
