@@ -20,6 +20,7 @@ Module Game
     Public ReadOnly Messages As New List(Of String)
     Public Folder As String
     Private Deadline As DateTime
+    Private MsgBoxButton As String = ""
 
     ''' <summary>The program's default form instances (My.Forms of privaza).</summary>
     Public ReadOnly Property Forms As privaza.My.MyProject.MyForms
@@ -132,6 +133,7 @@ Module Game
     ''' <summary>Disposes every open form and forgets the rules and boxes of the last test.</summary>
     Public Sub CloseAll()
         Rules.Clear()
+        MsgBoxButton = ""
         MsgBoxes.Clear()
         Messages.Clear()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
@@ -173,6 +175,11 @@ Module Game
                         End Sub)
     End Sub
 
+    ''' <summary>The next MsgBox is answered with its button captioned pButton (e.g. "OK" to a file dialog's question to replace a file) instead of being closed.</summary>
+    Public Sub AnswerMsgBox(pButton As String)
+        MsgBoxButton = pButton
+    End Sub
+
     Private Sub StartAnswerer()
         If Answerer IsNot Nothing Then Return
         Answerer = New System.Windows.Forms.Timer With {.Interval = 50}
@@ -189,7 +196,9 @@ Module Game
             If Not f.Visible OrElse Acting.Contains(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 MsgBoxes.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                f.Close()
+                Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text = MsgBoxButton)
+                MsgBoxButton = ""
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
                 Continue For
             End If
             Dim r = Rules.FirstOrDefault(Function(x) x.Match(f))
