@@ -75,4 +75,50 @@ Public Class DebugToolTests
                 Assert.Equal(placed, AstD.Where(Function(a) a.GID > -1).Select(Function(a) a.GID & " " & Math.Round(a.Vec.Now.x) & " " & Math.Round(a.Vec.Now.y)).OrderBy(Function(x) x).ToArray())
             End Sub)
     End Sub
+    <Fact>
+    Public Sub AMasterCommandersAttributeIsChangedAndSavedOnlyBySave()
+        Run(Sub()
+                DebugHub()
+                Dim amst = Path.Combine(Folder, "fm", "AMst.dat")
+                Dim before = File.ReadAllLines(amst, Sjis)
+                Dim row = "", atb = -1
+                Dim change = Sub(f As jz_EditPeru, pDone As Button)
+                                 Click(f.chk1) ' 同盟軍
+                                 f.CmbT_s.SelectedIndex = 2
+                                 row = f.CmbT_s.Text
+                                 atb = (f.CmbAtb1.SelectedIndex + 1) Mod f.CmbAtb1.Items.Count
+                                 f.CmbAtb1.SelectedIndex = atb
+                                 Click(pDone)
+                             End Sub
+                OnForm(Of jz_EditPeru)(Sub(f) change(f, f.buCancel))
+                Click(Forms.f_10First.buEditPeru)
+                Assert.Equal(before, File.ReadAllLines(amst, Sjis))
+
+                OnForm(Of jz_EditPeru)(Sub(f) change(f, f.buSave))
+                Click(Forms.f_10First.buEditPeru)
+                Assert.False(Application.OpenForms.OfType(Of jz_EditPeru).Any())
+                Dim after = File.ReadAllLines(amst, Sjis)
+                Assert.Equal(before.Length, after.Length)
+                Dim changed = Enumerable.Range(0, after.Length).Where(Function(i) after(i) <> before(i)).ToList()
+                Assert.Single(changed)
+                Dim a = after(changed(0)).Split(","c), b = before(changed(0)).Split(","c)
+                Assert.Equal("1", a(2))
+                Assert.Contains(a(5), row)
+                Assert.Equal(atb.ToString(), a(13))
+                b(13) = a(13)
+                Assert.Equal(String.Join(",", b), after(changed(0)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheOldAssessmentOpensAndDrawsItsPreview()
+        Run(Sub()
+                DebugHub()
+                Click(Forms.f_10First.buAssess)
+                Dim f = Forms.zf_30Assess
+                Pump(Function() f.PictureBox1.Image IsNot Nothing)
+                Assert.True(f.Visible)
+                Assert.Equal("評価", f.Text)
+            End Sub)
+    End Sub
 End Class
