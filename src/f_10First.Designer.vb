@@ -67,7 +67,7 @@ Partial Class f_10First
         'iBFBack
         '
         Me.iBFBack.BackColor = System.Drawing.Color.Black
-        Me.iBFBack.Location = New System.Drawing.Point(808, 56)
+        Me.iBFBack.Location = New System.Drawing.Point(808, 62)
         Me.iBFBack.Name = "iBFBack"
         Me.iBFBack.Size = New System.Drawing.Size(320, 320)
         Me.iBFBack.TabIndex = 1
@@ -76,7 +76,7 @@ Partial Class f_10First
         'iAss
         '
         Me.iAss.BackColor = System.Drawing.Color.Black
-        Me.iAss.Location = New System.Drawing.Point(808, 380)
+        Me.iAss.Location = New System.Drawing.Point(808, 386)
         Me.iAss.Name = "iAss"
         Me.iAss.Size = New System.Drawing.Size(145, 123)
         Me.iAss.TabIndex = 2
@@ -86,7 +86,7 @@ Partial Class f_10First
         '
         Me.iFj0.BackColor = System.Drawing.Color.Black
         Me.iFj0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.iFj0.Location = New System.Drawing.Point(1134, 56)
+        Me.iFj0.Location = New System.Drawing.Point(1134, 62)
         Me.iFj0.Name = "iFj0"
         Me.iFj0.Size = New System.Drawing.Size(62, 62)
         Me.iFj0.TabIndex = 3
@@ -96,7 +96,7 @@ Partial Class f_10First
         '
         Me.iFj1.BackColor = System.Drawing.Color.Black
         Me.iFj1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.iFj1.Location = New System.Drawing.Point(1134, 120)
+        Me.iFj1.Location = New System.Drawing.Point(1134, 126)
         Me.iFj1.Name = "iFj1"
         Me.iFj1.Size = New System.Drawing.Size(62, 62)
         Me.iFj1.TabIndex = 4
@@ -106,7 +106,7 @@ Partial Class f_10First
         '
         Me.iFj2.BackColor = System.Drawing.Color.Black
         Me.iFj2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.iFj2.Location = New System.Drawing.Point(1134, 184)
+        Me.iFj2.Location = New System.Drawing.Point(1134, 190)
         Me.iFj2.Name = "iFj2"
         Me.iFj2.Size = New System.Drawing.Size(62, 62)
         Me.iFj2.TabIndex = 5
@@ -116,7 +116,7 @@ Partial Class f_10First
         '
         Me.iFj3.BackColor = System.Drawing.Color.Black
         Me.iFj3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.iFj3.Location = New System.Drawing.Point(1134, 248)
+        Me.iFj3.Location = New System.Drawing.Point(1134, 254)
         Me.iFj3.Name = "iFj3"
         Me.iFj3.Size = New System.Drawing.Size(62, 62)
         Me.iFj3.TabIndex = 6
@@ -126,7 +126,7 @@ Partial Class f_10First
         '
         Me.iFj4.BackColor = System.Drawing.Color.Black
         Me.iFj4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.iFj4.Location = New System.Drawing.Point(1134, 312)
+        Me.iFj4.Location = New System.Drawing.Point(1134, 318)
         Me.iFj4.Name = "iFj4"
         Me.iFj4.Size = New System.Drawing.Size(62, 62)
         Me.iFj4.TabIndex = 7
@@ -138,7 +138,7 @@ Partial Class f_10First
         Me.lInfo.ForeColor = System.Drawing.Color.White
         Me.lInfo.Location = New System.Drawing.Point(808, 3)
         Me.lInfo.Name = "lInfo"
-        Me.lInfo.Size = New System.Drawing.Size(388, 50)
+        Me.lInfo.Size = New System.Drawing.Size(388, 56)
         Me.lInfo.TabIndex = 8
         '
         'lbYou
@@ -146,7 +146,7 @@ Partial Class f_10First
         Me.lbYou.BackColor = System.Drawing.Color.Black
         Me.lbYou.ForeColor = System.Drawing.Color.White
         Me.lbYou.IntegralHeight = False
-        Me.lbYou.Location = New System.Drawing.Point(957, 380)
+        Me.lbYou.Location = New System.Drawing.Point(957, 386)
         Me.lbYou.Name = "lbYou"
         Me.lbYou.Size = New System.Drawing.Size(239, 60)
         Me.lbYou.TabIndex = 9
@@ -156,7 +156,7 @@ Partial Class f_10First
         '
         Me.buSyutugeki.BackColor = System.Drawing.Color.Pink
         Me.buSyutugeki.ForeColor = System.Drawing.Color.Black
-        Me.buSyutugeki.Location = New System.Drawing.Point(957, 444)
+        Me.buSyutugeki.Location = New System.Drawing.Point(957, 450)
         Me.buSyutugeki.Name = "buSyutugeki"
         Me.buSyutugeki.Size = New System.Drawing.Size(239, 59)
         Me.buSyutugeki.TabIndex = 10
@@ -168,7 +168,7 @@ Partial Class f_10First
         '
         Me.buHensei.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buHensei.ForeColor = System.Drawing.Color.Black
-        Me.buHensei.Location = New System.Drawing.Point(808, 507)
+        Me.buHensei.Location = New System.Drawing.Point(808, 513)
         Me.buHensei.Name = "buHensei"
         Me.buHensei.Size = New System.Drawing.Size(74, 30)
         Me.buHensei.TabIndex = 11
@@ -180,7 +180,7 @@ Partial Class f_10First
         '
         Me.buAssign.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buAssign.ForeColor = System.Drawing.Color.Black
-        Me.buAssign.Location = New System.Drawing.Point(886, 507)
+        Me.buAssign.Location = New System.Drawing.Point(886, 513)
         Me.buAssign.Name = "buAssign"
         Me.buAssign.Size = New System.Drawing.Size(74, 30)
         Me.buAssign.TabIndex = 12
@@ -192,7 +192,7 @@ Partial Class f_10First
         '
         Me.buPlace.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buPlace.ForeColor = System.Drawing.Color.Black
-        Me.buPlace.Location = New System.Drawing.Point(964, 507)
+        Me.buPlace.Location = New System.Drawing.Point(964, 513)
         Me.buPlace.Name = "buPlace"
         Me.buPlace.Size = New System.Drawing.Size(74, 30)
         Me.buPlace.TabIndex = 13
@@ -204,7 +204,7 @@ Partial Class f_10First
         '
         Me.buDispatch.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buDispatch.ForeColor = System.Drawing.Color.Black
-        Me.buDispatch.Location = New System.Drawing.Point(1042, 507)
+        Me.buDispatch.Location = New System.Drawing.Point(1042, 513)
         Me.buDispatch.Name = "buDispatch"
         Me.buDispatch.Size = New System.Drawing.Size(74, 30)
         Me.buDispatch.TabIndex = 14
@@ -216,7 +216,7 @@ Partial Class f_10First
         '
         Me.buTeitoku.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buTeitoku.ForeColor = System.Drawing.Color.Black
-        Me.buTeitoku.Location = New System.Drawing.Point(1120, 507)
+        Me.buTeitoku.Location = New System.Drawing.Point(1120, 513)
         Me.buTeitoku.Name = "buTeitoku"
         Me.buTeitoku.Size = New System.Drawing.Size(74, 30)
         Me.buTeitoku.TabIndex = 15
@@ -228,7 +228,7 @@ Partial Class f_10First
         '
         Me.buTList.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buTList.ForeColor = System.Drawing.Color.Black
-        Me.buTList.Location = New System.Drawing.Point(808, 541)
+        Me.buTList.Location = New System.Drawing.Point(808, 547)
         Me.buTList.Name = "buTList"
         Me.buTList.Size = New System.Drawing.Size(74, 30)
         Me.buTList.TabIndex = 16
@@ -240,7 +240,7 @@ Partial Class f_10First
         '
         Me.buBoard.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buBoard.ForeColor = System.Drawing.Color.Black
-        Me.buBoard.Location = New System.Drawing.Point(886, 541)
+        Me.buBoard.Location = New System.Drawing.Point(886, 547)
         Me.buBoard.Name = "buBoard"
         Me.buBoard.Size = New System.Drawing.Size(74, 30)
         Me.buBoard.TabIndex = 17
@@ -252,7 +252,7 @@ Partial Class f_10First
         '
         Me.buMusic.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buMusic.ForeColor = System.Drawing.Color.Black
-        Me.buMusic.Location = New System.Drawing.Point(964, 541)
+        Me.buMusic.Location = New System.Drawing.Point(964, 547)
         Me.buMusic.Name = "buMusic"
         Me.buMusic.Size = New System.Drawing.Size(74, 30)
         Me.buMusic.TabIndex = 18
@@ -264,7 +264,7 @@ Partial Class f_10First
         '
         Me.buReset.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buReset.ForeColor = System.Drawing.Color.Black
-        Me.buReset.Location = New System.Drawing.Point(1042, 541)
+        Me.buReset.Location = New System.Drawing.Point(1042, 547)
         Me.buReset.Name = "buReset"
         Me.buReset.Size = New System.Drawing.Size(74, 30)
         Me.buReset.TabIndex = 19
@@ -276,7 +276,7 @@ Partial Class f_10First
         '
         Me.buMapEdit.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buMapEdit.ForeColor = System.Drawing.Color.Black
-        Me.buMapEdit.Location = New System.Drawing.Point(808, 575)
+        Me.buMapEdit.Location = New System.Drawing.Point(808, 581)
         Me.buMapEdit.Name = "buMapEdit"
         Me.buMapEdit.Size = New System.Drawing.Size(74, 30)
         Me.buMapEdit.TabIndex = 20
@@ -288,7 +288,7 @@ Partial Class f_10First
         '
         Me.buEditPeru.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buEditPeru.ForeColor = System.Drawing.Color.Black
-        Me.buEditPeru.Location = New System.Drawing.Point(886, 575)
+        Me.buEditPeru.Location = New System.Drawing.Point(886, 581)
         Me.buEditPeru.Name = "buEditPeru"
         Me.buEditPeru.Size = New System.Drawing.Size(74, 30)
         Me.buEditPeru.TabIndex = 21
@@ -300,7 +300,7 @@ Partial Class f_10First
         '
         Me.buAssess.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buAssess.ForeColor = System.Drawing.Color.Black
-        Me.buAssess.Location = New System.Drawing.Point(964, 575)
+        Me.buAssess.Location = New System.Drawing.Point(964, 581)
         Me.buAssess.Name = "buAssess"
         Me.buAssess.Size = New System.Drawing.Size(74, 30)
         Me.buAssess.TabIndex = 22
@@ -310,11 +310,10 @@ Partial Class f_10First
         '
         'f_10First
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.Black
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ClientSize = New System.Drawing.Size(1200, 606)
+        Me.ClientSize = New System.Drawing.Size(1200, 614)
         Me.Controls.Add(Me.buAssess)
         Me.Controls.Add(Me.buEditPeru)
         Me.Controls.Add(Me.buMapEdit)
