@@ -258,6 +258,8 @@ Partial Public Class f_EditAd
         ' Setup code changes these combos while the form is hidden, and ClFlg is 1 during
         ' cross-updates. Both cases must not write into EADat.
         If Me.Visible And ClFlg = 0 Then
+            ' The record takes the side first: SetCmbRank's rank change redraws the screen from it.
+            EADat(EdAID(SelCmbID)).A_Side = cmbSide.SelectedIndex
             SetCmbRank()
         End If
         ChkColorReset()
