@@ -99,9 +99,6 @@ Public Class f_10First
     End Function
 
     Public Sub FirstReDispAll()
-        ' Under Mono, a screen that ends by Dispose() raises no FormClosed, so the forms its
-        ' ShowDialog disabled stay disabled. Every screen of the hub redraws it through here.
-        Enabled = True
         AssignSet_2(-1)
         FiJinDisp(SelSide, -1)
         DispYousyoku()
