@@ -92,7 +92,10 @@ Module Game
 
     ''' <summary>The next title's story scroll is skipped by a click on its picture, as a player does (the scroll sets DoubleBuffered first).</summary>
     Public Sub SkipStory()
-        OnForm(Of f_00Title)(Sub(f) Mouse(f.iBack, "Up", 10, 10),
+        OnForm(Of f_00Title)(Sub(f)
+                                 Mouse(f.iBack, "Up", 10, 10)
+                                 If f0_TFlg = 0 Then SkipStory()
+                             End Sub,
                              Function(f) CBool(GetType(Control).GetProperty("DoubleBuffered", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
     End Sub
 
