@@ -107,6 +107,8 @@ Module m_Music
         If DirChk(waveFile) = False Then
             Exit Sub
         End If
+        ' One effect at a time, as PlaySound gives on Windows: Mono plays each player on its own.
+        SeStop()
         player = New SoundPlayer(waveFile)
         player.Play()
     End Sub
