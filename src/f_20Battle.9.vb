@@ -292,14 +292,14 @@ en:
             Case 1
                 nfl = (C_TimMax - C_TimMin) \ 3
             Case 2
-                nfl = (C_TimMax - C_TimMin) \ 3 * 2
+                nfl = ((C_TimMax - C_TimMin) \ 3) * 2
             Case 3
                 nfl = C_TimMax
         End Select
         ' nfl is an Integer, so the scaled value is rounded, then cut down to a multiple of 5,
         ' e.g. 123 becomes 120.
         nfl *= pW
-        nfl = nfl \ 5 * 5
+        nfl = (nfl \ 5) * 5
 
         Select Case spN
             Case 0, 1, 2
@@ -311,7 +311,7 @@ en:
                 buSp3.BackColor = Color.WhiteSmoke
             Case 3
                 ' buSp3 toggles pause: when stopped it resumes at the current interval, otherwise
-                ' it stops the timer.
+                ' it stops the timer, after drawing the knob (TimBarDisp restarts it below C_TimMax).
                 If Not bTimer.Enabled Then
                     buSp3.BackColor = Color.WhiteSmoke
                     m_Common.GC.TimerInterval = bTimer.Interval
@@ -320,9 +320,9 @@ en:
                     TimBarDisp(bTimer.Interval * pW)
                 Else
                     sender.backcolor = Color.PaleTurquoise
+                    TimBarDisp(nfl)
                     lCTime.Text = "Stop"
                     bTimer.Enabled = False
-                    TimBarDisp(nfl)
                 End If
         End Select
     End Sub
