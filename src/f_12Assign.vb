@@ -279,7 +279,7 @@ Public Class f_12Assign
                         Dim df As New vXyz
                         df.x = 3 : df.y = 1
 
-                        im = GGrade(Tag, .B_RankID(1))
+                        im = GGrade(aSide, .B_RankID(1))
 
                         Dim dP As vXyz = gPos.Pos
 
