@@ -671,7 +671,7 @@ tB_Chk:
         SetClDr(drPT(1), e)
 
         Dim Pa As vXyz
-        Pa = fKaPos(drPT(1).Pos, drPT(0).Pos)
+        Pa = fKaPos(drPT(1).Pos, drPT(0).Pos, -1)
         Dim tt As String = ""
         If drflg.Flg = 1 Then                                  '　上に移動するか　
             If Math.Abs(Pa.y) > T_En.WH.y Then
@@ -718,7 +718,7 @@ tB_Chk:
     End Sub
 
     Private Sub TBook_MouseUp(sender As Object, e As MouseEventArgs) Handles TBook.MouseUp
-        Dim Pa As vXyz = fKaPos(drPT(1).Pos, drPT(0).Pos)
+        Dim Pa As vXyz = fKaPos(drPT(1).Pos, drPT(0).Pos, -1)
         Dim mv As Single
 
         If drflg.Flg = 1 Then
@@ -740,7 +740,7 @@ tB_Chk:
             Const sLe As Integer = 50  ' slide_time
             Dim kankaku As Single = 1 / sLe
             Dim pb1 As vXyz
-            pb1 = fJoPos(fKaPos(drPT(0).Pos, drPT(1).Pos), kankaku)
+            pb1 = fJoPos(fKaPos(drPT(0).Pos, drPT(1).Pos, -1), kankaku)
             ' While this is True, TBook MouseDown and MouseMove are ignored, so the 49 frames (sLe
             ' - 1) of the slide run undisturbed.
             pr_TmFlg = True
