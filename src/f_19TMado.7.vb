@@ -333,7 +333,7 @@ Partial Public Class f_19TMado
 
 
 #Region "　同時装備複数不可　関連"
-    Public Function ChkDoujiSoubiFuka(ByVal pAUI As Long, ByVal pIcUI As Long, ByRef pEqI As Integer) As Boolean
+    Public Function ChkDoujiSoubiFuka(ByVal pAUI As String, ByVal pIcUI As String, ByRef pEqI As Integer) As Boolean
 
         ' ChkDoujiSoubiOk  がTrue 場合　使用前に調査   ----------
         '   　アドミラルの　アイコン２枠目にいるアイコンと相性が悪い場合　Chk
@@ -442,7 +442,7 @@ tB_Chk:
 
 
 #Region "　EqSet 01 23 45 時　他装備へもコピー　及び　コマンダー　Bui査定"
-    Public Function ResetRereaseBui(ByVal pIcUI As Long, ByRef pEqI As Integer, ByVal pIc_clN As Integer) As Boolean
+    Public Function ResetRereaseBui(ByVal pIcUI As String, ByRef pEqI As Integer, ByVal pIc_clN As Integer) As Boolean
 
         ' Ok = True means the equip is aborted. Only reaching the end of the With block returns
         ' False; an unknown icon, a refused prompt or no free slot returns True.
@@ -527,7 +527,7 @@ tB_Chk:
 
 
 #Region "　すでに装備しているBuiをどかす"
-    Public Function BetuIkonDokasu(ByVal pSelAUI As Long, ByVal pEqI As Integer) As Boolean
+    Public Function BetuIkonDokasu(ByVal pSelAUI As String, ByVal pEqI As Integer) As Boolean
 
         Dim tOk_Flg As Boolean = False
         Dim pAi As Long
