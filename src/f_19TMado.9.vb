@@ -133,10 +133,10 @@ End Sub
 
 
     Private Sub buOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buOk.Click
-        ' OK and a right click both store the selection for the chosen side before the form is
-        ' disposed.
+        ' OK and a right click both store the selection for the chosen side, then close the form
+        ' through Close, so FormClosed saves the icons (Dispose alone does not raise it).
         pub_SelAUID(f19_SelSide) = SelAUI
-    Dispose()
+    Close()
     End Sub
 
     Private Sub vBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles vBar.ValueChanged
@@ -189,7 +189,7 @@ End Sub
         If e.Button <> MouseButtons.Right Then Exit Sub
         pub_SelAUID(f19_SelSide) = SelAUI
         se_Pyui()
-        Dispose()
+        Close()
     End Sub
 
 Private Sub EqBook_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EqBook.Click
