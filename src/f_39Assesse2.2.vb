@@ -117,11 +117,12 @@ Partial Public Class f_39Assesse2
             Next
         Next
 
-        ' The larger side fills the ship bar. Neither maximum may be 0, as reBarWidth divides by it.
+        ' The larger side fills the ship bar; the merit bar is full at the merit of the highest rank.
+        ' Neither maximum may be 0, as reBarWidth divides by it.
         prPF_wMax.W = prPF(0).Width
         prPF_wMax.Max = Get_AorB(Get_AorB(FlSide(0, 0), FlSide(1, 0)), 1)
         prIC_wMax.W = prIC(0).Width
-        prIC_wMax.Max = 1000000
+        prIC_wMax.Max = Get_AorB(RMst(0).B_Raise(GC.PSide), 1)
     End Sub
 
     Public Sub DispFleet000()
