@@ -81,6 +81,8 @@ Module Game
         ' A fresh process has these lists apart; a start without AssA/AlloA makes the save list the master list.
         AssDat = New ArrayList
         AlloDat = New ArrayList
+        ' Nor has it read the saved commanders: the masters come first again, then SaveD\NAMst.dat after them.
+        NAMstStartN = 0
         ReadMsgData()
         ReadCo(GC, 0)
         ReadCo(GC, 1)
