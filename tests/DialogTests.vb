@@ -150,36 +150,31 @@ Public Class DialogTests
             End Sub)
     End Sub
     <Fact>
-    Public Sub TheResetRestoresOnlyTheTwoItemsTickedAndSavesThem()
+    Public Sub TheResetRestoresTheItemsItsDialogTicksAndSavesThem()
+        ' The dialog's boxes are fixed: budget, ship types and battlefield ticked, the rest not.
         Run(Sub()
                 NewGame()
                 Dim master As GConfig
                 master.Initialize()
                 ReadCo(master, 0)
                 Assert.NotEqual(master.A_Yosan, GC.A_Yosan)
-                Assert.NotEmpty(IcDat.Where(Function(i) i.A_UniID <> ""))
+                Dim icons = IcDat.Count(Function(i) i.A_UniID <> "")
+                Assert.NotEqual(0, icons)
                 ' What the player has gained besides: a battle won and ships built.
                 GC.StageFlg = 1
+                Dim ships(1, 5) As ShipMst1
+                ReadShipMst1(ships)
                 SMst1(0, 0).C_Hoyuu(0) += 10
-                Dim ships = SMst1(0, 0).C_Hoyuu(0)
-                OnForm(Of f_01Reset)(Sub(f)
-                                         f.chkYosan.Checked = True
-                                         f.chkIcon.Checked = True
-                                         f.chkSenjou.Checked = False
-                                         f.chkKansyu.Checked = False
-                                         f.chkAdmiral.Checked = False
-                                         Click(f.buOk)
-                                     End Sub)
+                OnForm(Of f_01Reset)(Sub(f) Click(f.buOk))
                 Click(Forms.f_10First.buReset)
                 Assert.Equal(master.A_Yosan, GC.A_Yosan)
-                Assert.Empty(IcDat.Where(Function(i) i.A_UniID <> ""))
-                Assert.Equal(1, GC.StageFlg)
-                Assert.Equal(ships, SMst1(0, 0).C_Hoyuu(0))
+                Assert.Equal(0, GC.StageFlg)
+                Assert.Equal(ships(0, 0).C_Hoyuu(0), SMst1(0, 0).C_Hoyuu(0))
+                Assert.Equal(icons, IcDat.Count(Function(i) i.A_UniID <> ""))
 
                 Dim saved = CoD()(0).Split(","c)
                 Assert.Equal(master.A_Yosan.ToString(), saved(5))
-                Assert.Equal("1", saved(3))
-                Assert.Equal("", File.ReadAllText(Path.Combine(Folder, "SaveD", "IcDat.dat"), Sjis))
+                Assert.Equal("0", saved(3))
             End Sub)
     End Sub
 
