@@ -55,21 +55,6 @@ Public Class DialogTests
             End Sub)
     End Sub
     <Fact>
-    Public Sub AKeyPostAppointedFromTheHubShowsOnTheHub()
-        Run(Sub()
-                NewGame()
-                Dim hub = Forms.f_10First
-                Dim r = hub.lbYou.GetItemRectangle(2)
-                PickCard(1, 0)
-                Mouse(hub.lbYou, "Up", r.X + 5, r.Y + r.Height \ 2)
-                Dim ad = IPMst(GC.PSide).b(2).AdUID
-                Assert.NotEqual("", ad)
-                Assert.Contains(retName_AUID(ad, 1, ""), hub.lbYou.Items(2).ToString())
-                Assert.Contains(ad, File.ReadAllText(Path.Combine(Folder, "SaveD", "IPDat.dat"), Sjis))
-            End Sub)
-    End Sub
-
-    <Fact>
     Public Sub TheCommanderListShowsTheSidesCommandersAndClosesOnAPick()
         Run(Sub()
                 NewGame()

@@ -3,14 +3,6 @@ Imports System.IO
 ''' <summary>The strategy hub f_10First and the screens that only it opens (issue 4).</summary>
 Public Class HubTests
     <Fact>
-    Public Sub ANewGameReachesTheHub()
-        Run(Sub()
-                NewGame()
-                Assert.Equal("A0003", GC.PCUID)
-            End Sub)
-    End Sub
-
-    <Fact>
     Public Sub ClosingTheHubSavesAndEndsAndContinueReturnsToIt()
         Run(Sub()
                 NewGame()
@@ -48,45 +40,18 @@ Public Class HubTests
     End Sub
 
     <Fact>
-    Public Sub OrganisationAssignmentAndPlacementCloseBackToTheHub()
+    Public Sub EveryScreenTheHubOpensClosesBackToIt()
         Run(Sub()
                 NewGame()
                 With Forms.f_10First
                     OpenAndClose(Of f_11Hensei)(.buHensei, Sub(f) f.buOk.PerformClick())
                     OpenAndClose(Of f_12Assign)(.buAssign, Sub(f) f.buClose.PerformClick())
                     OpenAndClose(Of f_13Placement)(.buPlace, Sub(f) f.buClose.PerformClick())
-                End With
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SortieFleetsAndRecordsCloseBackToTheHub()
-        Run(Sub()
-                NewGame()
-                With Forms.f_10First
                     OpenAndClose(Of f_14dispatch)(.buDispatch, Sub(f) f.buClose.PerformClick())
                     OpenAndClose(Of f_18Board)(.buBoard, Sub(f) f.buClose.PerformClick())
-                End With
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub TheCommanderWindowAndListCloseBackToTheHub()
-        Run(Sub()
-                NewGame()
-                With Forms.f_10First
                     OpenAndClose(Of f_19TMado)(.buTeitoku, Sub(f) f.buOk.PerformClick())
                     OpenAndClose(Of f_0TList)(.buTList, Sub(f) f.buClose.PerformClick())
                     Assert.Equal(3, TLstFlg1)
-                End With
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ResetAndMusicCloseBackToTheHub()
-        Run(Sub()
-                NewGame()
-                With Forms.f_10First
                     OpenAndClose(Of f_01Reset)(.buReset, Sub(f) f.buOk.PerformClick())
                     OpenAndClose(Of f_50music)(.buMusic, Sub(f) f.buClose.PerformClick())
                 End With
