@@ -311,7 +311,7 @@ en:
                 buSp3.BackColor = Color.WhiteSmoke
             Case 3
                 ' buSp3 toggles pause: when stopped it resumes at the current interval, otherwise
-                ' it stops the timer, after drawing the knob (TimBarDisp restarts it below C_TimMax).
+                ' it stops the timer, after drawing the knob at the bar's end, which sets C_TimMax (TimBarDisp restarts it below).
                 If Not bTimer.Enabled Then
                     buSp3.BackColor = Color.WhiteSmoke
                     m_Common.GC.TimerInterval = bTimer.Interval
@@ -320,7 +320,7 @@ en:
                     TimBarDisp(bTimer.Interval * pW)
                 Else
                     sender.backcolor = Color.PaleTurquoise
-                    TimBarDisp(nfl)
+                    TimBarDisp(TimBar.Width)
                     lCTime.Text = "Stop"
                     bTimer.Enabled = False
                 End If
