@@ -124,6 +124,7 @@ Public Class f_22MMap
         ' The result is held between ZMin and ZMax.
         GC.Dfby = GC.Dfby + e.Delta * -0.0005
         rMinMax(GC.Dfby, ZMin, ZMax)
+        f_20Battle.Dfby_Izon()
         f_20Battle.comGifDispBef()
         f_20Battle.l2Disp()
     End Sub
@@ -150,6 +151,7 @@ Public Class f_22MMap
                     drPos(0).y = e.Y
                     ZoomSt = GC.Dfby
                 End If
+                f_20Battle.Dfby_Izon()
                 f_20Battle.comGifDispBef()
                 f_20Battle.l2Disp()
             End If
