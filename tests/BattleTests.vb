@@ -127,6 +127,21 @@ Public Class BattleTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ZoomingWithTheWheelOverTheMiniMapKeepsTheShipsWhereThePointerFindsThem()
+        Run(Sub()
+                Sortie()
+                Forms.f_20Battle.bTimer.Enabled = False
+                For i = 1 To 3
+                    GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Forms.f_22MMap, {New MouseEventArgs(MouseButtons.None, 0, 50, 50, 120)})
+                Next
+                Assert.Equal(0.82, GC.Dfby, 3)
+                Assert.True(Drawn(UD(1).oVec.Vec.Now), "the ship is drawn away from its place")
+                Dim from = Screen(UD(0).oVec.Vec.Last)
+                Repeat(Sub() Mouse(Forms.f_20Battle.iBack, "Move", from.X, from.Y), Function() clNML = 2)
+            End Sub)
+    End Sub
+
     ''' <summary>New game; fleet 2 withdrawn in the dispatch (a right click on its card), two deployed; pSetup, then 出撃 until the battle runs.</summary>
     Private Sub Sortie(Optional pSetup As Action = Nothing)
         NewGame()
