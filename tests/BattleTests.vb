@@ -157,11 +157,11 @@ Public Class BattleTests
         Pump(Function() Forms.f_20Battle.bTimer.Enabled)
     End Sub
 
-    ''' <summary>The enemy's fleets deployed just ahead of the player's.</summary>
-    Private Sub EnemyNear()
+    ''' <summary>The enemy's fleets deployed just ahead of the player's (at 8600), at x = pX.</summary>
+    Private Sub EnemyNear(Optional pX As Integer = 8000)
         For k = 0 To 1
             With ffiAlloD(1, GC.SelStage).Dat(k).oVec.Vec
-                .Now.x = 8000 : .Last.x = 8000
+                .Now.x = pX : .Last.x = pX
             End With
         Next
     End Sub
@@ -169,7 +169,7 @@ Public Class BattleTests
     ''' <summary>Side pSide's flagship unit brings only 3 ships; the battle runs at the fastest speed until the assessment opens.</summary>
     Private Sub FightOut(pSide As Integer)
         Sortie(Sub()
-                   EnemyNear()
+                   EnemyNear(8300)
                    ffiFD(pSide, ffiAlloD(pSide, GC.SelStage).Dat(0).FID).UD(0).D_Ships(0) = 3
                End Sub)
         Forms.f_20Battle.buSp0.PerformClick()
