@@ -1,0 +1,174 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+
+''' <summary>The assessment f_39Assesse2 and the loot cards f_49Kakutoku2, from the battle's end back to the hub (issue 8).</summary>
+Public Class AssessmentTests
+    <Fact>
+    Public Sub AWonBattleShowsBothSidesLossesAndCreditsAndClaimsReparations()
+        Dim yosan As Long
+        Run(Sub()
+                Fight(False, Sub() yosan = GC.A_Yosan)
+                Assert.Equal(0, VicFlg)
+                Assert.Contains(Messages, Function(m) m.Contains("勝利"))
+                Assert.Contains(Messages, Function(m) m.StartsWith("損害状況に応じた賠償金を請求しました。"))
+                Assert.True(GC.A_Yosan > yosan)
+                Assert.Contains("," & GC.A_Yosan & ",", File.ReadAllText(Saved("CoD.dat")))
+                With Forms.f_39Assesse2
+                    Assert.StartsWith(BMst(GC.SelStage).A_Name, .lTime.Text)
+                    For Each s In {0, 1}
+                        Dim info = DirectCast(Field(Forms.f_39Assesse2, "lInfo"), Label())(s).Text
+                        Dim side = UD.Where(Function(u) u.A_Side = s)
+                        Assert.Equal(side.Sum(Function(u) CInt(u.D_Ships(0))), Figure(info, "艦艇"))
+                        Assert.Equal(side.Sum(Function(u) CInt(u.D_Ships(0) - u.D_Ships(1))), Figure(info, "撃沈"))
+                    Next
+                    Assert.True(Figure(.lInfo1.Text, "撃沈") > 0)
+                    ' The player's fleets earn the win's credits; the bars are drawn against maxima that are not 0.
+                    Assert.Matches("^[\d,]+pts$", .lCredit0.Text)
+                    Assert.True(Figure(.lCredit0.Text, "") > 0)
+                    Assert.True(.iCredit0.Width > .iCredit1.Width)
+                    Assert.True(.p0.Width > .p1.Width And .p1.Width > 0)
+                End With
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACommanderWithEnoughMeritIsPromotedAndSavedInADat()
+        Dim ai As Integer, rank As Integer
+        Run(Sub()
+                Fight(False, Sub()
+                                 ai = rAUIDtoAi(FD(FDst(GC.PSide).st).AUID(0))
+                                 rank = AMst(ai).B_RankID(1)
+                                 ' One point short of the next rank's merit.
+                                 AMst(ai).C_Credit(1) = RMst(rank - 1).B_Raise(AMst(ai).A_Side) - 1
+                                 File.Delete(Saved("ADat.dat"))
+                             End Sub)
+                Assert.True(AMst(ai).B_RankID(1) < rank)
+                Assert.Contains(Messages, Function(m) m.Contains("昇進の辞令が届いています"))
+                Dim rec = File.ReadAllLines(Saved("ADat.dat"), Text.Encoding.GetEncoding("shift_jis")).Single(Function(l) l.StartsWith(AMst(ai).A_UniID & ",")).Split(","c)
+                Assert.Equal({CStr(AMst(ai).B_RankID(1)), CStr(AMst(ai).C_Credit(1))}, {rec(5), rec(6)})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheLootCardsAreDealtAfreshAndAFlippedCardsPrizeIsGrantedAndSaved()
+        Dim dealt = False, closed = False, yosan As Long, won As New List(Of GetItemData)
+        Run(Sub()
+                Fight(False, Sub()
+                                 ' The login bonus's cards were shown before; the battle's are dealt face down anew.
+                                 OnForm(Of f_49Kakutoku2)(Sub(f)
+                                                              dealt = GetI = 0 And GetID.All(Function(x) CInt(x) = -1) And Not f.buClose.Visible
+                                                              yosan = GC.A_Yosan
+                                                              For Each n In {"CoD.dat", "SDat.dat", "ADat.dat", "IcDat.dat"}
+                                                                  File.Delete(Saved(n))
+                                                              Next
+                                                              For i = 1 To 20
+                                                                  If f_49EnFlg <> 4 Then TurnCard(f, 0)
+                                                              Next
+                                                              won = GetID.Take(GetI).Select(Function(k) preGItem(CInt(k))).ToList()
+                                                              Click(f.buClose)
+                                                              closed = Not f.Visible
+                                                          End Sub, Function(f) f_49EnFlg = 2)
+                             End Sub)
+                Assert.True(dealt, "not dealt afresh")
+                Assert.True(closed, "not closed")
+                Assert.NotEmpty(won)
+                For Each c In won
+                    Select Case c.I_ID
+                        Case 0 : Assert.Equal(1, SMst1(0, c.A_ID).B_CanDo) : Assert.True(File.Exists(Saved("SDat.dat")))
+                        Case 1 : Assert.Equal(1, AMst(c.A_ID).B_CanDo) : Assert.True(File.Exists(Saved("ADat.dat")))
+                        Case 6 : Assert.Contains("," & GC.A_Yosan & ",", File.ReadAllText(Saved("CoD.dat")))
+                        Case Else
+                            Assert.Contains(IcDat, Function(x) x.A_UniID = c.Icon.A_UniID)
+                            Assert.Contains(c.Icon.A_UniID, File.ReadAllText(Saved("IcDat.dat")))
+                    End Select
+                Next
+                Assert.Equal(won.Where(Function(c) c.I_ID = 6).Sum(Function(c) c.C_Num * 100000000L), GC.A_Yosan - yosan)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheLootInformationShowsTheSameCardsAgainAndGrantsNothingTwice()
+        Dim shown = "", again As Object() = Nothing
+        Run(Sub()
+                Fight(False)
+                Dim ids = GetID.ToArray(), yosan = GC.A_Yosan
+                OnForm(Of f_49Kakutoku2)(Sub(f)
+                                             shown = f.lMsg.Text
+                                             again = GetID.ToArray()
+                                             Click(f.buClose)
+                                         End Sub)
+                Click(Forms.f_39Assesse2.buKInfo)
+                Assert.Contains("獲得物確認", shown)
+                Assert.Equal(ids, again)
+                Assert.Equal(yosan, GC.A_Yosan)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewBattleReturnsToTheHubWithTheNextStageOpenOnlyAfterTheFurthestStage()
+        Run(Sub()
+                Fight(False)
+                Assert.Equal(1, GC.StageFlg)
+                Click(Forms.f_39Assesse2.buNext)
+                Pump(Function() Forms.f_10First.Visible)
+                Assert.Empty(Application.OpenForms.OfType(Of f_39Assesse2)())
+                With Forms.f_10First
+                    Mouse(.iBMap, "Up", CInt(BMst(1).A_Pos.x), CInt(BMst(1).A_Pos.y))
+                    Assert.Equal(1, GC.SelStage)
+                    Assert.StartsWith("2 " & BMst(1).A_Name, .lInfo.Text)
+                    ' A second win, on stage 1 again, opens no further stage.
+                    Mouse(.iBMap, "Up", CInt(BMst(0).A_Pos.x), CInt(BMst(0).A_Pos.y))
+                End With
+                Battle(1 - GC.PSide)
+                Assert.Equal(1, GC.StageFlg)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ALostBattleShowsTheLossAndItsReparationsAreSaved()
+        Dim yosan As Long, n As Integer
+        Run(Sub()
+                Fight(True, Sub()
+                                yosan = GC.A_Yosan
+                                n = GC.A_BattleCnt
+                            End Sub)
+                Assert.Equal(2, VicFlg)
+                Assert.Contains(Messages, Function(m) m.Contains("敗北"))
+                Assert.Contains(Messages, Function(m) m.StartsWith("与えた損害に応じた賠償金が請求されました。"))
+                Dim info = DirectCast(Field(Forms.f_39Assesse2, "lInfo"), Label())(GC.PSide).Text
+                Assert.True(Figure(info, "撃沈") > 0)
+                Assert.False(Forms.f_39Assesse2.buKInfo.Visible)
+                Assert.Equal(0, f_49EnFlg)
+                Assert.Equal(0, GC.StageFlg)
+                Dim paid = yosan - GC.A_Yosan
+                Assert.True(paid > 0)
+                StartTitle(True)
+                Assert.Equal(yosan - paid, GC.A_Yosan)
+                Assert.Equal(n + 1, GC.A_BattleCnt)
+            End Sub)
+    End Sub
+
+    ''' <summary>A new game and a battle from its hub (see Battle).</summary>
+    Private Sub Fight(pPlayerLoses As Boolean, Optional pSetup As Action = Nothing)
+        NewGame()
+        Battle(If(pPlayerLoses, GC.PSide, 1 - GC.PSide), pSetup)
+    End Sub
+
+    ''' <summary>出撃 on the selected stage with the deployed fleets; pSetup runs in the battle, then side pLoser's flagship unit has lost its last ship, so the next tick ends the battle; the assessment runs until 新たなる戦いへ shows.</summary>
+    Private Sub Battle(pLoser As Integer, Optional pSetup As Action = Nothing)
+        Click(Forms.f_10First.buSyutugeki)
+        Pump(Function() Forms.f_20Battle.bTimer.Enabled)
+        If pSetup IsNot Nothing Then pSetup()
+        UD(UDst(pLoser).st).D_Ships(1) = 0
+        Pump(Function() Application.OpenForms.OfType(Of f_39Assesse2)().Any(Function(x) x.buNext.Visible), 60)
+    End Sub
+
+    Private Function Saved(pName As String) As String
+        Return Path.Combine(Folder, "SaveD", pName)
+    End Function
+
+    ''' <summary>The number after pLabel in the text pText (e.g. "撃沈    200隻").</summary>
+    Private Function Figure(pText As String, pLabel As String) As Integer
+        Return CInt(Regex.Match(pText, pLabel & "\s*([\d,]+)").Groups(1).Value.Replace(",", ""))
+    End Function
+End Class
