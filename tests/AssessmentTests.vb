@@ -72,17 +72,19 @@ Public Class AssessmentTests
                 Assert.True(dealt, "not dealt afresh")
                 Assert.True(closed, "not closed")
                 Assert.NotEmpty(won)
-                For Each c In won
-                    Select Case c.I_ID
-                        Case 0 : Assert.Equal(1, SMst1(0, c.A_ID).B_CanDo) : Assert.True(File.Exists(Saved("SDat.dat")))
-                        Case 1 : Assert.Equal(1, AMst(c.A_ID).B_CanDo) : Assert.True(File.Exists(Saved("ADat.dat")))
-                        Case 6 : Assert.Contains("," & GC.A_Yosan & ",", File.ReadAllText(Saved("CoD.dat")))
-                        Case Else
-                            Assert.Contains(IcDat, Function(x) x.A_UniID = c.Icon.A_UniID)
-                            Assert.Contains(c.Icon.A_UniID, File.ReadAllText(Saved("IcDat.dat")))
-                    End Select
-                Next
+                won.ForEach(AddressOf Granted)
                 Assert.Equal(won.Where(Function(c) c.I_ID = 6).Sum(Function(c) c.C_Num * 100000000L), GC.A_Yosan - yosan)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheLoginBonusCardsOfANewGameAreAllGrantedThroughTheSameForm()
+        Run(Sub()
+                NewGame()
+                Assert.Contains(Messages, Function(m) m.Contains("3Daysボーナス"))
+                Assert.Equal(4, f_49EnFlg)
+                Assert.Equal(Enumerable.Range(0, preGItem.Length), GetID.Select(Function(x) CInt(x)))
+                preGItem.ToList().ForEach(AddressOf Granted)
             End Sub)
     End Sub
 
@@ -161,6 +163,21 @@ Public Class AssessmentTests
         If pSetup IsNot Nothing Then pSetup()
         UD(UDst(pLoser).st).D_Ships(1) = 0
         Pump(Function() Application.OpenForms.OfType(Of f_39Assesse2)().Any(Function(x) x.buNext.Visible), 60)
+    End Sub
+
+    ''' <summary>The prize of card pCard is in the program's data and in its save file.</summary>
+    Private Sub Granted(pCard As GetItemData)
+        With pCard
+            Select Case .I_ID
+                Case 0 : Assert.Equal(1, SMst1(0, .A_ID).B_CanDo) : Assert.True(File.Exists(Saved("SDat.dat")))
+                Case 1 : Assert.Equal(1, AMst(.A_ID).B_CanDo) : Assert.Contains(AMst(.A_ID).A_UniID & ",1,", File.ReadAllText(Saved("ADat.dat")))
+                Case 6 : Assert.Contains("," & GC.A_Yosan & ",", File.ReadAllText(Saved("CoD.dat")))
+                Case Else
+                    Dim uid = .Icon.A_UniID
+                    Assert.Contains(IcDat, Function(x) x.A_UniID = uid)
+                    Assert.Contains(uid, File.ReadAllText(Saved("IcDat.dat")))
+            End Select
+        End With
     End Sub
 
     Private Function Saved(pName As String) As String
