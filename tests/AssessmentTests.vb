@@ -107,7 +107,7 @@ Public Class AssessmentTests
     End Sub
 
     <Fact>
-    Public Sub NewBattleReturnsToTheHubWithTheNextStageOpenOnlyAfterTheFurthestStage()
+    Public Sub NewBattleReturnsToTheHubWithTheNextStageOpen()
         Run(Sub()
                 Fight(False)
                 Assert.Equal(1, GC.StageFlg)
@@ -118,10 +118,17 @@ Public Class AssessmentTests
                     Mouse(.iBMap, "Up", CInt(BMst(1).A_Pos.x), CInt(BMst(1).A_Pos.y))
                     Assert.Equal(1, GC.SelStage)
                     Assert.StartsWith("2 " & BMst(1).A_Name, .lInfo.Text)
-                    ' A second win, on stage 1 again, opens no further stage.
-                    Mouse(.iBMap, "Up", CInt(BMst(0).A_Pos.x), CInt(BMst(0).A_Pos.y))
                 End With
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WinningAStageShortOfTheFurthestOpensNoFurtherStage()
+        Run(Sub()
+                NewGame()
+                GC.StageFlg = 1
                 Battle(1 - GC.PSide)
+                Assert.Equal(0, GC.SelStage)
                 Assert.Equal(1, GC.StageFlg)
             End Sub)
     End Sub
