@@ -1,0 +1,166 @@
+Imports System.IO
+
+''' <summary>The fleet screens the hub opens: organisation f_11Hensei, assignment f_12Assign, placement f_13Placement, sortie fleets f_14dispatch (issue 6).</summary>
+Public Class FleetTests
+    ''' <summary>Centre of cell (pC, pR) on f_11Hensei's formation board.</summary>
+    Private Function Cell(pC As Integer, pR As Integer) As Point
+        Return New Point(pC * m_frm1.masuwh + m_frm1.masuwh \ 2, pR * m_frm1.masuwh + m_frm1.masuwh \ 2)
+    End Function
+
+    Private Function At(pU As UnitData) As Point
+        Return New Point(pU.oVec.Vec.relPos.x, pU.oVec.Vec.relPos.y)
+    End Function
+
+    ''' <summary>A quick press and release on f_11Hensei's board at pFrom, released at pTo (a drag) if given.</summary>
+    Private Sub Board(f As f_11Hensei, pFrom As Point, Optional pButton As MouseButtons = MouseButtons.Left, Optional pTo As Point? = Nothing)
+        Dim t = If(pTo, pFrom)
+        Mouse(f.iJin, "Down", pFrom.X, pFrom.Y, pButton)
+        Mouse(f.iJin, "Up", t.X, t.Y, pButton)
+    End Sub
+
+    ''' <summary>Picks on f_11Hensei's palette the pN-th shown ship type with stock left (pLeft False: with none), and returns that type.</summary>
+    Private Function PickType(f As f_11Hensei, pN As Integer, Optional pLeft As Boolean = True) As Integer
+        Mouse(f.buSID, "Move", 5, 5)
+        Dim bu = f.panShips.Controls.OfType(Of Button)().Where(Function(x) x.Visible AndAlso (CInt(x.Text) > 0) = pLeft).OrderBy(Function(x) x.Name).ElementAt(pN)
+        Mouse(bu, "Up", 5, 5)
+        ' The button shows the stock left of the type it picks.
+        Assert.Equal(CStr(SMst1(SelSide, f11_SID(SelSide)).C_Hoyuu(2)), bu.Text)
+        Return f11_SID(SelSide)
+    End Function
+
+    ''' <summary>The hub's button pBu opens screen T; once its help boxes are answered pAct runs on it as a player acts, and must close it (a failure closes it and is raised here).</summary>
+    Private Sub OnScreen(Of T As Form)(pBu As Button, pAct As Action(Of T))
+        Dim seen = False, act As Action(Of T) = Nothing, err As Exception = Nothing
+        act = Sub(f)
+                  If Not f.Enabled Then OnForm(act, Function(x) x.Enabled) : Return
+                  seen = True
+                  Try
+                      pAct(f)
+                  Catch ex As Exception
+                      err = ex
+                      f.Dispose()
+                  End Try
+              End Sub
+        OnForm(act, Function(f) f.Enabled)
+        Click(pBu)
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        Assert.True(seen, GetType(T).Name & " did not open")
+        Assert.Empty(Application.OpenForms.OfType(Of T)())
+    End Sub
+
+    Private Function Squadrons(pFi As Integer) As String
+        Return String.Join(" ", ffiFD(SelSide, pFi).UD.Select(Function(u) u.B_SID & ":" & u.D_Ships(0) & "@" & u.oVec.Vec.relPos.x & "," & u.oVec.Vec.relPos.y))
+    End Function
+
+    ''' <summary>A restart over the saved data, continued to the hub.</summary>
+    Private Sub Restart()
+        StartTitle(True)
+        Click(Forms.f_00Title.bu1)
+        Pump(Function() Forms.f_10First.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub OrganisingAFleetShowsOnTheHubAndAfterARestart()
+        Run(Sub()
+                NewGame()
+                Dim after = ""
+                OnScreen(Of f_11Hensei)(Forms.f_10First.buHensei,
+                    Sub(f)
+                        f.bu0.PerformClick()
+                        Dim ud = ffiFD(SelSide, 0).UD
+                        ' Two squadrons (slots 8 and 9) are taken off, then one of each of two types put back.
+                        Board(f, At(ud(9)), MouseButtons.Right)
+                        Board(f, At(ud(8)), MouseButtons.Right)
+                        Assert.Equal(0, ffiFD(SelSide, 0).UD(8).D_Ships(0) + ffiFD(SelSide, 0).UD(9).D_Ships(0))
+                        Dim t1 = PickType(f, 0), left1 = SMst1(SelSide, t1).C_Hoyuu(2)
+                        Board(f, Cell(1, 9))
+                        Dim t2 = PickType(f, 1)
+                        Board(f, Cell(9, 9))
+                        ud = ffiFD(SelSide, 0).UD
+                        Assert.Equal({t1, SMst1(SelSide, t1).C_Fleet(0), t2, SMst1(SelSide, t2).C_Fleet(0)}, {ud(8).B_SID, ud(8).D_Ships(0), ud(9).B_SID, ud(9).D_Ships(0)})
+                        Assert.Equal(left1 - 1, SMst1(SelSide, t1).C_Hoyuu(2))
+                        ' A drag moves slot 9 to another cell, snapped to its centre.
+                        Board(f, Cell(9, 9), pTo:=Cell(9, 1) + New Size(3, -4))
+                        Assert.Equal(Cell(9, 1), At(ffiFD(SelSide, 0).UD(9)))
+                        ' A click on the formation strip's middle thumbnail places all ten squadrons as it shows.
+                        Mouse(f.iSJBook, "Move", f.iSJBook.Width \ 2, f.iSJBook.Height \ 2)
+                        Dim js = CInt(Field(f, "SelJS"))
+                        Assert.True(js > -1)
+                        ' A second click on it takes its ship types too.
+                        For i = 1 To 2
+                            Mouse(f.iSJBook, "Down", f.iSJBook.Width \ 2, f.iSJBook.Height \ 2)
+                            Mouse(f.iSJBook, "Up", f.iSJBook.Width \ 2, f.iSJBook.Height \ 2)
+                            ud = ffiFD(SelSide, 0).UD
+                            Assert.Equal(JMst(js).B_Pos.Select(Function(p) p.x & "," & p.y), ud.Select(Function(u) u.oVec.Vec.relPos.x & "," & u.oVec.Vec.relPos.y))
+                        Next
+                        Assert.Equal(JMst(js).B_SID, ud.Select(Function(u) u.B_SID))
+                        after = Squadrons(0)
+                        File.Delete(Path.Combine(Folder, "SaveD", "ffFleetD.dat"))
+                        f.buOk.PerformClick()
+                    End Sub)
+                Assert.Equal(after, Squadrons(0))
+                Restart()
+                Assert.Equal(after, Squadrons(0))
+            End Sub)
+    End Sub
+    <Fact>
+    Public Sub AShipTypeWithNoStockLeftIsNotPlaced()
+        Run(Sub()
+                NewGame()
+                OnScreen(Of f_11Hensei)(Forms.f_10First.buHensei,
+                    Sub(f)
+                        f.bu0.PerformClick()
+                        For u = 9 To 3 Step -1
+                            Board(f, At(ffiFD(SelSide, 0).UD(u)), MouseButtons.Right)
+                        Next
+                        Assert.Equal(3, ffiFD(SelSide, 0).UD.Count(Function(u) u.D_Ships(0) > 0))
+                        ' The type with the least stock left is placed until none is left.
+                        Dim t = Enumerable.Range(0, 6).Where(Function(i) SMst1(SelSide, i).C_Hoyuu(2) > 0).OrderBy(Function(i) SMst1(SelSide, i).C_Hoyuu(2)).First()
+                        Dim n = SMst1(SelSide, t).C_Hoyuu(2)
+                        Assert.InRange(n, 1, 7)
+                        Dim bu = f.panShips.Controls("buS" & Array.IndexOf(DirectCast(Field(f, "pr_HaveShips"), Integer()), t))
+                        Mouse(f.buSID, "Move", 5, 5)
+                        Mouse(bu, "Up", 5, 5)
+                        For i = 1 To n
+                            Board(f, Cell(i, 10))
+                        Next
+                        Assert.Equal("0", bu.Text)
+                        ' One more squadron takes another type that has stock; a squadron of another type is not repainted.
+                        Board(f, Cell(0, 0))
+                        Dim last = ffiFD(SelSide, 0).UD(3 + n)
+                        Assert.True(last.D_Ships(0) > 0)
+                        Assert.NotEqual(t, last.B_SID)
+                        Board(f, At(last))
+                        Assert.NotEqual(t, ffiFD(SelSide, 0).UD(3 + n).B_SID)
+                        Assert.Equal(0, SMst1(SelSide, t).C_Hoyuu(2))
+                        f.buOk.PerformClick()
+                    End Sub)
+                Assert.All(Enumerable.Range(0, 6), Sub(i) Assert.True(SMst1(SelSide, i).C_Hoyuu(2) >= 0))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AssigningAndClearingACommanderOnAFleetShowsOnTheHub()
+        Run(Sub()
+                NewGame()
+                Dim uid = ""
+                OnScreen(Of f_11Hensei)(Forms.f_10First.buHensei,
+                    Sub(f)
+                        f.bu3.PerformClick()
+                        Assert.Equal(3, SelFi(SelSide))
+                        Assert.NotEqual("", ffiFD(SelSide, 3).AUID(0))
+                        Mouse(f.iFace0, "Up", 5, 5, MouseButtons.Right)
+                        Assert.Equal("", ffiFD(SelSide, 3).AUID(0))
+                        PickCard(0, 0)
+                        Mouse(f.iFace0, "Up", 5, 5)
+                        uid = ffiFD(SelSide, 3).AUID(0)
+                        Assert.NotEqual("", uid)
+                        Assert.Contains(retName_AUID(uid, 1, ""), f.lN0.Text)
+                        f.buOk.PerformClick()
+                    End Sub)
+                Assert.Contains(retName_AUID(uid, 1, ""), Forms.f_10First.lInfo.Text)
+                Restart()
+                Assert.Equal(uid, ffiFD(SelSide, 3).AUID(0))
+            End Sub)
+    End Sub
+End Class
