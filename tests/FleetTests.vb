@@ -163,4 +163,65 @@ Public Class FleetTests
                 Assert.Equal(uid, ffiFD(SelSide, 3).AUID(0))
             End Sub)
     End Sub
+
+    ''' <summary>On f_12Assign, the pointer over post pPost's face, then released with pButton.</summary>
+    Private Sub Post(f As f_12Assign, pPost As Integer, pButton As MouseButtons)
+        Dim c = eiFaP(pPost).Ce
+        Mouse(f.iPic, "Move", CInt(c.x), CInt(c.y))
+        Mouse(f.iPic, "Up", CInt(c.x), CInt(c.y), pButton)
+    End Sub
+
+    ''' <summary>On f_12Assign, preset pDi is checked by the pointer and clicked, and 登録 (pSave) or 読込 on its panel.</summary>
+    Private Sub Preset(f As f_12Assign, pDi As Integer, pSave As Boolean)
+        Dim rb = DirectCast(f.paRbDat.Controls("rbDat" & RetStr0(pDi, 2)), RadioButton)
+        Mouse(rb, "Move", 5, 5)
+        Mouse(rb, "Down", 5, 5)
+        Mouse(rb, "Up", 5, 5)
+        Assert.True(f.paSelect.Visible)
+        Dim bu = If(pSave, f.buSave, f.buLoad)
+        Mouse(bu, "Move", 5, 5)
+        bu.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AnAssignmentPresetIsSavedAndLoaded()
+        Run(Sub()
+                NewGame()
+                Dim fleet = DirectCast(ffiFD(SelSide, 0).AUID.Clone(), String())
+                OnScreen(Of f_12Assign)(Forms.f_10First.buAssign,
+                    Sub(f)
+                        f.rbFNo0.PerformClick()
+                        Preset(f, 1, True)
+                        ' The staff are cleared post by post, then the preset brings them back.
+                        Post(f, 1, MouseButtons.Right)
+                        Post(f, 0, MouseButtons.Right)
+                        Assert.Equal({"", ""}, ffiFD(SelSide, 0).AUID.Take(2))
+                        Preset(f, 1, False)
+                        Assert.Equal(fleet, ffiFD(SelSide, 0).AUID)
+                        File.Delete(Path.Combine(Folder, "SaveD", "AssFlD.dat"))
+                        f.buClose.PerformClick()
+                    End Sub)
+                Assert.Contains(retName_AUID(fleet(0), 1, "-"), Forms.f_10First.lInfo.Text)
+                Dim saved = File.ReadAllLines(Path.Combine(Folder, "SaveD", "AssFlD.dat"), Text.Encoding.GetEncoding("shift_jis"))
+                Assert.Equal(String.Join(",", fleet), String.Join(",", saved(1).Split(","c).Skip(SelSide * 6).Take(6)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyFleetIsNotSavedAsAPreset()
+        Run(Sub()
+                NewGame()
+                OnScreen(Of f_12Assign)(Forms.f_10First.buAssign,
+                    Sub(f)
+                        f.rbFNo4.PerformClick()
+                        Post(f, 0, MouseButtons.Right)
+                        Assert.All(ffiFD(SelSide, 4).AUID, Sub(x) Assert.Equal("", x))
+                        Preset(f, 2, True)
+                        Assert.Contains("登録する艦隊別配属情報がありません。", Messages.Last())
+                        f.buClose.PerformClick()
+                    End Sub)
+                Dim saved = File.ReadAllLines(Path.Combine(Folder, "SaveD", "AssFlD.dat"))
+                Assert.Equal(",,,,,,,,,,,", saved(2))
+            End Sub)
+    End Sub
 End Class
