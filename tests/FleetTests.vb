@@ -224,4 +224,100 @@ Public Class FleetTests
                 Assert.Equal(",,,,,,,,,,,", saved(2))
             End Sub)
     End Sub
+
+    ''' <summary>Sortie slot pK of side SelSide on the selected stage: the fleet in it, -1 when empty.</summary>
+    Private Function Slot(pK As Integer) As Integer
+        Return ffiAlloD(SelSide, GC.SelStage).Dat(pK).FID
+    End Function
+
+    ''' <summary>On f_14dispatch, fleet card pFi is pressed at its centre, dragged by the pointer to pTo (client point), and released.</summary>
+    Private Sub Drag(f As f_14dispatch, pFi As Integer, pTo As Point)
+        Dim card = DirectCast(f.Controls("iFl" & RetStr0(pFi, 2)), Control)
+        Cursor.Position = f.PointToScreen(card.Location + New Size(card.Width \ 2, card.Height \ 2))
+        Mouse(card, "Down", card.Width \ 2, card.Height \ 2)
+        Cursor.Position = f.PointToScreen(pTo)
+        Pump(Function()
+                 Mouse(card, "Move", card.Width \ 2, card.Height \ 2)
+                 Return Math.Abs(card.Left + card.Width \ 2 - pTo.X) + Math.Abs(card.Top + card.Height \ 2 - pTo.Y) < 8
+             End Function, 5)
+        Mouse(card, "Up", card.Width \ 2, card.Height \ 2)
+    End Sub
+
+    Private Function Centre(c As Control) As Point
+        Return c.Location + New Size(c.Width \ 2, c.Height \ 2)
+    End Function
+
+    <Fact>
+    Public Sub TwoFleetsPutIntoSortieSlotsAndOneTakenOutAreSaved()
+        Run(Sub()
+                NewGame()
+                Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                OnScreen(Of f_14dispatch)(Forms.f_10First.buDispatch,
+                    Sub(f)
+                        Drag(f, 3, Centre(f.iGoFl3))
+                        Drag(f, 4, Centre(f.iGoFl4))
+                        Assert.Equal({0, 1, 2, 3, 4}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        ' A right click on a card in a slot takes it out.
+                        Mouse(f.iFl01, "Down", 5, 5, MouseButtons.Right)
+                        Mouse(f.iFl01, "Up", 5, 5, MouseButtons.Right)
+                        Assert.Equal({0, -1, 2, 3, 4}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        ' Dropped on a taken slot, a card swaps with the one there.
+                        Drag(f, 4, Centre(f.iGoFl0))
+                        Assert.Equal({4, -1, 2, 3, 0}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        File.Delete(Path.Combine(Folder, "SaveD", "ffAlloD.dat"))
+                        f.buClose.PerformClick()
+                    End Sub)
+                Restart()
+                Assert.Equal({4, -1, 2, 3, 0}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACardDroppedOffTheSlotsChangesNoSlot()
+        Run(Sub()
+                NewGame()
+                OnScreen(Of f_14dispatch)(Forms.f_10First.buDispatch,
+                    Sub(f)
+                        ' Inside the frame but between slots, then a fleet with no slot dragged out of the frame.
+                        Dim home = f.iFl03.Location
+                        Drag(f, 3, New Point(f.iWaku.Left + f.iWaku.Width \ 2, (f.iGoFl3.Bottom + f.iGoFl1.Top) \ 2))
+                        Assert.Equal(home, f.iFl03.Location)
+                        Drag(f, 3, New Point(f.iWaku.Right + 150, f.iWaku.Bottom - 30))
+                        Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        ' A fleet in a slot dragged out of the frame leaves it.
+                        Drag(f, 2, New Point(f.iWaku.Right + 150, f.iWaku.Bottom - 30))
+                        Assert.Equal({0, 1, -1, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        f.buClose.PerformClick()
+                    End Sub)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub APlacementPickedLoadsOnTheStage()
+        Run(Sub()
+                NewGame()
+                OnScreen(Of f_14dispatch)(Forms.f_10First.buDispatch,
+                    Sub(f)
+                        Mouse(f.iFl00, "Down", 5, 5, MouseButtons.Right)
+                        Mouse(f.iFl00, "Up", 5, 5, MouseButtons.Right)
+                        f.buClose.PerformClick()
+                    End Sub)
+                Assert.Equal(-1, Slot(0))
+                OnScreen(Of f_13Placement)(Forms.f_10First.buPlace,
+                    Sub(f)
+                        Assert.Equal(GC.SelStage, f.cmbStage.SelectedIndex)
+                        ' Now is the placement last saved; No1 has nothing behind it and changes nothing.
+                        Click(f.rbDat00)
+                        Assert.Equal(-1, Slot(0))
+                        Click(f.rbDat01)
+                        Assert.Equal(-1, Slot(0))
+                        ' 初期化 brings back the stage's first placement.
+                        Click(f.rbDat08)
+                        Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+                        f.buClose.PerformClick()
+                    End Sub)
+                Restart()
+                Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
+            End Sub)
+    End Sub
 End Class

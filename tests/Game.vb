@@ -83,6 +83,8 @@ Module Game
         AlloDat = New ArrayList
         ' Nor has it read the saved commanders: the masters come first again, then SaveD\NAMst.dat after them.
         NAMstStartN = 0
+        ' Nor has its hub joined f_12Assign's fleets (fiFD) to the fleets read here; the last start's would copy its commanders over them.
+        ReDim fiFD(1, 4)
         ReadMsgData()
         ReadCo(GC, 0)
         ReadCo(GC, 1)
