@@ -1275,7 +1275,6 @@ Partial Class f_39Assesse2
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.Black
-        Me.ClientSize = New System.Drawing.Size(886, 553)
         Me.ControlBox = False
         Me.Controls.Add(Me.iFace045)
         Me.Controls.Add(Me.iFace145)
@@ -1371,6 +1370,7 @@ Partial Class f_39Assesse2
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "評価"
+        Me.ClientSize = New System.Drawing.Size(886, 553)
         CType(Me.iFace1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.iFace0, System.ComponentModel.ISupportInitialize).EndInit()
         Me.p1.ResumeLayout(False)

@@ -111,6 +111,8 @@ Public Class AssessmentTests
         Run(Sub()
                 Fight(False)
                 Assert.Equal(1, GC.StageFlg)
+                ' The button lies inside the window, where the player can click it.
+                Assert.InRange(Forms.f_39Assesse2.buNext.Bottom, 0, Forms.f_39Assesse2.ClientSize.Height)
                 Click(Forms.f_39Assesse2.buNext)
                 Pump(Function() Forms.f_10First.Visible)
                 Assert.Empty(Application.OpenForms.OfType(Of f_39Assesse2)())
