@@ -5,10 +5,12 @@ Partial Public Class f_19TMado
 
     ''' <summary>
     ''' Save first so that ReadIcDat reloads what was just written, and CreateIcDUIArr is rebuilt
-    ''' from that reloaded data.
+    ''' from that reloaded data. What the commanders wear (and rank and attribute changed by items)
+    ''' is in AMst, saved with them as f_01Reset and f_49Kakutoku2 save both.
     ''' </summary>
     Private Sub f_19TMado_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_Data.Save_IcDat()
+        m_Data.Save_ADat()
         m_Data.ReadIcDat()
         m_Data.CreateIcDUIArr()
     End Sub
