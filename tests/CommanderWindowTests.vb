@@ -38,7 +38,7 @@ Public Class CommanderWindowTests
                              Assert.Equal(first + 1, CInt(Field(f, "IcCatei")))
                              Assert.Equal(first + 1, f.sBar.Value)
                              Click(f.buIc02)
-                             Dim ici = Column(f, 0)
+                             Dim col = DirectCast(Field(f, "ColIc"), CateBetuIcon())(IcSor(CInt(Field(f, "IcCatei")) + 2).n), ici = col.id(col.ind + 2).n
                              Assert.Equal(2, IcDat(ici).B_IM.A_YID)
                              Hover(f, f.IcBook, IcCell(f, ici), 0)
                              Assert.Contains(IcDat(ici).B_IM.A_Name, f.lIc.Text)
@@ -47,21 +47,32 @@ Public Class CommanderWindowTests
     End Sub
 
     <Fact>
-    Public Sub AnIconDraggedOntoASlotIsWornAndARightClickTakesItOff()
+    Public Sub AnIconDraggedOntoASlotIsWornARightClickTakesItOffAndOneForOtherSlotsIsRefusedOrMoved()
         Run(Sub()
-                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.B_Eq = 1 And x.B_IM.A_YID = 1) > -1)
-                Dim ici = Catalogue(Function(x) x.B_IM.B_Eq = 1 And x.B_IM.A_YID = 1), ai = rAUIDtoAi(GC.PCUID)
-                Dim before = Abi(ai)
+                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.B_Eq = 1 And x.B_IM.A_YID = 1) > -1 And Catalogue(Function(x) x.B_IM.B_Eq = 2) > -1 And Catalogue(Function(x) x.B_IM.B_Eq = 0) > -1)
+                Dim ai = rAUIDtoAi(GC.PCUID), before = Abi(ai), slots = AMst(ai).iconD(0).IcUID
                 InWindow(Sub(f)
+                             Dim ici = Top(f, Function(x) x.B_IM.B_Eq = 1 And x.B_IM.A_YID = 1)
                              Equip(f, ici, 2)
-                             Assert.Equal(IcDat(ici).A_UniID, AMst(ai).iconD(0).IcUID(2))
+                             Assert.Equal(IcDat(ici).A_UniID, slots(2))
                              Assert.True(Abi(ai) > before)
                              Dim p = Slot(f, 2, f.EqBook)
                              Mouse(f.EqBook, "Down", p.X, p.Y, MouseButtons.Right)
                              Mouse(f.EqBook, "Up", p.X, p.Y, MouseButtons.Right)
-                             Assert.Equal("", AMst(ai).iconD(0).IcUID(2))
+                             Assert.Equal("", slots(2))
                              Assert.Equal(before, Abi(ai))
-                             Assert.True(f.Visible)
+                             ' An icon for the outer slots is refused on the core, or moved to the first free outer slot; one for the core only is moved there.
+                             Dim outer = Top(f, Function(x) x.B_IM.B_Eq = 2), core = Top(f, Function(x) x.B_IM.B_Eq = 0)
+                             AnswerMsg(False)
+                             Equip(f, outer, 0)
+                             Assert.Contains("Core以外の部位にしか", Messages.Last())
+                             Assert.All(slots, Sub(x) Assert.Equal("", x))
+                             Equip(f, outer, 0)
+                             Assert.Equal(IcDat(outer).A_UniID, slots(1))
+                             Equip(f, core, 2)
+                             Assert.Contains("Coreにしか", Messages.Last())
+                             Assert.Equal(IcDat(core).A_UniID, slots(0))
+                             Assert.Equal("", slots(2))
                          End Sub)
             End Sub)
     End Sub
@@ -69,11 +80,11 @@ Public Class CommanderWindowTests
     <Fact>
     Public Sub SellingAnIconAsksFirstThenRaisesTheBudgetAndARightClickLeavesSavingIt()
         Run(Sub()
-                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.A_YID < 5) > -1)
-                Dim ici = Catalogue(Function(x) x.B_IM.A_YID < 5), uid = IcDat(ici).A_UniID
-                Dim budget = GC.A_Yosan, price = retBaikyakuGaku(ici) * 10000
+                NewGameWithLoot(Function() Catalogue(Function(x) True) > -1)
+                Dim uid = "", budget = GC.A_Yosan, price = 0L
                 InWindow(Sub(f)
-                             Dim n = IcDat.Count(Function(x) x.B_IM.A_YID < 5)
+                             Dim ici = Top(f, Function(x) True), n = IcDat.Count(Function(x) x.B_IM.A_YID < 5)
+                             uid = IcDat(ici).A_UniID : price = retBaikyakuGaku(ici) * 10000
                              AnswerMsg(False)
                              Sell(f, ici)
                              Assert.Contains("を売却します", Messages.Last())
@@ -94,11 +105,12 @@ Public Class CommanderWindowTests
         Run(Sub()
                 Dim target As Func(Of iConData, Boolean) = Function(x) x.B_IM.A_YID = 1 And x.B_IM.B_Eq = 1 And x.C_Lv(0) < x.C_Lv(1)
                 NewGameWithLoot(Function() Catalogue(target) > -1 And Owned(iSAi.Lv) > -1)
-                Dim ici = Catalogue(target), book = Owned(iSAi.Lv)
-                Dim ai = rAUIDtoAi(GC.PCUID), hosei = ffiFD(0, 0).D_Hosei.Sum(), lv = reIcitoLv(ici)
+                Dim book = Owned(iSAi.Lv), ai = rAUIDtoAi(GC.PCUID), hosei = ffiFD(0, 0).D_Hosei.Sum()
                 Assert.Equal(GC.PCUID, ffiFD(0, 0).AUID(0))
                 InWindow(Sub(f)
+                             Dim ici = Top(f, target), lv = reIcitoLv(ici)
                              Equip(f, ici, 1)
+                             Assert.Equal(IcDat(ici).A_UniID, AMst(ai).iconD(0).IcUID(1))
                              Dim worn = Abi(ai)
                              Use(f, book, Slot(f, 1, f.LosBook), 5)
                              Assert.Contains("に使用します", Messages.Last())
@@ -114,8 +126,10 @@ Public Class CommanderWindowTests
     Public Sub WhatIsWornAndSoldIsStillThereAfterLeavingWith決定AndARestart()
         Run(Sub()
                 NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.B_Eq = 1) > -1 And Catalogue(Function(x) x.B_IM.B_Eq = 2) > -1)
-                Dim worn = IcDat(Catalogue(Function(x) x.B_IM.B_Eq = 1)).A_UniID, sold = IcDat(Catalogue(Function(x) x.B_IM.B_Eq = 2)).A_UniID
+                Dim worn = "", sold = ""
                 InWindow(Sub(f)
+                             worn = IcDat(Top(f, Function(x) x.B_IM.B_Eq = 1)).A_UniID
+                             sold = IcDat(Top(f, Function(x) x.B_IM.B_Eq = 2)).A_UniID
                              Equip(f, rIcUIDtoIci(worn), 3)
                              Sell(f, rIcUIDtoIci(sold))
                          End Sub)
@@ -131,22 +145,12 @@ Public Class CommanderWindowTests
     End Sub
 
     <Fact>
-    Public Sub AnIconMeantForOtherSlotsIsRefusedThereOrMovedWhereItFits()
+    Public Sub LootedIconsOfOneKindEachCountWithTheirOwnLevel()
         Run(Sub()
-                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.B_Eq = 2) > -1 And Catalogue(Function(x) x.B_IM.B_Eq = 0 And x.B_IM.A_YID < 5) > -1)
-                Dim outer = Catalogue(Function(x) x.B_IM.B_Eq = 2), core = Catalogue(Function(x) x.B_IM.B_Eq = 0 And x.B_IM.A_YID < 5)
-                Dim slots = AMst(rAUIDtoAi(GC.PCUID)).iconD(0).IcUID
+                NewGameWithLoot(Function() IcDat.Where(Function(x) x.B_IM.A_YID < 3).GroupBy(Function(x) x.B_IM.A_YID & "-" & x.B_IM.A_SyuID).Any(Function(g) g.Select(Function(x) reIcitoLv_IcD(x)).Distinct().Count() > 1))
                 InWindow(Sub(f)
-                             AnswerMsg(False)
-                             Equip(f, outer, 0)
-                             Assert.Contains("Core以外の部位にしか", Messages.Last())
-                             Assert.All(slots, Sub(x) Assert.Equal("", x))
-                             Equip(f, outer, 0)
-                             Assert.Equal(IcDat(outer).A_UniID, slots(1))
-                             Equip(f, core, 2)
-                             Assert.Contains("Coreにしか", Messages.Last())
-                             Assert.Equal(IcDat(core).A_UniID, slots(0))
-                             Assert.Equal("", slots(2))
+                             Equip(f, Top(f, Function(x) x.B_IM.B_Eq = 1), 1)
+                             Assert.All(IcDat.Where(Function(x) x.B_IM.A_YID < 3), Sub(x) Assert.Equal(Stats(x, 0) * reIcitoLv_IcD(x), Stats(x, 1)))
                          End Sub)
             End Sub)
     End Sub
@@ -163,10 +167,19 @@ Public Class CommanderWindowTests
         Assert.True(pHave(), "the loot did not give the icons needed")
     End Sub
 
-    ''' <summary>The first icon the player owns that pWhich accepts and that is the only one of its kind (so at the top of its catalogue column), or -1.</summary>
+    ''' <summary>The first catalogue icon the player owns that pWhich accepts, or -1.</summary>
     Private Shared Function Catalogue(pWhich As Func(Of iConData, Boolean)) As Integer
-        Return Array.FindIndex(IcDat, Function(x) x.A_UniID <> "" AndAlso Not x.D_Baikyaku AndAlso pWhich(x) AndAlso
-                                          IcDat.Count(Function(y) y.B_IM.A_YID = x.B_IM.A_YID And y.B_IM.A_SyuID = x.B_IM.A_SyuID) = 1)
+        Return Array.FindIndex(IcDat, Function(x) x.B_IM.A_YID < 5 AndAlso x.A_UniID <> "" AndAlso Not x.D_Baikyaku AndAlso pWhich(x))
+    End Function
+
+    ''' <summary>The first catalogue icon that pWhich accepts among those in the top two rows of their columns (all columns scroll there).</summary>
+    Private Shared Function Top(f As f_19TMado, pWhich As Func(Of iConData, Boolean)) As Integer
+        For Each c In DirectCast(Field(f, "ColIc"), CateBetuIcon())
+            For r = c.ind + 2 To Math.Min(c.ind + 3, UBound(c.id))
+                If Not IcDat(c.id(r).n).D_Baikyaku AndAlso pWhich(IcDat(c.id(r).n)) Then Return c.id(r).n
+            Next
+        Next
+        Throw New Exception("no such icon in the catalogue's top rows")
     End Function
 
     ''' <summary>The first consumable of kind pKind the player owns, or -1.</summary>
@@ -174,10 +187,12 @@ Public Class CommanderWindowTests
         Return Array.FindIndex(IcDat, Function(x) x.B_IM.A_YID = 5 AndAlso CInt(x.B_IM.A_SyuID) = pKind AndAlso Not x.D_SiyouZumi)
     End Function
 
+    Private Shared Function Stats(x As iConData, i As Integer) As Integer
+        Return x.B_IM.C_pCom(i) + x.B_IM.C_pMan(i) + x.B_IM.C_pInt(i) + x.B_IM.C_pMob(i) + x.B_IM.C_pAtt(i) + x.B_IM.C_pDef(i)
+    End Function
+
     Private Shared Function Abi(pAi As Integer) As Integer
-        With AMst(pAi)
-            Return .B_Com(2) + .B_Man(2) + .B_Int(2) + .B_Mob(2) + .B_Att(2) + .B_Def(2)
-        End With
+        Return AMst(pAi).B_Com(2) + AMst(pAi).B_Man(2) + AMst(pAi).B_Int(2) + AMst(pAi).B_Mob(2) + AMst(pAi).B_Att(2) + AMst(pAi).B_Def(2)
     End Function
 
     ''' <summary>Opens the window from the hub, runs pAct on it once its help box is answered, and leaves it with 決定.</summary>
@@ -199,21 +214,16 @@ Public Class CommanderWindowTests
         Assert.True(done, "the commander window did not open")
     End Sub
 
-    ''' <summary>Moves the pointer over pCtrl to p until the window's hit test reads pState (it skips a move now and then).</summary>
+    ''' <summary>Moves the pointer over pCtrl to p until the window's hit test reads pState (the window skips a move made on a round ten milliseconds, so each is made twice).</summary>
     Private Shared Sub Hover(f As f_19TMado, pCtrl As Control, p As PointF, pState As Integer)
         For i = 1 To 100
             Mouse(pCtrl, "Move", CInt(p.X), CInt(p.Y))
+            Threading.Thread.Sleep(2)
+            Mouse(pCtrl, "Move", CInt(p.X), CInt(p.Y))
             If CInt(Field(f, "clNML")) = pState Then Return
-            Threading.Thread.Sleep(1)
         Next
         Assert.Equal(pState, CInt(Field(f, "clNML")))
     End Sub
-
-    ''' <summary>The icon at the top of the catalogue's column pX, counted from the left edge.</summary>
-    Private Shared Function Column(f As f_19TMado, pX As Integer) As Integer
-        Dim c = Field(f, "ColIc")(IcSor(CInt(Field(f, "IcCatei")) + 2 + pX).n)
-        Return c.id(c.ind + 2).n
-    End Function
 
     ''' <summary>The centre of icon pIci in the catalogue (in one of its two top rows), scrolled with its bar until the icon's column shows.</summary>
     Private Shared Function IcCell(f As f_19TMado, pIci As Integer) As PointF
