@@ -515,6 +515,7 @@ Partial Public Class f_19TMado
     ''' looks for it; row 0 is the one the hit test reads. Sold and used items are left out.
     ''' </summary>
     Public Sub Disp_LosBook()
+        SetIconCount()
         lLosCnt.Text = pr_IconCnt(prC_Los) & "個"
         Dim bmp As New Bitmap(LosBook.Width, LosBook.Height)
         g = Graphics.FromImage(bmp)
