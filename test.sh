@@ -2,6 +2,8 @@
 # Builds the program and its tests, then runs the tests under Mono in a virtual display.
 set -euo pipefail
 cd "$(dirname "$0")"
+# No sound card here: ALSA plays into its null device (stubs/asound.conf).
+export ALSA_CONFIG_PATH="/usr/share/alsa/alsa.conf:$PWD/stubs/asound.conf"
 dotnet build tests/privaza.Tests.vbproj -nologo -v q
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e

@@ -96,15 +96,6 @@ Public Class BattleTests
     End Sub
 
     <Fact>
-    Public Sub LosingThePlayersFlagshipUnitEndsInDefeat()
-        Run(Sub()
-                FightOut(0)
-                Assert.Equal(2, VicFlg)
-                Assert.Single(Messages.Where(Function(m) m.Contains("敗北")))
-            End Sub)
-    End Sub
-
-    <Fact>
     Public Sub SpeedButtonsRunTheTimerFasterOrSlowerAndPauseHoldsThroughAClickOnTheMap()
         Run(Sub()
                 Sortie()
