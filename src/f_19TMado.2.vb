@@ -5,8 +5,8 @@ Partial Public Class f_19TMado
 
     ''' <summary>
     ''' Save first so that ReadIcDat reloads what was just written, and CreateIcDUIArr is rebuilt
-    ''' from that reloaded data. What the commanders wear (and rank and attribute changed by items)
-    ''' is in AMst, saved with them as f_01Reset and f_49Kakutoku2 save both.
+    ''' from that reloaded data. AMst holds what the commanders wear and what items changed on them,
+    ''' so it is saved too.
     ''' </summary>
     Private Sub f_19TMado_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_Data.Save_IcDat()

@@ -609,7 +609,7 @@ Partial Public Class f_20Battle
             End With
         Next
 
-        '艦と旗 全滅した部隊は薄く　旗0は空の画像GEmp
+        '艦と旗 全滅した部隊は薄く
         For i As Integer = 0 To UBound(UD)
             With UD(i)
                 If .D_Ships(0) > 0 Then
@@ -618,7 +618,7 @@ Partial Public Class f_20Battle
                     pr_toukado = 1
                     If .D_Ships(1) = 0 Then pr_toukado = 0.3
                     Common_GifDisp_Pos(g, GShip(.A_Side, .oVec.GID), pr_P0, .oVec.Vec.Ang, pr_by, Gen, False, pr_toukado)
-                    If .oVec.FlagID > 0 Then Common_GifDisp_Pos(g, GFlag(.A_Side, .oVec.FlagID), pr_P0, .oVec.Vec.Ang, pr_by, Gen, False, pr_toukado)
+                    If .oVec.FlagID > -1 Then Common_GifDisp_Pos(g, GFlag(.A_Side, .oVec.FlagID), pr_P0, .oVec.Vec.Ang, pr_by, Gen, False, pr_toukado)
                 End If
             End With
         Next

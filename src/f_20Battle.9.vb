@@ -311,7 +311,7 @@ en:
                 buSp3.BackColor = Color.WhiteSmoke
             Case 3
                 ' buSp3 toggles pause: when stopped it resumes at the current interval, otherwise
-                ' it stops the timer, after drawing the knob at the bar's end, which sets C_TimMax (TimBarDisp restarts it below).
+                ' it draws the knob at the bar's end (C_TimMax) and stops the timer.
                 If Not bTimer.Enabled Then
                     buSp3.BackColor = Color.WhiteSmoke
                     m_Common.GC.TimerInterval = bTimer.Interval

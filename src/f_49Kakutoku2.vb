@@ -501,8 +501,7 @@ Public Class f_49Kakutoku2
                     sKa(tmpN, 1)
                     tmp(2, no) = 1 'コード「1」で獲得済みとする
                     With preGItem(GetI)
-                        ' Copied as ReadIcDat does: an assigned structure shares the master's arrays, so all
-                        ' icons of a kind had one set of stats, that of the last one levelled.
+                        ' Copied as ReadIcDat does: assigned, the icon would share the master's arrays.
                         .Icon.B_IM.Initialize()
                         .Icon.B_IM.Initialize_B(UBound(IcMst(idn).B_Dou))
                         Copy_IcMst(.Icon.B_IM, IcMst(idn))
