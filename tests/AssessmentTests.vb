@@ -44,7 +44,7 @@ Public Class AssessmentTests
                              End Sub)
                 Assert.True(AMst(ai).B_RankID(1) < rank)
                 Assert.Contains(Messages, Function(m) m.Contains("昇進の辞令が届いています"))
-                Dim rec = File.ReadAllLines(Saved("ADat.dat"), Text.Encoding.GetEncoding("shift_jis")).Single(Function(l) l.StartsWith(AMst(ai).A_UniID & ",")).Split(","c)
+                Dim rec = File.ReadAllLines(Saved("ADat.dat"), Sjis).Single(Function(l) l.StartsWith(AMst(ai).A_UniID & ",")).Split(","c)
                 Assert.Equal({CStr(AMst(ai).B_RankID(1)), CStr(AMst(ai).C_Credit(1))}, {rec(5), rec(6)})
             End Sub)
     End Sub

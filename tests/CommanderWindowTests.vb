@@ -135,9 +135,7 @@ Public Class CommanderWindowTests
                          End Sub)
                 Dim budget = GC.A_Yosan
                 Forms.f_10First.Close()
-                StartTitle(True)
-                Click(Forms.f_00Title.bu1)
-                Pump(Function() Forms.f_10First.Visible)
+                ContinueGame()
                 Assert.Equal(-1, rIcUIDtoIci(sold))
                 Assert.Equal(worn, AMst(rAUIDtoAi(GC.PCUID)).iconD(0).IcUID(3))
                 Assert.Equal(budget, GC.A_Yosan)

@@ -3,7 +3,6 @@ Imports System.Reflection
 
 ''' <summary>The hub's debug tools: obstacle map editor, master-commander editor, old assessment (issue 11).</summary>
 Public Class DebugToolTests
-    Private Shared ReadOnly Sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
 
     ''' <summary>A new game in debug mode, set by the test after the start (nothing in the program sets it), up to the hub.</summary>
     Private Shared Sub DebugHub()

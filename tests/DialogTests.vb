@@ -2,7 +2,6 @@ Imports System.IO
 
 ''' <summary>The title's game start and the small screens: commander list, login bonus, records board, story, music, reset, web link (issue 10).</summary>
 Public Class DialogTests
-    Private Shared ReadOnly Sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
 
     ''' <summary>The next fMsg box whose text starts with pStart runs pAct, then is answered with OK.</summary>
     Private Shared Sub AtMessage(pStart As String, pAct As Action)

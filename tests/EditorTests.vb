@@ -62,7 +62,7 @@ Public Class EditorTests
 
     ''' <summary>The lines of SaveD\NAMst.dat, split into fields.</summary>
     Private Function NAMst() As List(Of String())
-        Return File.ReadAllLines(Path.Combine(Folder, "SaveD", "NAMst.dat"), Text.Encoding.GetEncoding("shift_jis")).
+        Return File.ReadAllLines(Path.Combine(Folder, "SaveD", "NAMst.dat"), Sjis).
             Where(Function(x) x <> "").Select(Function(x) x.Split(","c)).ToList()
     End Function
 

@@ -52,13 +52,6 @@ Public Class FleetTests
         Return String.Join(" ", ffiFD(SelSide, pFi).UD.Select(Function(u) u.B_SID & ":" & u.D_Ships(0) & "@" & u.oVec.Vec.relPos.x & "," & u.oVec.Vec.relPos.y))
     End Function
 
-    ''' <summary>A restart over the saved data, continued to the hub.</summary>
-    Private Sub Restart()
-        StartTitle(True)
-        Click(Forms.f_00Title.bu1)
-        Pump(Function() Forms.f_10First.Visible)
-    End Sub
-
     <Fact>
     Public Sub OrganisingAFleetShowsOnTheHubAndAfterARestart()
         Run(Sub()
@@ -99,7 +92,7 @@ Public Class FleetTests
                         f.buOk.PerformClick()
                     End Sub)
                 Assert.Equal(after, Squadrons(0))
-                Restart()
+                ContinueGame()
                 Assert.Equal(after, Squadrons(0))
             End Sub)
     End Sub
@@ -159,7 +152,7 @@ Public Class FleetTests
                         f.buOk.PerformClick()
                     End Sub)
                 Assert.Contains(retName_AUID(uid, 1, ""), Forms.f_10First.lInfo.Text)
-                Restart()
+                ContinueGame()
                 Assert.Equal(uid, ffiFD(SelSide, 3).AUID(0))
             End Sub)
     End Sub
@@ -202,7 +195,7 @@ Public Class FleetTests
                         f.buClose.PerformClick()
                     End Sub)
                 Assert.Contains(retName_AUID(fleet(0), 1, "-"), Forms.f_10First.lInfo.Text)
-                Dim saved = File.ReadAllLines(Path.Combine(Folder, "SaveD", "AssFlD.dat"), Text.Encoding.GetEncoding("shift_jis"))
+                Dim saved = File.ReadAllLines(Path.Combine(Folder, "SaveD", "AssFlD.dat"), Sjis)
                 Assert.Equal(String.Join(",", fleet), String.Join(",", saved(1).Split(","c).Skip(SelSide * 6).Take(6)))
             End Sub)
     End Sub
@@ -267,7 +260,7 @@ Public Class FleetTests
                         File.Delete(Path.Combine(Folder, "SaveD", "ffAlloD.dat"))
                         f.buClose.PerformClick()
                     End Sub)
-                Restart()
+                ContinueGame()
                 Assert.Equal({4, -1, 2, 3, 0}, Enumerable.Range(0, 5).Select(AddressOf Slot))
             End Sub)
     End Sub
@@ -316,7 +309,7 @@ Public Class FleetTests
                         Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
                         f.buClose.PerformClick()
                     End Sub)
-                Restart()
+                ContinueGame()
                 Assert.Equal({0, 1, 2, -1, -1}, Enumerable.Range(0, 5).Select(AddressOf Slot))
             End Sub)
     End Sub

@@ -19,6 +19,8 @@ Module Game
     ''' <summary>Texts of the fMsg boxes that the answerer answered, oldest first.</summary>
     Public ReadOnly Messages As New List(Of String)
     Public Folder As String
+    ''' <summary>The encoding of every data and save file.</summary>
+    Public ReadOnly Sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
     Private Deadline As DateTime
     Private MsgBoxButton As String = ""
 
@@ -277,6 +279,13 @@ Module Player
         StartTitle()
         PickCard(0, 0)
         Click(Forms.f_00Title.bu0)
+        Pump(Function() Forms.f_10First.Visible)
+    End Sub
+
+    ''' <summary>つづきから after a restart over the save data of the last start, up to the hub.</summary>
+    Public Sub ContinueGame()
+        StartTitle(True)
+        Click(Forms.f_00Title.bu1)
         Pump(Function() Forms.f_10First.Visible)
     End Sub
 End Module

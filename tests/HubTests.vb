@@ -12,9 +12,7 @@ Public Class HubTests
                 Assert.All(files, Sub(x) Assert.True(File.Exists(x), x))
                 Assert.Empty(Application.OpenForms)
 
-                StartTitle(True)
-                Click(Forms.f_00Title.bu1)
-                Pump(Function() Forms.f_10First.Visible)
+                ContinueGame()
                 Assert.Equal("A0003", GC.PCUID)
             End Sub)
     End Sub
