@@ -146,9 +146,9 @@ Partial Class f_10First
         Me.lbYou.BackColor = System.Drawing.Color.Black
         Me.lbYou.ForeColor = System.Drawing.Color.White
         Me.lbYou.IntegralHeight = False
-        Me.lbYou.Location = New System.Drawing.Point(957, 386)
+        Me.lbYou.Location = New System.Drawing.Point(808, 581)
         Me.lbYou.Name = "lbYou"
-        Me.lbYou.Size = New System.Drawing.Size(239, 60)
+        Me.lbYou.Size = New System.Drawing.Size(388, 55)
         Me.lbYou.TabIndex = 9
         Me.lbYou.TabStop = False
         '
@@ -156,9 +156,9 @@ Partial Class f_10First
         '
         Me.buSyutugeki.BackColor = System.Drawing.Color.Pink
         Me.buSyutugeki.ForeColor = System.Drawing.Color.Black
-        Me.buSyutugeki.Location = New System.Drawing.Point(957, 450)
+        Me.buSyutugeki.Location = New System.Drawing.Point(957, 386)
         Me.buSyutugeki.Name = "buSyutugeki"
-        Me.buSyutugeki.Size = New System.Drawing.Size(239, 59)
+        Me.buSyutugeki.Size = New System.Drawing.Size(239, 123)
         Me.buSyutugeki.TabIndex = 10
         Me.buSyutugeki.TabStop = False
         Me.buSyutugeki.Text = "出撃"
@@ -276,7 +276,7 @@ Partial Class f_10First
         '
         Me.buMapEdit.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buMapEdit.ForeColor = System.Drawing.Color.Black
-        Me.buMapEdit.Location = New System.Drawing.Point(808, 581)
+        Me.buMapEdit.Location = New System.Drawing.Point(3, 607)
         Me.buMapEdit.Name = "buMapEdit"
         Me.buMapEdit.Size = New System.Drawing.Size(74, 30)
         Me.buMapEdit.TabIndex = 20
@@ -288,7 +288,7 @@ Partial Class f_10First
         '
         Me.buEditPeru.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buEditPeru.ForeColor = System.Drawing.Color.Black
-        Me.buEditPeru.Location = New System.Drawing.Point(886, 581)
+        Me.buEditPeru.Location = New System.Drawing.Point(81, 607)
         Me.buEditPeru.Name = "buEditPeru"
         Me.buEditPeru.Size = New System.Drawing.Size(74, 30)
         Me.buEditPeru.TabIndex = 21
@@ -300,7 +300,7 @@ Partial Class f_10First
         '
         Me.buAssess.BackColor = System.Drawing.Color.WhiteSmoke
         Me.buAssess.ForeColor = System.Drawing.Color.Black
-        Me.buAssess.Location = New System.Drawing.Point(964, 581)
+        Me.buAssess.Location = New System.Drawing.Point(159, 607)
         Me.buAssess.Name = "buAssess"
         Me.buAssess.Size = New System.Drawing.Size(74, 30)
         Me.buAssess.TabIndex = 22
@@ -313,7 +313,7 @@ Partial Class f_10First
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.Black
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ClientSize = New System.Drawing.Size(1200, 614)
+        Me.ClientSize = New System.Drawing.Size(1200, 640)
         Me.Controls.Add(Me.buAssess)
         Me.Controls.Add(Me.buEditPeru)
         Me.Controls.Add(Me.buMapEdit)

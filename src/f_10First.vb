@@ -213,18 +213,13 @@ Public Class f_10First
 
     ''' <summary>
     ''' Brings fiFD (f_12Assign's fleets 0 to 4) up to ffiFD for pSide, -1 for both sides, and redraws
-    ''' the commanders. f_12Assign's preset load puts another array into fiFD; its names then go to
-    ''' the fleet, and fiFD takes the fleet's array again.
+    ''' the commanders.
     ''' </summary>
     Public Sub AssignSet_2(ByVal pSide As Integer)
         Dim s0 As Integer = 0, s1 As Integer = 1
         If pSide > -1 Then s0 = pSide : s1 = pSide
         For s As Integer = s0 To s1
             For i As Integer = 0 To 4
-                If fiFD(s, i).AUID IsNot ffiFD(s, i).AUID Then
-                    fiFD(s, i).AUID.CopyTo(ffiFD(s, i).AUID, 0)
-                    fiFD(s, i).AUID = ffiFD(s, i).AUID
-                End If
                 Set_ffFDtoFD(ffiFD(s, i), fiFD(s, i))
                 f12Ka(s, i) = (i <= Ret_FLN())
             Next

@@ -76,7 +76,6 @@ Partial Public Class f_11Hensei
             pub_SelAUID(SelSide) = ffiFD(SelSide, SelFi(SelSide)).AUID(SelFoi)
 
             TLstFlg1 = 1
-            ' Only posts 0-3 set a list ID. Posts 4 and 5 keep whatever TListID was set before.
             Select Case SelFoi
                 Case 0
                     TListID = 1 '壁紙カード一覧

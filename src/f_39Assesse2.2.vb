@@ -101,11 +101,10 @@ Partial Public Class f_39Assesse2
             FlSide(s, 0) = 0 : FlSide(s, 1) = 0 : f39FlC(s) = 0 : f39AdC(s) = 0
         Next
 
-        ' D_Ships(0) is the count at the start, D_Ships(1) the survivors. D_Ships(2) is the count
-        ' shown, which DispFleet002 brings down towards the survivors.
+        ' D_Ships(0) is the count at the start, D_Ships(1) the survivors. D_Ships(2), the count
+        ' shown, starts from D_Ships(0) (CountIniShips) and DispFleet002 brings it down.
         For i = 0 To UBound(UD)
             With UD(i)
-                .D_Ships(2) = .D_Ships(0)
                 sKa(FlSide(.A_Side, 0), .D_Ships(0))
                 sKa(FlSide(.A_Side, 1), .D_Ships(1))
             End With

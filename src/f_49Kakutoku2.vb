@@ -1115,8 +1115,6 @@ Public Class f_49Kakutoku2
             s = UBound(preGItem) + 1 & "枚のカードから" & noko & "枚をめくって獲得できます。" & NL(1)
         ElseIf f_49EnFlg = 4 Then
             s = "獲得物確認" & NL(1)
-            ' The final state closes on a click anywhere; the close button shows that it can.
-            buClose.Visible = True
         End If
         Dim hi As String = "①"
         ' AscW and ChrW count in Unicode, where the circled digits ① to ⑳ are consecutive.

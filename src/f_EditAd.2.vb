@@ -93,10 +93,6 @@ Partial Public Class f_EditAd
     ''' delete does, then the list is rebuilt.
     ''' </summary>
     Private Sub buSave_Click(sender As Object, e As EventArgs) Handles buSave.Click
-        If Trim(txtName0.Text) = "" Or Trim(txtName1.Text) = "" Then
-            Show_fMsg("氏名と略称を入力してください。", 0, 0, -1, -1, "001", 0, "", 1, "")
-            Exit Sub
-        End If
         pprADheGamendata(EADat(0))
         If EA_HenMode = 0 Then
             ReDim Preserve AMst(UBound(AMst) + 1)
@@ -164,6 +160,7 @@ Partial Public Class f_EditAd
         If Not FileUmuChk(folFace & "/" & fName) And Not FileUmuChk(folSFace & "/" & fName) Then
             IO.File.Copy(s1.FileName, folSFace & "/" & fName)
         End If
+        EADat(SelCmbID).C_FaceFile = fName
         buFaceFile.Text = fName
     End Sub
 

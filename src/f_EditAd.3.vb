@@ -487,7 +487,7 @@ Partial Public Class f_EditAd
                 prAbi(0, 4) = .B_Att(0)
                 prAbi(0, 5) = .B_Def(0)
                 For i = 0 To UBound(prAbi, 2)
-                    prAbi(1, i) = prAbi(0, i)
+                    prAbi(1, i) = 0
                 Next
                 ABonus(0) = 0
                 ABonus(1) = 0
@@ -503,7 +503,7 @@ Partial Public Class f_EditAd
 
                 For i = 0 To UBound(.D_SSkill)
                     .D_SSkill(i) = AMst(pAi).D_SSkill(i)
-                    prFs(0, i) = .D_SSkill(i) : prFs(1, i) = prFs(0, i)
+                    prFs(0, i) = .D_SSkill(i)
                 Next
                 FsBonus(0) = 0
                 FsBonus(1) = 0

@@ -74,6 +74,9 @@ Public Class f_Pass
             f_00Show()
         Else
             MsgBox("ライセンスキーが違います。")
+            ' A wrong saved key shows the dialog for another key, or an empty one, once Shown has
+            ' returned (Mono raises Shown again on a Show inside it).
+            BeginInvoke(New MethodInvoker(AddressOf Show))
         End If
     End Sub
 

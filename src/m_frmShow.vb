@@ -113,9 +113,12 @@ Module m_frmShow
     ''' also when the dialog ends by Dispose: Mono gives them back only on FormClosed.
     ''' </summary>
     Sub ShowDialog_Bef(pForm As Form)
-        Dim rEn = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Enabled).ToList()
+        Dim rEn As New ArrayList
+        For Each f As Form In Application.OpenForms
+            If f.Enabled Then rEn.Add(f)
+        Next
         pForm.ShowDialog()
-        For Each f In rEn
+        For Each f As Form In rEn
             If Not f.IsDisposed Then f.Enabled = True
         Next
     End Sub

@@ -4,12 +4,22 @@ Imports System.Text.RegularExpressions
 ''' <summary>The assessment f_39Assesse2 and the loot cards f_49Kakutoku2, from the battle's end back to the hub (issue 8).</summary>
 Public Class AssessmentTests
     <Fact>
-    Public Sub AWonBattleShowsBothSidesLossesAndCreditsAndClaimsReparations()
+    Public Sub AFoughtOutBattleEndsOnceInAVictoryThatShowsBothSidesLossesAndCreditsAndClaimsReparations()
         Dim yosan As Long
         Run(Sub()
-                Fight(False, Sub() yosan = GC.A_Yosan)
+                NewGame()
+                ' The enemy's flagship unit, deployed near, brings only 3 ships.
+                EnemyNear(8300)
+                ffiFD(1, ffiAlloD(1, GC.SelStage).Dat(0).FID).UD(0).D_Ships(0) = 3
+                Click(Forms.f_10First.buSyutugeki)
+                Pump(Function() Forms.f_20Battle.bTimer.Enabled)
+                yosan = GC.A_Yosan
+                Forms.f_20Battle.buSp0.PerformClick()
+                Pump(Function() Application.OpenForms.OfType(Of f_39Assesse2)().Any(Function(x) x.buNext.Visible), 90)
+                Assert.True(Forms.f_20Battle.IsDisposed Or Not Forms.f_20Battle.Visible)
+                Assert.Empty(Application.OpenForms.OfType(Of f_22MMap)())
                 Assert.Equal(0, VicFlg)
-                Assert.Contains(Messages, Function(m) m.Contains("勝利"))
+                Assert.Single(Messages.Where(Function(m) m.Contains("勝利")))
                 Assert.Contains(Messages, Function(m) m.StartsWith("損害状況に応じた賠償金を請求しました。"))
                 Assert.True(GC.A_Yosan > yosan)
                 Assert.Contains("," & GC.A_Yosan & ",", File.ReadAllText(Saved("CoD.dat")))
@@ -65,7 +75,7 @@ Public Class AssessmentTests
                                                                   If f_49EnFlg <> 4 Then TurnCard(f, 0)
                                                               Next
                                                               won = GetID.Take(GetI).Select(Function(k) preGItem(CInt(k))).ToList()
-                                                              Click(f.buClose)
+                                                              Mouse(f.iBG, "Up", 5, 5)
                                                               closed = Not f.Visible
                                                           End Sub, Function(f) f_49EnFlg = 2)
                              End Sub)
@@ -97,7 +107,7 @@ Public Class AssessmentTests
                 OnForm(Of f_49Kakutoku2)(Sub(f)
                                              shown = f.lMsg.Text
                                              again = GetID.ToArray()
-                                             Click(f.buClose)
+                                             Mouse(f.iBG, "Up", 5, 5)
                                          End Sub)
                 Click(Forms.f_39Assesse2.buKInfo)
                 Assert.Contains("獲得物確認", shown)

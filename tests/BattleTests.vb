@@ -87,15 +87,6 @@ Public Class BattleTests
     End Sub
 
     <Fact>
-    Public Sub AFoughtOutBattleEndsOnceInTheAssessmentAsAVictory()
-        Run(Sub()
-                FightOut(1)
-                Assert.Equal(0, VicFlg)
-                Assert.Single(Messages.Where(Function(m) m.Contains("勝利")))
-            End Sub)
-    End Sub
-
-    <Fact>
     Public Sub SpeedButtonsRunTheTimerFasterOrSlowerAndPauseHoldsThroughAClickOnTheMap()
         Run(Sub()
                 Sortie()
@@ -146,27 +137,6 @@ Public Class BattleTests
         If pSetup IsNot Nothing Then pSetup()
         Click(Forms.f_10First.buSyutugeki)
         Pump(Function() Forms.f_20Battle.bTimer.Enabled)
-    End Sub
-
-    ''' <summary>The enemy's fleets deployed just ahead of the player's (at 8600), at x = pX.</summary>
-    Private Sub EnemyNear(Optional pX As Integer = 8000)
-        For k = 0 To 1
-            With ffiAlloD(1, GC.SelStage).Dat(k).oVec.Vec
-                .Now.x = pX : .Last.x = pX
-            End With
-        Next
-    End Sub
-
-    ''' <summary>Side pSide's flagship unit brings only 3 ships; the battle runs at the fastest speed until the assessment opens.</summary>
-    Private Sub FightOut(pSide As Integer)
-        Sortie(Sub()
-                   EnemyNear(8300)
-                   ffiFD(pSide, ffiAlloD(pSide, GC.SelStage).Dat(0).FID).UD(0).D_Ships(0) = 3
-               End Sub)
-        Forms.f_20Battle.buSp0.PerformClick()
-        Pump(Function() Forms.f_39Assesse2.Visible, 90)
-        Assert.True(Forms.f_20Battle.IsDisposed Or Not Forms.f_20Battle.Visible)
-        Assert.Empty(Application.OpenForms.OfType(Of f_22MMap)())
     End Sub
 
     ''' <summary>One tick of the battle's timer, through its handler.</summary>

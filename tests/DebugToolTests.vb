@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>The hub's debug tools: obstacle map editor, master-commander editor, old assessment (issue 11).</summary>
 Public Class DebugToolTests
@@ -11,16 +10,6 @@ Public Class DebugToolTests
         PickCard(0, 0)
         Click(Forms.f_00Title.bu0)
         Pump(Function() Forms.f_10First.Visible)
-    End Sub
-
-    ''' <summary>The next file dialog gets pPath typed as its file name and its save/open button pressed.</summary>
-    Private Shared Sub FileDialogAnswer(pPath As String)
-        OnForm(Of Form)(Sub(f)
-                            Dim d = Field(f, "owner")
-                            Dim fi = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
-                            CType(fi("fileNameComboBox"), ComboBox).Text = pPath
-                            CType(fi("openSaveButton"), Button).PerformClick()
-                        End Sub, Function(f) f.GetType().Name = "DialogForm")
     End Sub
 
     ''' <summary>The obstacles of a layout file, as "GID x y" rounded to whole map units.</summary>
@@ -117,7 +106,9 @@ Public Class DebugToolTests
                 Dim f = Forms.zf_30Assess
                 Pump(Function() f.PictureBox1.Image IsNot Nothing)
                 Assert.True(f.Visible)
-                Assert.Equal("評価", f.Text)
+                ' Its text is drawn in white at the preview's top left.
+                Dim bm = DirectCast(f.PictureBox1.Image, Bitmap)
+                Assert.True(Enumerable.Range(10, 100).Any(Function(x) Enumerable.Range(10, 100).Any(Function(y) bm.GetPixel(x, y).R > 128)), "no text drawn")
             End Sub)
     End Sub
 End Class

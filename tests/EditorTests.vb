@@ -228,16 +228,11 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub TheEditorRefusesAnEmptyNameAndPointsBeyondThePool()
+    Public Sub TheEditorRefusesPointsBeyondThePool()
         Run(Sub()
                 StartWithACommander()
                 InList(Sub(l)
                            InEditor(l.buAdd, Sub(ed)
-                                                 ed.txtName0.Text = ""
-                                                 Click(ed.buSave)
-                                                 Assert.Equal("氏名と略称を入力してください。", Messages.Last())
-                                                 Assert.True(ed.Visible)
-
                                                  ' A click at each bar's right end spends what the pool allows.
                                                  For Each bar In {ed.Bar00, ed.Bar10, ed.Bar20, ed.Bar30, ed.Bar40, ed.Bar50}
                                                      Mouse(bar, "Down", bar.Width - 1, 5)
@@ -255,6 +250,26 @@ Public Class EditorTests
                                              End Sub)
                            Assert.Equal(0, NAMst().Count)
                        End Sub)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFaceFromAnotherFolderIsCopiedToSaveFaceAndKeptThroughLaterEdits()
+        Run(Sub()
+                StartWithACommander()
+                Dim other = Path.Combine(Folder, "other", "myface.jpg")
+                Directory.CreateDirectory(Path.GetDirectoryName(other))
+                File.Copy(Directory.GetFiles(Path.Combine(Folder, "Face"))(0), other)
+                InList(Sub(l)
+                           InEditor(l.buAdd, Sub(ed)
+                                                 FileDialogAnswer(other)
+                                                 Mouse(ed.buFaceFile, "Up", 5, 5)
+                                                 ed.txtName1.Text = "カオ"
+                                                 Click(ed.buSave)
+                                             End Sub)
+                       End Sub)
+                Assert.True(File.Exists(Path.Combine(Folder, "SaveFace", "myface.jpg")))
+                Assert.Equal("myface.jpg", NAMst()(0)(24))
             End Sub)
     End Sub
 

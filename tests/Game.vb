@@ -22,6 +22,8 @@ Module Game
     ''' <summary>The encoding of every data and save file.</summary>
     Public ReadOnly Sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
     Private Deadline As DateTime
+    ''' <summary>What was open when the test ran out of time, or Nothing.</summary>
+    Private Stuck As String
     Private MsgBoxButton As String = ""
 
     ''' <summary>The program's default form instances (My.Forms of privaza).</summary>
@@ -54,10 +56,12 @@ Module Game
         Work.Add(Sub()
                      Try
                          Deadline = DateTime.Now.AddSeconds(120)
+                         Stuck = Nothing
                          pBody()
                      Catch ex As Exception
                          err = ex
                      Finally
+                         If Stuck IsNot Nothing Then err = New TimeoutException(Stuck)
                          done.Set()
                      End Try
                  End Sub)
@@ -77,7 +81,9 @@ Module Game
             For Each d In Directory.GetDirectories(src)
                 CopyDir(d, Path.Combine(Folder, Path.GetFileName(d)))
             Next
+            ' The build makes these two empty folders beside the data.
             Directory.CreateDirectory(Path.Combine(Folder, "SaveD"))
+            Directory.CreateDirectory(Path.Combine(Folder, "SaveFace"))
         End If
         Environment.CurrentDirectory = Folder
         ' A fresh process has these lists apart; a start without AssA/AlloA makes the save list the master list.
@@ -85,7 +91,7 @@ Module Game
         AlloDat = New ArrayList
         ' Nor has it read the saved commanders: the masters come first again, then SaveD\NAMst.dat after them.
         NAMstStartN = 0
-        ' Nor has its hub joined f_12Assign's fleets (fiFD) to the fleets read here; the last start's would copy its commanders over them.
+        ' Nor has its hub joined f_12Assign's fleets (fiFD) to the fleets read here; the last start's would stay joined to the old ones.
         ReDim fiFD(1, 4)
         ReadMsgData()
         ReadCo(GC, 0)
@@ -156,6 +162,7 @@ Module Game
         StartAnswerer()
         Dim limit = DateTime.Now.AddSeconds(pSeconds)
         Do Until pCond()
+            If Stuck IsNot Nothing Then Throw New TimeoutException(Stuck)
             If DateTime.Now > limit Then Throw New TimeoutException("the program did not get there in " & pSeconds & " s")
             Application.DoEvents()
             Thread.Sleep(5)
@@ -198,8 +205,11 @@ Module Game
 
     Private Sub Answer(sender As Object, e As EventArgs)
         If DateTime.Now > Deadline Then
+            ' The test is stopped by closing its forms, which ends any dialog it waits in, so the next test starts clean.
             Deadline = DateTime.MaxValue
-            Throw New TimeoutException("stuck with open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name & If(x.Visible, "", "(hidden)"))))
+            Stuck = "stuck with open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name & If(x.Visible, "", "(hidden)")))
+            CloseAll()
+            Return
         End If
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Acting.Contains(f) Then Continue For
@@ -257,6 +267,25 @@ Module Player
         ElseIf f_49EnFlg = 2 Or f_49EnFlg = 4 Then
             Mouse(f.iBG, "Up", 5, 5)
         End If
+    End Sub
+
+    ''' <summary>The next file dialog gets pPath typed as its file name and its save/open button pressed.</summary>
+    Public Sub FileDialogAnswer(pPath As String)
+        OnForm(Of Form)(Sub(f)
+                            Dim d = Field(f, "owner")
+                            Dim fi = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d)
+                            CType(fi("fileNameComboBox"), ComboBox).Text = pPath
+                            CType(fi("openSaveButton"), Button).PerformClick()
+                        End Sub, Function(f) f.GetType().Name = "DialogForm")
+    End Sub
+
+    ''' <summary>The enemy's fleets deployed just ahead of the player's (at 8600), at x = pX.</summary>
+    Public Sub EnemyNear(Optional pX As Integer = 8000)
+        For k = 0 To 1
+            With ffiAlloD(1, GC.SelStage).Dat(k).oVec.Vec
+                .Now.x = pX : .Last.x = pX
+            End With
+        Next
     End Sub
 
     ''' <summary>The next commander list, once its tutorial boxes are answered, picks the card at (pCol, pRow) with the pointer: hover over the portrait, press and release.</summary>

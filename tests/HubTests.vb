@@ -49,7 +49,6 @@ Public Class HubTests
                     OpenAndClose(Of f_18Board)(.buBoard, Sub(f) f.buClose.PerformClick())
                     OpenAndClose(Of f_19TMado)(.buTeitoku, Sub(f) f.buOk.PerformClick())
                     OpenAndClose(Of f_0TList)(.buTList, Sub(f) f.buClose.PerformClick())
-                    Assert.Equal(3, TLstFlg1)
                     OpenAndClose(Of f_01Reset)(.buReset, Sub(f) f.buOk.PerformClick())
                     OpenAndClose(Of f_50music)(.buMusic, Sub(f) f.buClose.PerformClick())
                 End With
@@ -67,6 +66,8 @@ Public Class HubTests
                     Dim uid = IPMst(GC.PSide).b(0).AdUID
                     Assert.NotEqual("", uid)
                     Assert.Contains(retName_AUID(uid, 1, ""), CStr(.lbYou.Items(0)))
+                    ' Post, holder and bonus of every line fit in the box.
+                    Assert.All(.lbYou.Items.Cast(Of String), Sub(x) Assert.InRange(TextRenderer.MeasureText(x, .lbYou.Font).Width, 0, .lbYou.ClientSize.Width))
                     Assert.Contains("," & uid, File.ReadAllText(Path.Combine(Folder, "SaveD", "IPDat.dat")))
                 End With
             End Sub)

@@ -34,7 +34,7 @@ Public Class TitleTests
     End Sub
 
     <Fact>
-    Public Sub TheLicenceDialogRefusesAWrongKeyAndAnEmptyKeyReturnsInFreeMode()
+    Public Sub TheLicenceDialogRefusesAWrongKeyAlsoAtTheNextStartAndAnEmptyKeyReturnsInFreeMode()
         Run(Sub()
                 StartTitle()
                 Click(Forms.f_00Title.lLicenseKey)
@@ -44,11 +44,19 @@ Public Class TitleTests
                 Pump(Function() MsgBoxes.Count > 0)
                 Assert.Equal("ライセンスキーが違います。", MsgBoxes(0))
                 Assert.Equal(0, zPMode)
-                Forms.f_Pass.txtPass.Text = ""
+                ' Ende saves the key typed; the next start refuses it and leaves its dialog open.
+                Click(Forms.f_00Title.bu4)
+                CloseAll()
+                ReadCo(GC, 1)
+                Dim pass As New f_Pass
+                pass.Show()
+                Pump(Function() MsgBoxes.Count > 0 And pass.Visible)
+                Assert.Equal("ライセンスキーが違います。", MsgBoxes(0))
+                pass.txtPass.Text = ""
                 SkipStory()
-                Click(Forms.f_Pass.bOk)
+                Click(pass.bOk)
                 Pump(Function() f0_TFlg = 2)
-                Assert.False(Forms.f_Pass.Visible)
+                Assert.False(pass.Visible)
                 Assert.Equal(0, zPMode)
             End Sub)
     End Sub
