@@ -240,6 +240,7 @@ Partial Public Class f_19TMado
                     If DrNML = 0 Then '選択中のイコンをドラックした時は、外し
                         If iSIc.Visible Then
                             RereaseLos()
+                            SetSelIc(iSIc, False)
                         End If
                     ElseIf DrNML = 1 Then
 

@@ -207,6 +207,8 @@ Partial Module m_Data
                             Next
                         End With
                     Next
+                    ' A file saved before the attribute was written keeps the master's.
+                    If ha <= UBound(str) Then .C_Atb = str(ha)
                 End With
             End If
         Next

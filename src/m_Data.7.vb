@@ -218,6 +218,8 @@ Partial Module m_Data
                             Next
                         End With
                     Next
+                    ' The attribute, changed by 属性変換書, comes last.
+                    stKa(sbO, "," & .C_Atb)
                 End With
             Next
         End With

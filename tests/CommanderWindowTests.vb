@@ -115,6 +115,8 @@ Public Class CommanderWindowTests
                              Use(f, book, Slot(f, 1, f.LosBook), 5)
                              Assert.Contains("に使用します", Messages.Last())
                              Assert.True(IcDat(book).D_SiyouZumi)
+                             ' The book's drag image is gone from the slot.
+                             Assert.False(f.iSIc.Visible)
                              Assert.True(reIcitoLv(ici) > lv)
                              Assert.True(Abi(ai) > worn)
                              Assert.True(ffiFD(0, 0).D_Hosei.Sum() > hosei)
@@ -139,6 +141,25 @@ Public Class CommanderWindowTests
                 Assert.Equal(-1, rIcUIDtoIci(sold))
                 Assert.Equal(worn, AMst(rAUIDtoAi(GC.PCUID)).iconD(0).IcUID(3))
                 Assert.Equal(budget, GC.A_Yosan)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnAttributeBookUsedOnTheCommanderChangesHisAttributeAlsoAfterARestart()
+        Run(Sub()
+                Dim book As Func(Of Integer) = Function() Array.FindIndex(IcDat, Function(x) x.B_IM.A_YID = 5 AndAlso CInt(x.B_IM.A_SyuID) = iSAi.Eq AndAlso Not x.D_SiyouZumi AndAlso x.C_Atb <> AMst(rAUIDtoAi(GC.PCUID)).C_Atb)
+                NewGameWithLoot(Function() book() > -1)
+                Dim atb = IcDat(book()).C_Atb
+                InWindow(Sub(f)
+                             Assert.Equal(GC.PCUID, Field(f, "SelAUI"))
+                             Use(f, book(), New PointF(f.TBook.Left - f.LosBook.Left + f.TBook.Width \ 2, f.TBook.Top - f.LosBook.Top + f.TBook.Height \ 2), 3)
+                             Assert.Contains("属性を", Messages.Last())
+                             Assert.Equal(atb, AMst(rAUIDtoAi(GC.PCUID)).C_Atb)
+                             Assert.False(f.iSIc.Visible)
+                         End Sub)
+                Forms.f_10First.Close()
+                ContinueGame()
+                Assert.Equal(atb, AMst(rAUIDtoAi(GC.PCUID)).C_Atb)
             End Sub)
     End Sub
 
