@@ -8,9 +8,13 @@ Public Class AssessmentTests
         Dim yosan As Long
         Run(Sub()
                 NewGame()
-                ' The enemy's flagship unit, deployed near, brings only 3 ships.
+                ' The enemy, deployed near, brings only its flagship unit with 3 ships in its flagship's fleet.
                 EnemyNear(8300)
-                ffiFD(1, ffiAlloD(1, GC.SelStage).Dat(0).FID).UD(0).D_Ships(0) = 3
+                With ffiFD(1, ffiAlloD(1, GC.SelStage).Dat(0).FID)
+                    For u = 0 To UBound(.UD)
+                        .UD(u).D_Ships(0) = If(u = 0, 3, 0)
+                    Next
+                End With
                 Click(Forms.f_10First.buSyutugeki)
                 Pump(Function() Forms.f_20Battle.bTimer.Enabled)
                 yosan = GC.A_Yosan

@@ -26,13 +26,24 @@ Public Class BattleTests
     <Fact>
     Public Sub FleetsMoveAndFireShipsAreLostAndTheBarsFall()
         Run(Sub()
-                Sortie(AddressOf EnemyNear)
+                ' Both flagship units bring 1000 ships, so that neither is lost, which would end the battle.
+                Sortie(Sub()
+                           EnemyNear()
+                           For s = 0 To 1
+                               ffiFD(s, ffiAlloD(s, GC.SelStage).Dat(0).FID).UD(0).D_Ships(0) = 1000
+                           Next
+                       End Sub)
                 Dim f = Forms.f_20Battle, now = UD(0).oVec.Vec.Now
                 Dim bar = DirectCast(Field(f, "prIFB"), Object(,))(1, 0), w = bar.Width, yuui = SideWidth(1)
                 Dim fired = False
-                For i = 1 To 300
+                ' A pixel of a bar is some dozens of ships: the battle runs until the bars have lost one.
+                For i = 1 To 1000
                     Tick()
                     fired = fired Or beD.Any(Function(b) b.AniID > -1) Or MisD.Any(Function(m) m.AniID > -1)
+                    If i Mod 50 = 0 Then
+                        f.VsDisp_Com()
+                        If bar.Width < w And SideWidth(1) < yuui Then Exit For
+                    End If
                 Next
                 Assert.True(fired, "nothing fired")
                 Assert.NotEqual(now, UD(0).oVec.Vec.Now)

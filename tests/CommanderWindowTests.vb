@@ -24,7 +24,8 @@ Public Class CommanderWindowTests
     <Fact>
     Public Sub TheCatalogueScrollsByDragAndJumpsToACategoryAndNamesTheIconUnderThePointer()
         Run(Sub()
-                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.A_YID = 2) > -1)
+                ' Five kinds at least, so that the catalogue has a column to scroll to.
+                NewGameWithLoot(Function() Catalogue(Function(x) x.B_IM.A_YID = 2) > -1 And IcDat.Where(Function(x) x.A_UniID <> "" And x.B_IM.A_YID < 4).Select(Function(x) x.B_IM.A_YID & "-" & x.B_IM.A_SyuID).Distinct().Count() >= 5)
                 InWindow(Sub(f)
                              Assert.Equal(IcDat.Count(Function(x) x.B_IM.A_YID < 5) & "個", f.lIcCnt.Text)
                              Dim first = CInt(Field(f, "IcCatei"))
@@ -174,12 +175,12 @@ Public Class CommanderWindowTests
             End Sub)
     End Sub
 
-    ''' <summary>A new game, then the loot cards the window's supply items deal: once of the catalogue's kinds, then of consumables until pHave holds.</summary>
+    ''' <summary>A new game, then the loot cards the window's supply items deal, of the catalogue's kinds and of consumables in turn, until pHave holds.</summary>
     Private Shared Sub NewGameWithLoot(pHave As Func(Of Boolean))
         NewGame()
-        For i = 1 To 8
+        For i = 1 To 12
             f_49EnFlg = 0
-            Set49_GetnoAtai(30, 30, 1, "000", If(i = 1, "11100", "00001"))
+            Set49_GetnoAtai(30, 30, 1, "000", If(i Mod 2 = 1, "11100", "00001"))
             f_49Show()
             If pHave() Then Return
         Next
