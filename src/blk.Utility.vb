@@ -19,7 +19,7 @@ Module m_Utility
     Public Const MBLeft As Integer = 1048576
     Public Const MBRight As Integer = 2097152
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     Public Dxy(360) As vXyz
 
     ''' <summary>

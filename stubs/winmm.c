@@ -4,7 +4,7 @@
 #include <time.h>
 
 /* Milliseconds of the monotonic clock, wrapping at 32 bits like the DWORD of Windows. */
-unsigned long timeGetTime(void)
+unsigned int timeGetTime(void)
 {
     struct timespec t;
     clock_gettime(CLOCK_MONOTONIC, &t);
