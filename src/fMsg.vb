@@ -169,7 +169,7 @@ Public Class fMsg
                 MaxU = (SMs(PSd, msg_SelS).C_Fleet(0) + 150) * 20 - SMs(PSd, msg_SelS).C_Hoyuu(0)
 
                 If tMax(0) > MaxU Then
-                    tMax(0) = MaxU - SMs(PSd, msg_SelS).C_Hoyuu(0)
+                    tMax(0) = MaxU
                 End If
 
 
@@ -412,7 +412,9 @@ Public Class fMsg
 
             iPic.Width = pct.Width * rRt
             iPic.Height = pct.Height * rRt
+            Dim oldPct As Image = iPic.BackgroundImage
             iPic.BackgroundImage = pct
+            If oldPct IsNot Nothing Then oldPct.Dispose()
 
 
             If iPic.Height > 0 Then
@@ -433,7 +435,9 @@ Public Class fMsg
             Height = fmsgIni.y + winSa.y
             Width = fmsgIni.x + winSa.x
 
+            Dim oldPct As Image = iPic.BackgroundImage
             iPic.BackgroundImage = Nothing
+            If oldPct IsNot Nothing Then oldPct.Dispose()
             iPic.BorderStyle = BorderStyle.None
 
         End If
@@ -442,7 +446,9 @@ Public Class fMsg
 
     Private Sub Name_FaceChange(pAi As Long, Optional pGazoFile As String = "") '顔、名前、メッセージ欄変更
 
+        Dim oldFace As Image = iOpe.BackgroundImage
         iOpe.BackgroundImage = Nothing
+        If oldFace IsNot Nothing Then oldFace.Dispose()
 
         Dim nGazoFile As String = ""
 
