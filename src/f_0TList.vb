@@ -637,6 +637,7 @@ Public Class f_0TList
         ptm = fKaPos(drPos(1).Pos, drPos(0).Pos, -1)
 
         g = Graphics.FromImage(fImg)
+        Dim svP As Pen = p
 
         ' The range runs to T_Dn.WH.X inclusive, and T_Dn.WH.X already includes 2 * YobunN spare
         ' columns. Cards just off either edge are therefore drawn and slide in during a drag
@@ -677,8 +678,10 @@ Public Class f_0TList
                             EPos.X = iMD.Width
                             EPos.Y = iMD.Height
 
+                            If p IsNot svP Then p.Dispose()
                             p = New Pen(Color.White, 2)
                             If pr_ToukRank < .B_RankID(1) Then
+                                p.Dispose()
                                 p = New Pen(Color.DimGray, 1)
                             End If
                             com_SimpleSquare(g, vPos, EPos, p)
@@ -710,6 +713,7 @@ Public Class f_0TList
                             If SelAi = SArri And clNML = 0 Then
                                 If pr_ToukRank < .B_RankID(1) Then
                                 Else
+                                    p.Dispose()
                                     p = New Pen(FlProp(0, 2).lColor, 5)
                                     com_SimpleSquare(g, vPos, EPos, p)
                                 End If
@@ -784,6 +788,7 @@ Public Class f_0TList
                                         resetBrush(br, AbiColor2(A))
                                     End If
                                     g.FillPie(br, g1.LT.X, g1.LT.Y, g1.WH.X, g1.WH.Y, g1.Ce.X, g1.Ce.Y)
+                                    br.Dispose()
 
                                     resetPen(p, AbiColor2(A), 1)
                                     g.DrawPie(p, g1.LT.X, g1.LT.Y, g1.WH.X, g1.WH.Y, g1.Ce.X, g1.Ce.Y)
@@ -801,7 +806,12 @@ Public Class f_0TList
             Next yi
 
         Next xi
+        g.Dispose()
+        fFont.Dispose()
+        sf.Dispose()
+        Dim oldImg As Image = iTBook.Image
         iTBook.Image = fImg
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
     Private Sub iTBook_MouseDown(sender As Object, e As MouseEventArgs) Handles iTBook.MouseDown
         ' Input is ignored while an animation or tutorial runs. Otherwise the press point and the
@@ -1817,7 +1827,10 @@ yAfter:
     End Sub
 
     Private Sub buSide_Click(sender As Object, e As EventArgs) Handles buSide0.Click, buSide1.Click
-        PrSelSide = CInt(sender.tag)
+        Dim svSide As Integer = SelSide
+        SelSide = CInt(sender.tag)
+        FirstSet_SArr()
+        SelSide = svSide
         Set_Lst()
         Disp_bef2()
     End Sub
