@@ -242,10 +242,13 @@ Partial Public Class f_11Hensei
             If flg = True Then
                 Dim b As SolidBrush = New SolidBrush(cfgc(n))
                 g.FillPie(b, Rv.LT.x, Rv.LT.y, Rv.WH.x, Rv.WH.y, Rv.Ce.x, Rv.Ce.y)
+                b.Dispose()
                 resetPen(p, cfgc2(n), 1)
                 g.DrawPie(p, Rv.LT.x, Rv.LT.y, Rv.WH.x, Rv.WH.y, Rv.Ce.x, Rv.Ce.y)
             End If
         Next
+        g.Dispose()
+        If iFSpec.Image IsNot Nothing Then iFSpec.Image.Dispose()
         iFSpec.Image = bmp
     End Sub
     Public Sub SetDebObj()
@@ -344,6 +347,7 @@ Partial Public Class f_11Hensei
             g.DrawLine(p, n * masuwh, 0, n * masuwh, iJin.Height)
             g.DrawLine(p, 0, n * masuwh, iJin.Height, n * masuwh)
         Next
+        g.Dispose()
         iJin.BackgroundImage = bmp
     End Sub
     Private Sub Set_Slide()
