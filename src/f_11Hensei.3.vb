@@ -178,7 +178,10 @@ Partial Public Class f_11Hensei
             End If
         Next
 
+        m_Graphics.g.Dispose()
+        Dim oldImg As Image = iSJBook.Image
         iSJBook.Image = mBmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
 
     End Sub
@@ -369,7 +372,10 @@ Partial Public Class f_11Hensei
             End If
         Next
 
+        m_Graphics.g.Dispose()
+        Dim oldImg As Image = iAJBook.Image
         iAJBook.Image = mBmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
 
     End Sub
@@ -749,14 +755,14 @@ Partial Public Class f_11Hensei
         If ts <> 0 Then
             s = Math.Sign(ts)
             'ているカーソル移動
-            If Math.Abs(ts) > SJXYn.x * 0.5 Then
+            If Math.Abs(ts) > AJXYn.x * 0.5 Then
                 '選択艦隊の総和がセットされている状態であれば
 
                 If (SeliAJ = 0 And s < 0) Or (SeliAJ = AJCnt And s > 0) Then
                 Else
                     m_Utility.sKa(SeliAJ, s * AJRC.y)
 
-                    ts = -s * AJRC.y * AJXYn.x + ts
+                    ts = -s * AJXYn.x + ts
                     m_Utility.rMinMax(SeliAJ, 0, AJCnt)
 
                 End If

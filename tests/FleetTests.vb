@@ -87,6 +87,11 @@ Public Class FleetTests
                             Assert.Equal(JMst(js).B_Pos.Select(Function(p) p.x & "," & p.y), ud.Select(Function(u) u.oVec.Vec.relPos.x & "," & u.oVec.Vec.relPos.y))
                         Next
                         Assert.Equal(JMst(js).B_SID, ud.Select(Function(u) u.B_SID))
+                        ' A 30 px drag on the cruiser strip, over half its cell pitch, steps it by a column.
+                        Dim aj = CInt(Field(f, "SeliAJ"))
+                        Mouse(f.iAJBook, "Down", 100, 10)
+                        Mouse(f.iAJBook, "Up", 70, 10)
+                        Assert.NotEqual(aj, CInt(Field(f, "SeliAJ")))
                         after = Squadrons(0)
                         File.Delete(Path.Combine(Folder, "SaveD", "ffFleetD.dat"))
                         f.buOk.PerformClick()
