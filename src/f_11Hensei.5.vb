@@ -179,8 +179,10 @@ Partial Public Class f_11Hensei
                         ' The rank badge image depends on the side and the commander's
                         ' B_RankID(1).
                         hKMP = GGrade(i, AMst(aid).B_RankID(1))
-                        GDraw_Custam_Pos(g, f_11gPos.Pos, hKMP, f_11gPos.by, False)
+                        GDraw_Custam_Pos(g, gPos.Pos, hKMP, gPos.by, False)
+                        Dim oldImg As Image = iFa(j).Image
                         iFa(j).Image = hBM
+                        If oldImg IsNot Nothing Then oldImg.Dispose()
                         g.Dispose()
                     End With
                 Else
