@@ -116,7 +116,7 @@ Partial Public Class f_19TMado
         T_En.WH.x = iFD.Width * 1.1
         T_En.WH.y = iFD.Height * 1.1 + 6
         T_En.Ce.x = T_En.WH.x * 0.5
-        T_En.Ce.y = T_En.WH.x * 0.5
+        T_En.Ce.y = T_En.WH.y * 0.5
 
         T_Dn.WH.x = 1
         ' The grid has a single column, with two rows beyond the number that fully fit.
