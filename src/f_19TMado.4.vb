@@ -45,6 +45,7 @@ Partial Public Class f_19TMado
             Else
                 For j As Integer = 0 To UBound(tmpVS)
                     If ja = tmpVS(j) Then
+                        th = If(i = 0, 0, UBound(ColIc(j).id) + 1)
                         ColIc(j).Initialize(th)
                         ColIc(j).ind = SyokiInd
                         ColIc(j).id(th).n = i
@@ -91,7 +92,7 @@ Partial Public Class f_19TMado
         For i As Integer = 0 To UBound(IcSor)
             Dim c1 As Integer = ColIc(i).id(0).n
             IcSor(i).n = i
-            IcSor(i).Value = IcDat(c1).B_IM.A_YID & IcDat(c1).B_IM.A_SyuID
+            IcSor(i).Value = IcDat(c1).B_IM.A_YID & RetStr0(IcDat(c1).B_IM.A_SyuID, 2)
         Next
         ' Categories are ordered by the key of their first item. This happens after the
         ' per-category sort, so that first item is the one that sorts first.
@@ -142,10 +143,10 @@ Partial Public Class f_19TMado
         For i As Integer = 0 To UBound(IcDat)
             Dim ja As String
             ja = IcDat(i).B_IM.A_YID & IcDat(i).B_IM.A_SyuID
-            ' The first pass collects the distinct keys for categories below 5 and keeps a running
-            ' tally for each one. tInd starts at -1 so the first new key overwrites the blank
-            ' entry at index 0.
-            If IcDat(i).B_IM.A_YID < 5 Then
+            ' The first pass collects the distinct keys for categories below 5, except the one left
+            ' out of the grid, and keeps a running tally for each one. tInd starts at -1 so the
+            ' first new key overwrites the blank entry at index 0.
+            If IcDat(i).B_IM.A_YID < 5 AndAlso IcDat(i).B_IM.A_YID <> If(m_Common.GC.PSide = 1, 3, 4) Then
                 Dim ate As Integer = 0
                 For j As Integer = 0 To UBound(tValue)
                     If tValue(j).Value = ja Then
@@ -162,8 +163,8 @@ Partial Public Class f_19TMado
                 End If
             End If
         Next
-        ' The blank entry at index 0 is still there only when no item had a category below 5.
-        If tValue(0).Value = "" Then Exit Sub
+        ' The blank entry at index 0 is still there only when no item had a grouped category.
+        If tValue(0).Value = "" Then ReDim ColIc(-1) : ReDim IcSor(-1) : Exit Sub
 
 
         Dim xx As Integer = UBound(tValue)
@@ -271,7 +272,7 @@ Partial Public Class f_19TMado
             If txtKosuu.Text <> "" Then
                 ' The text box overrides the slot count of row 0 only. The count passes through
                 ' rMinMax with bounds 0 and 1000 before it is used.
-                If IsNumeric(txtKosuu.Text) Then EqCnt(0) = CInt(txtKosuu.Text)
+                If IsNumeric(txtKosuu.Text) Then EqCnt(0) = CInt(Math.Min(Math.Max(CDbl(txtKosuu.Text), 0), 1000))
                 rMinMax(EqCnt(0), 0, 1000)
                 ' Writing the text back raises TextChanged and runs SetEqArea again. That settles
                 ' after one extra pass, because setting an equal text raises no event; for
@@ -294,7 +295,7 @@ Partial Public Class f_19TMado
 
         ' ReDim Preserve may only change the last bound, so EqPos must already have 1 as its first
         ' bound.
-        ReDim Preserve EqPos(1, EqCnt(0))
+        ReDim Preserve EqPos(1, Math.Max(EqCnt(0), EqCnt(1)))
 
         For i As Integer = 0 To UBound(EqCnt)
             For j As Integer = 1 To EqCnt(i) - 1
@@ -321,7 +322,10 @@ Partial Public Class f_19TMado
             Common_GifDisp_Pos(g, EqKaraG, EqPos(0, j), 0, 1, dPos, False, 1, 1, 1, 1)
         Next
 
+        g.Dispose()
+        Dim oldBg As Image = EqBook.BackgroundImage
         EqBook.BackgroundImage = tMado
+        If oldBg IsNot Nothing Then oldBg.Dispose()
 
     End Sub
 
@@ -347,6 +351,7 @@ Partial Public Class f_19TMado
     End Sub
     Private Sub Disp_EqBook()
 
+        Dim oldCanvas As Image = EqCanvas
         EqCanvas = New Bitmap(EqBook.Width, EqBook.Height) '画像が描画されるBitmap
 
         g = Graphics.FromImage(EqCanvas)
@@ -435,7 +440,9 @@ Partial Public Class f_19TMado
 
         End If
 
+        g.Dispose()
         EqBook.Image = EqCanvas
+        If oldCanvas IsNot Nothing Then oldCanvas.Dispose()
 
     End Sub
     ''' <summary>

@@ -502,6 +502,7 @@ Partial Public Class f_19TMado
         ' An empty UniID on entry 0 counts as having no icons at all.
         If IcDat(0).A_UniID = "" Then IconExZeroExit = True
         If pr_IconCnt(pID) = 0 Then IconExZeroExit = True
+        If pID = 0 AndAlso ColIc.Length = 0 Then IconExZeroExit = True
     End Function
 #End Region
 End Class
