@@ -232,6 +232,10 @@ Partial Public Class f_19TMado
             Dim bUset As Boolean = False
             ' Clamped to 0..15. Example: rank 3 with level -2 gives 5.
             Dim afterR As Integer = nRankI + (-lv)
+            If .A_Side = 1 Then
+                If lv > 0 And afterR = 1 Then afterR = 0
+                If lv < 0 And afterR = 1 Then afterR = 2
+            End If
             rMinMax(afterR, 0, 15)
             Select Case NHisyo
                 ' Position 0 gets the commander texts. It is dismissed when it falls past rank 4,
