@@ -468,7 +468,7 @@ Partial Public Class f_19TMado
     Public Function retXYtoIci(ByRef rIci As Integer) As Boolean
         ' Returns False for out-of-range cells, for an empty slot (-1), and for sold or used
         ' icons.
-        Dim ci As Integer = LRowI + L_Dn.WH.x + clXY(1).x
+        Dim ci As Integer = LRowI + L_Dn.WH.x + clXY(1).y * L_Dn.WH.x + clXY(1).x
         If ci > -1 And ci < LosSor.Length Then
             rIci = LosSor(ci).n
             retXYtoIci = False

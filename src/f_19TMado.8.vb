@@ -23,7 +23,7 @@ Partial Public Class f_19TMado
         If m_Common.fAreaInPos(pDrP.Pos, LosBook) Then
             ' LRowI can be as low as -L_Dn.WH.x, so one row width is added back. The bounds check
             ' below catches both ends.
-            rIc = LRowI + L_Dn.WH.x + clXY(1).x
+            rIc = LRowI + L_Dn.WH.x + clXY(1).y * L_Dn.WH.x + clXY(1).x
             If 0 <= rIc AndAlso rIc <= UBound(LosSor) Then
                 rT = LosSor(rIc).n
                 If m_Data.IcDat(rT).D_Baikyaku = False And m_Data.IcDat(rT).D_SiyouZumi = False Then
@@ -400,7 +400,7 @@ Partial Public Class f_19TMado
             prIci = rIcUIDtoIci(SelIcUI)
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 If prIci > -1 Then
-                    DrSetIc(e, IcBook)
+                    DrSetIc(e, EqBook)
                     Disp_iSIc()
                     SetSelIc(iSIc, True)
                 End If
