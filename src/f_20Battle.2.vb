@@ -273,8 +273,8 @@ Partial Public Class f_20Battle
         For i As Integer = 0 To UBound(FD)
             With FD(i)
                 Dim sbo As Boolean
-                Dim fIp, fBc As Single
-                Dim fii, fBi As Integer
+                Dim fIp As Single = 0, fBc As Single = 0
+                Dim fii As Integer = 0, fBi As Integer = 0
                 aui(0) = rAUIDtoAi(.AUID(0))
                 sbo = aui(0) > -1
                 If sbo Then
@@ -297,6 +297,8 @@ Partial Public Class f_20Battle
                 FD(i).Fl_Int = getMinMax(fIp, 0.05, 0.75)
                 ' With slot 0 filled, the sum restarts from it so Fl_IntS does not build on the
                 ' Fl_Int total.
+                fIp = 0
+                fii = 0
                 sbo = aui(0) > -1
                 If sbo Then
                     With AMst(aui(0))
