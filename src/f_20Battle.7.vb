@@ -47,7 +47,9 @@ Partial Public Class f_20Battle
         ' Flips Tag between 0 and 1, so Tag must start as 0 or 1.
         iKirikae0.Tag = 1 - iKirikae0.Tag
         ' The zoom icon takes the toggle's current image before that image is replaced.
+        Dim oldZoom As Image = iZoom0.BackgroundImage
         iZoom0.BackgroundImage = iKirikae0.BackgroundImage
+        If oldZoom IsNot Nothing AndAlso oldZoom IsNot iZoom0.BackgroundImage Then oldZoom.Dispose()
 
         If iKirikae0.Tag = 0 Then
             iKirikae0.BackgroundImage = Image.FromFile("Gazo/turn.gif")
@@ -191,7 +193,7 @@ Partial Public Class f_20Battle
         ' The message box is placed near the lower left of this form only for this report;
         ' CenterScreen is restored afterwards for every later message.
         fMsg.StartPosition = FormStartPosition.Manual
-        fMsg.Top = Height - fMsg.Height * 1.1
+        fMsg.Top = Top + Height - fMsg.Height * 1.1
         fMsg.Left = Left + fMsg.Width * 0.1
         Show_fMsg(sn, 0, 0, -1, -1, "001", 0, "", 1, "")
         fMsg.StartPosition = FormStartPosition.CenterScreen
@@ -360,8 +362,13 @@ Partial Public Class f_20Battle
 
             Dim lb As Single = tKs / (iKnobU.Height)
             GDraw_Custam_Pos(g, po, iKnobU, lb, False)
+            g.Dispose()
+            iBar.Dispose()
+            iKnobU.Dispose()
 
+            Dim oldImg As Image = .Image
             .Image = bmp2
+            If oldImg IsNot Nothing Then oldImg.Dispose()
 
             ' Turns the pixel back into an interval; e.g. a 200-pixel bar with a C_TimMax of 1000
             ' maps pixel 50 to 250.
@@ -649,6 +656,7 @@ Partial Public Class f_20Battle
         Dim ShipFg(2) As Integer
 
         g = Graphics.FromImage(bmp)
+        Dim svP As Pen = p
 
         Dim fm As Integer = UCoi0(clJFNo).st
         Dim lm As Integer = fm + UCoi0(clJFNo).cnt
@@ -665,6 +673,7 @@ Partial Public Class f_20Battle
                 If .D_Ships(0) > 0 Then
                     ' The first unit of each attack group is drawn in colour 0 and later ones in
                     ' colour 1, which keeps B_AtcNo within 0 to 2.
+                    If p IsNot svP Then p.Dispose()
                     If ShipFg(.B_AtcNo) = 0 Then
                         ShipFg(.B_AtcNo) = 1
                         p = New Pen(JColor(.B_AtcNo, 0), 1)
@@ -691,7 +700,10 @@ Partial Public Class f_20Battle
 
         Next
 
+        g.Dispose()
+        Dim oldJin As Image = iJin.Image
         iJin.Image = bmp
+        If oldJin IsNot Nothing Then oldJin.Dispose()
 
     End Sub
 
