@@ -20,6 +20,7 @@ Partial Public Class f_20Battle
     ''' </summary>
     Private Sub DispJBook()
 
+        Dim oldCanvas = jCanvas
         jCanvas = New Bitmap(iJBook.Width, iJBook.Height)
         g = Graphics.FromImage(jCanvas)
 
@@ -57,7 +58,9 @@ Partial Public Class f_20Battle
             End If
         Next
 
+        g.Dispose()
         iJBook.Image = jCanvas
+        If oldCanvas IsNot Nothing Then oldCanvas.Dispose()
         '変更　2020-02-01
         comGifDispBef()
 
@@ -439,6 +442,7 @@ Partial Public Class f_20Battle
         Dim mFi As Integer = -1
         rst = 0
         red = UBound(m_Data.UD)
+        GetfSteduStedfromSideFn = mFi
         If pSide > -1 And pFn > -1 Then
             mFi = m_frm2.RetFsFntoFi(pSide, pFn)
             rst = m_Data.UCoi0(mFi).st
@@ -477,6 +481,7 @@ Partial Public Class f_20Battle
             End With
         Next
         '-----------------------------------------------------
+        uCnt = 0
         For i As Long = rst To red
             With UD(i)
                 For j = 0 To UBound(HoseiMax)
@@ -493,11 +498,12 @@ Partial Public Class f_20Battle
                     End If
                     '弦モード(t)処理
                     For j = 0 To 2
-                        subHoseiCal(u0(i - rst), u0, haba, j)
+                        subHoseiCal(u0(uCnt), u0, haba, j)
                         sKa(HoseiMax(j), haba * mSzi)
                     Next
 
                 End If
+                If .D_Ships(0) > 0 Then sKa(uCnt, 1)
 
             End With
         Next
