@@ -90,9 +90,9 @@ Public Class f_22MMap
         Me.Select()
     End Sub
 
-    Private Sub f_22MMap_MouseLeave(sender As Object, e As EventArgs) Handles MyBase.MouseLeave
+    Private Sub f_22MMap_MouseLeave(sender As Object, e As EventArgs) Handles MyBase.MouseLeave, imMap.MouseLeave, panZoom.MouseLeave
         '選択状態をフォームから親に戻す
-        f_20Battle.Select()
+        If Not ClientRectangle.Contains(PointToClient(Cursor.Position)) Then f_20Battle.Select()
     End Sub
 
     Private Sub panZoom_MouseLeave(sender As Object, e As EventArgs) Handles panZoom.MouseLeave
@@ -163,6 +163,15 @@ Public Class f_22MMap
         drFlg = 0
     End Sub
 
+    ' The last pen this map made. It stays in m_Graphics.p for others until the next redraw.
+    Private prPen As Pen
+
+    Private Sub SetPen(c As Color)
+        If prPen IsNot Nothing Then prPen.Dispose()
+        prPen = New Pen(c)
+        p = prPen
+    End Sub
+
     Public Sub f_22mmapDisp()
 
         Dim i As Integer
@@ -180,7 +189,7 @@ Public Class f_22MMap
         prby = 1 / GC.Dfby
 
         prH = fJoPos(B_Half, prby)
-        m_Graphics.p = New Pen(Color.DimGray)
+        SetPen(Color.DimGray)
 
         If 1 Then
             For v = 0 To 1
@@ -200,7 +209,7 @@ Public Class f_22MMap
 
 
 
-                    p = New Pen(Color.DimGray)   '濃く
+                    SetPen(Color.DimGray)   '濃く
                     Com_SimpleLine(m_Graphics.g,
                                    p,
                                    prtPos,
@@ -219,7 +228,7 @@ Public Class f_22MMap
             ' Entries with GID -1 are not drawn.
             If Pavc.GID > -1 Then
                 d = 0
-                p = New Pen(Color.Orange)   '濃く
+                SetPen(Color.Orange)   '濃く
                 prWflg = False
                 Select Case Pavc.GID
                     ' GID 0 and 19 are drawn with prWflg False. GID 1 is red and drawn at scale
@@ -229,7 +238,7 @@ Public Class f_22MMap
                         prWflg = True
                         If Pavc.GID = 1 Then
                             d = 0.1
-                            p = New Pen(Color.Red)   '色違く              
+                            SetPen(Color.Red)   '色違く              
                         End If
                 End Select
 
@@ -261,7 +270,7 @@ Public Class f_22MMap
         For i = 0 To UBound(m_Data.UComi)
             With UD(UComi(i))
 
-                p = New Pen(FlProp(.A_Side, .A_FNo).lColor)   '濃く
+                SetPen(FlProp(.A_Side, .A_FNo).lColor)   '濃く
 
 
                 DisBugID = 1
@@ -310,14 +319,17 @@ Public Class f_22MMap
             sJoPos(prtP(i), mMby)
         Next
 
-        p = New Pen(AColor(GC.PSide))   '濃く
+        SetPen(AColor(GC.PSide))   '濃く
         comDispWaku_BefBef(m_Graphics.g,
                           prtP(0),
                           prtP(1),
                           prtP(2),
                           prtP(3))
 
+        m_Graphics.g.Dispose()
+        Dim oldImg As Image = imMap.Image
         imMap.Image = bmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
 
