@@ -154,7 +154,7 @@ Partial Public Class f_39Assesse2
             For We = 0 To 4
                 If FlP(f39FlC(iside) - 1, We) > -1 Then
 
-                    Kaiten_Pos2(dPos, FlPos(FlP(f39FlC(iside) - 1, We)), 1 - iside * 180, testPos, 1)
+                    Kaiten_Pos2(dPos, FlPos(FlP(f39FlC(iside) - 1, We)), (1 - iside) * 180, testPos, 1)
                     testPos = fKaPos(pr_Ce(iside), fJoPosByPos(testPos, pr_WH), 1)
 
                     ' UCoi0 entries are used in order, one per fleet placed, side 0 first.
@@ -223,7 +223,10 @@ Partial Public Class f_39Assesse2
 
             End If
         Next
+        g.Dispose()
+        Dim oldImg As System.Drawing.Image = pic0.Image
         pic0.Image = bm
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
 
@@ -308,7 +311,10 @@ Partial Public Class f_39Assesse2
                 End With
             Next
         End If
+        g.Dispose()
+        Dim oldImg As System.Drawing.Image = pic0.Image
         pic0.Image = bm
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
 
     ''' <summary>
@@ -368,12 +374,12 @@ Partial Public Class f_39Assesse2
             End If
             If FD(i).A_Side = GC.PSide And VicFlg <= 1 Then
                 sKa(FD(i).D_Credit, basCre * 0.5)
-                ' The same amount is added to FD(0) and taken from this fleet, so the side's total
-                ' stays the same.
+                ' The same amount is added to the side's first fleet and taken from this fleet, so
+                ' the side's total stays the same.
                 If FD(i).A_FNo > 0 Then
                     Dim hoka As Long
                     hoka = fJo(FD(i).D_Credit, 0.05)
-                    sKa(FD(0).D_Credit, hoka)
+                    sKa(FD(FDst(FD(i).A_Side).st).D_Credit, hoka)
                     sKa(FD(i).D_Credit, -hoka)
                 End If
             Else
