@@ -22,7 +22,8 @@ Partial Public Class f_39Assesse2
         Next
         RndSwap(ShotUi, False)
         ReDim TarUi(UBound(ShotUi))
-        InitArray_Lng(TarUi, 0)
+        InitArray_Lng(TarUi, -1)
+        If ShotCng = 0 Then Exit Sub
         Dim AngBC, AngBT As Single
         Dim u1 As UnitData
         Dim joutai As Integer
@@ -32,6 +33,7 @@ Partial Public Class f_39Assesse2
             u1 = UD(CInt(ShotUi(E)))
             ' Starts from the reverse of the heading, e.g. heading 90 gives 270.
             AngBC = (u1.oVec.Vec.Ang + 180) Mod 360
+            AngBC = SaAng(u1.oVec.Vec.Ang, AngBC, 1)
             ' Large start distance so the first living enemy drawn is always taken.
             AngBT = 999999.0
             For E2 As Long = 0 To ShotCng
@@ -43,7 +45,6 @@ Partial Public Class f_39Assesse2
                 If B.D_Ships(2) > 0 Then
                     Dim c, d As Single
                     xy1_2toAngle_Pos(u1.oVec.Vec.Now, B.oVec.Vec.Now, c, d)
-                    AngBC = SaAng(u1.oVec.Vec.Ang, AngBC, 1)
                     c = SaAng(u1.oVec.Vec.Ang, c, 1)
                     ' Either a smaller bearing or a shorter distance replaces the current target.
                     If (AngBC > c) Or (AngBT > d) Then
@@ -87,10 +88,10 @@ f:
 
     Sub f39_BeamNewAdd_Bef()
         SetTargetSelect()
-        If TarUi(0) = -1 Then Exit Sub
         Dim u1 As UnitData
         Dim u2 As UnitData
         For E As Integer = 0 To UBound(ShotUi)
+            If TarUi(E) = -1 Then Continue For
             u1 = UD(CInt(ShotUi(E)))
             u2 = UD(CInt(TarUi(E)))
             BeamNewAdd(CInt(ShotUi(E)), rRndCI(5, 5), u1.oVec.Vec.Now, u2.oVec.Vec.Now)
