@@ -129,15 +129,14 @@ Public Class f_50music
         For i = 0 To UBound(muList)
             If muMst(muList(i)).muUID = GC.muNow Then
                 j2 = i
-            Else
-                If GC.muSel(BackFrmID) = "99" Then
-                    ' Relies on random being second to last and default being last in the list.
-                    j2 = lstMu.Items.Count - 2
-                ElseIf GC.muSel(BackFrmID) = "" Then
-                    j2 = lstMu.Items.Count - 1
-                End If
             End If
         Next
+        If GC.muSel(BackFrmID) = "99" Then
+            ' Relies on random being second to last and default being last in the list.
+            j2 = lstMu.Items.Count - 2
+        ElseIf GC.muSel(BackFrmID) = "" Then
+            j2 = lstMu.Items.Count - 1
+        End If
         lstMu.SelectedIndex = j2
         Dim iK = remuUIDtoI(GC.muNow)
         lmuNowName.Text = muMst(iK).muName
