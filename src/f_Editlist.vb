@@ -276,7 +276,7 @@ Public Class f_Editlist
         End Select
         For MyC = 0 To UBound(buSort)
             buSort(MyC).backcolor = AColor(2)
-            buSort(MyC).tag = mBo
+            buSort(MyC).tag = False
         Next
         ' Every other button is reset. The pressed one stores the opposite of the direction just
         ' used, so its next click reverses the order.
