@@ -30,6 +30,7 @@ Public Class jikken_Boid
 
         pic2 = Image.FromFile("Icon/ic104_0.gif")
         GDraw_Custam_Pos(g, ePos, pic2, 0.3, False)
+        pic2.Dispose()
 
         Dim gifS As Single = 0.12
 
@@ -39,7 +40,10 @@ Public Class jikken_Boid
         Next
         Common_GifDisp_Pos(g, GFlag(0, bUD(0).oVec.FlagID), bUD(0).oVec.Vec.Now, bUD(0).oVec.Vec.Ang, gifS, dPos, False, 1, 1, 1, 1)
 
+        g.Dispose()
+        Dim oldImg As Image = iBack.Image
         iBack.Image = pic_G
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
 
