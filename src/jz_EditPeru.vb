@@ -125,6 +125,7 @@ Public Class jz_EditPeru
         While objFile.Peek() > -1
             Lines.Add(objFile.ReadLine)
         End While
+        objFile.Close()
 
         j = 0
         For Each line As String In Lines
@@ -171,7 +172,6 @@ Public Class jz_EditPeru
             End With
             j += 1
         Next
-        objFile.Close()
     End Sub
 
     Private Sub CmbAtb0_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles CmbAtb0.SelectedIndexChanged
@@ -235,7 +235,9 @@ Public Class jz_EditPeru
     End Sub
 
     Public Sub SetFace(ByVal pFaceFile As String, ByVal pSide As Integer)
+        Dim tOldImg As Image = iFace.Image
         iFace.Image = LoadFaceImg(pFaceFile, pSide)
+        If tOldImg IsNot Nothing Then tOldImg.Dispose()
     End Sub
 
     Private Sub chk_CheckedChanged(sender As Object, e As EventArgs) Handles chk0.CheckedChanged, chk1.CheckedChanged
