@@ -868,8 +868,8 @@ Public Class l_mapEdit
         tAstP = fPosDivCut(tnp, l4)
         sKaPos(tAstP, p, 1)
 
-        If tAstP.x > wh.x - p.x Then tAstP.x = tAstP.x - p.x
-        If tAstP.y > wh.y - p.y Then tAstP.y = tAstP.y - p.y
+        If tAstP.x > wh.x - p.x Then tAstP.x = wh.x - p.x
+        If tAstP.y > wh.y - p.y Then tAstP.y = wh.y - p.y
         If tAstP.x < p.x Then tAstP.x = p.x
         If tAstP.y < p.y Then tAstP.y = p.y
 
