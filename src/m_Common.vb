@@ -1209,9 +1209,9 @@ Module m_Common
 
     Public Sub InPosEnInPos(ByRef pPos As vXyz, pAr As PosEn, pSh As Single, Optional pby As Single = 1)
         If pPos.x < pAr.LT.x * pby + pSh Then pPos.x = pAr.LT.x * pby + pSh
-        If pPos.x > pAr.WH.x * pby - pSh Then pPos.x = pAr.WH.x * pby - pSh
+        If pPos.x > (pAr.LT.x + pAr.WH.x) * pby - pSh Then pPos.x = (pAr.LT.x + pAr.WH.x) * pby - pSh
         If pPos.y < pAr.LT.y * pby + pSh Then pPos.y = pAr.LT.y * pby + pSh
-        If pPos.y > pAr.WH.y * pby - pSh Then pPos.y = pAr.WH.y * pby - pSh
+        If pPos.y > (pAr.LT.y + pAr.WH.y) * pby - pSh Then pPos.y = (pAr.LT.y + pAr.WH.y) * pby - pSh
     End Sub
 
     Public Sub PosInPos(ByRef pPos As vXyz, pWH As vXyz, pSh As Single)
