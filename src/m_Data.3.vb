@@ -42,7 +42,7 @@ Partial Module m_Data
         Loop
 
         pass = ""
-        sCnt = 0
+        sCnt = OpeCnt(0) + OpeCnt(1)
         sk = pStartN
         For Each ln In Listcsv
             str = ln.Split(",")
