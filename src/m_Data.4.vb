@@ -40,7 +40,6 @@ Partial Module m_Data
 
                 .A_ID = ArrParam(addb) : sKa(addb, 1)   'ID
                 .A_Cnt = ArrParam(addb) : sKa(addb, 1)   '配置数
-                .A_Cnt = 1
                 .Initialize(.A_Cnt - 1)
                 For j = 1 To .A_Cnt - 1
                     .A_Pos(j).x = ArrParam(addb) : sKa(addb, 1) 'X
