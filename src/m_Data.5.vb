@@ -280,7 +280,7 @@ Partial Module m_Data
                 stKa(tmpT, MSGu(l) & NL(1))
             Next
 
-            msgB(n).text = tmpT
+            stKa(msgB(n).text, tmpT)
         Next
         ' Each entry keeps its own n, so after sorting MsArr still points back to the matching
         ' msgB entry.
