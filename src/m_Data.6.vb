@@ -59,6 +59,7 @@ Partial Module m_Data
         While sR.Peek > -1
             sBuf.Add(sR.ReadLine)
         End While
+        sR.Close()
 
         ' From here on, any conversion or index error jumps to L0. Fields already parsed keep
         ' their values and the rest keep the defaults.
