@@ -38,7 +38,7 @@ Partial Module m_Graphics
 
         Line4 = {New Point(sx, sy),
                  New Point(sx + p1.x, sy + p1.y),
-                 New Point(sx + p1.x, sy + p2.y),
+                 New Point(sx + p1.x + p2.x, sy + p1.y + p2.y),
                  New Point(sx + p2.x, sy + p2.y)}
 
         pg.DrawPolygon(pp, Line4)
@@ -137,6 +137,7 @@ Partial Module m_Graphics
         ia.SetColorMatrix(m)
 
         pg.DrawImage(gimg, destPara, New Rectangle(0, 0, gimg.Width, gimg.Height), GraphicsUnit.Pixel, ia)
+        ia.Dispose()
 
         If pWaku Then
             ' The third corner, sx + mm, equals the top-left plus both edges, which is the far
@@ -184,6 +185,7 @@ L0:
                                  New PointF(p2.x, p2.y)}
 
         pg.DrawImage(pimg, destPara, New Rectangle(0, 0, pimg.Width, pimg.Height), GraphicsUnit.Pixel, ia)
+        ia.Dispose()
 
         If pWaku Then
 
@@ -250,8 +252,12 @@ L0:
     End Sub
 
     Sub PicLoad_Back(pPicPath As String, rPicBox As PictureBox)
-        ' Image.FromFile keeps the file open until the image is disposed.
-        rPicBox.BackgroundImage = Image.FromFile(pPicPath)
+        ' Image.FromFile keeps the file open until the image is disposed, so a copy is shown.
+        Dim oldImg As Image = rPicBox.BackgroundImage
+        Using src As Image = Image.FromFile(pPicPath)
+            rPicBox.BackgroundImage = New Bitmap(src)
+        End Using
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
 
@@ -477,6 +483,8 @@ L0:
 
         g.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height),
             0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ie)
+        ie.Dispose()
+        g.Dispose()
 
         ' The caller owns the returned bitmap.
         Return dstBitmap
