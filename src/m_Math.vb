@@ -132,7 +132,7 @@ Module m_Math
         rToBe = Math.Sqrt((X0 ^ 2) + (Y0 ^ 2))
     End Sub
 
-    Public Sub xy1_2toAngle_PosObj(pPos1 As vXyz, pObj As Object, rAng As Single, rToBe As Single)
+    Public Sub xy1_2toAngle_PosObj(pPos1 As vXyz, pObj As Object, ByRef rAng As Single, ByRef rToBe As Single)
         Dim zPos As vXyz
         ' pObj is late-bound and must expose Left, Top, Width and Height. Its centre is used.
         zPos.x = pObj.Left + pObj.Width * 0.5
