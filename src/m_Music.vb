@@ -167,7 +167,7 @@ Module m_Music
         mciSendString(sb, Nothing, 0, IntPtr.Zero)
     End Sub
 
-    Public Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Long) As Long
+    Public Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
     ''' <summary>
     ''' These are flag bits for uFlags, combined with Or; SND_ASYNC Or SND_LOOP is &amp;H9.
     ''' </summary>

@@ -18,7 +18,7 @@ int mciSendString(const char *command, char *buffer, int bufferSize, void *hwndC
     return 0;
 }
 
-long sndPlaySoundA(const char *lpszSoundName, long uFlags)
+int sndPlaySoundA(const char *lpszSoundName, unsigned int uFlags)
 {
     return 1;
 }
