@@ -562,7 +562,8 @@ Module m_frm1
                                         HanNo = i2 - 1
                                     End If
                                     If tY = i3 And (tX = t Or tX = HanNo) Then
-                                        If tMin < ic(.B_AtcNo) Then
+                                        If .B_AtcNo <> 0 And tMin < ic(.B_AtcNo) Then
+                                            sKa(ic(.B_AtcNo), -1)
                                             .B_AtcNo = 0
                                             sKa(ic(0), 1)
                                             GoTo SkipA
@@ -571,7 +572,8 @@ Module m_frm1
                                 Next
                             Case Else
                                 If tY = i3 And (tX = t Or tX = HanNo) Then
-                                    If tMin < ic(.B_AtcNo) Then
+                                    If .B_AtcNo <> 0 And tMin < ic(.B_AtcNo) Then
+                                        sKa(ic(.B_AtcNo), -1)
                                         .B_AtcNo = 0
                                         sKa(ic(0), 1)
                                     End If
