@@ -45,6 +45,7 @@ Module m_frm12
         While sr.Peek() > -1
             ArC.Add(sr.ReadLine)
         End While        '１行ずつ読み込む
+        sr.Close()
 
 
         ''' データ取り込み'''
