@@ -108,7 +108,7 @@ Module m_frm19
             If pExp > pGT.p(i) Then
                 sKa(j2, j1)
                 If j2 = C_LosClI_IcBook Then _
-                    j1 = -1
+                    j1 = 1
             Else
                 Exit For
             End If

@@ -121,6 +121,9 @@ Public Class CommanderWindowTests
                              Assert.True(reIcitoLv(ici) > lv)
                              Assert.True(Abi(ai) > worn)
                              Assert.True(ffiFD(0, 0).D_Hosei.Sum() > hosei)
+                             ' Experience past every threshold of its growth type stops at the icon's ceiling.
+                             IcDat(ici).D_InExp = IcDat(ici).B_GT.p.Last() + 1
+                             Assert.Equal(IcDat(ici).C_Lv(1) + 1, reIcitoLv(ici))
                          End Sub)
             End Sub)
     End Sub
