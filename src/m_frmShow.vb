@@ -178,7 +178,9 @@ Module m_frmShow
         BGDraw(pFrm, "BGa/" & pFileName & ".jpg")
     End Sub
     Sub BGDraw(pObj As Control, pFileName As String)
+        Dim oldImg As Image = pObj.BackgroundImage
         pObj.BackgroundImage = Image.FromFile(pFileName)
+        If oldImg IsNot Nothing AndAlso Not Object.ReferenceEquals(oldImg, pObj.BackgroundImage) Then oldImg.Dispose()
     End Sub
 
     'gif
