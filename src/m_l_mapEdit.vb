@@ -52,6 +52,7 @@ Module m_l_mapEdit
         '読み込みよう、書き込み用ではない。読み書きが統一されたFileとして。
         Dim rader As New System.IO.StreamReader(fmFold & feAst,
             System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
 
         ' CSVの内容をすべて読み込む
         Dim ALi As New ArrayList
@@ -93,7 +94,9 @@ Module m_l_mapEdit
             End If
             i += 1
         Next
-        rader.Close()
+        Finally
+            rader.Close()
+        End Try
     End Sub
 #Region "WriteFile"
     Public Sub Copy_AstDtolmAstD(ByVal pmArr() As m_Common.ObjVec, ByRef psArr() As m_Common.ObjVec)
@@ -129,15 +132,18 @@ Module m_l_mapEdit
         For I As Integer = 0 To UBound(Ki)
             si = 0
             For Each Unt In pArr
+                ' The back-filling pass stops once the scan passes the tail position, so entries
+                ' already moved to the back are not swapped forward again.
+                If i2 < si Then Exit For
                 If Unt.GID = Ki(I) Then
+                    Do While i2 > si AndAlso pArr(i2).GID = Ki(I)
+                        sKa(i2, -1)
+                    Loop
                     Dim tmpVe = pArr(i2)
                     pArr(i2) = pArr(si)
                     pArr(si) = tmpVe
                     sKa(i2, -1)
                 End If
-                ' The back-filling pass stops once the scan passes the tail position, so entries
-                ' already moved to the back are not swapped forward again.
-                If i2 < si Then Exit For
                 sKa(si, 1)
             Next
         Next
@@ -183,7 +189,7 @@ Module m_l_mapEdit
             stKa(fstr, "," & .LineN)
             stKa(fstr, NL(1))
         End With
-        For I As Integer = LBound(eAstM) To UBound(eAstM)
+        For I As Integer = 0 To If(eAstM Is Nothing, -1, UBound(eAstM))
             With eAstM(I)
                 stKa(fstr, .ID)
                 stKa(fstr, "," & .Name)
