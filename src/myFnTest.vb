@@ -3,7 +3,7 @@ Module めも
     ' 文字列を描画する
     '-------------------------------------------------------------------------------
     Public Sub memob()
-        Dim ms As Control
+        Dim ms As New Control
         ' Only the name and point size are copied; the control font's style is not.
         Dim f000 As New Font(ms.Font.Name, ms.Font.SizeInPoints)
 
