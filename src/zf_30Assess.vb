@@ -46,7 +46,9 @@ Public Class zf_30Assess
         dispfont.Dispose()
         p_Grx.Dispose()
 
+        Dim oldImg As Image = PictureBox1.Image
         PictureBox1.Image = p_Bmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
 
 
@@ -70,7 +72,9 @@ Public Class zf_30Assess
             Dim bmp As Image = d.GetData(System.Windows.Forms.DataFormats.Bitmap)
             If bmp IsNot Nothing Then
                 ' PictureBox1に表示して、クリップボードに残さないためにクリアする
+                Dim oldImg As Image = PictureBox1.Image
                 PictureBox1.Image = bmp
+                If oldImg IsNot Nothing Then oldImg.Dispose()
                 System.Windows.Forms.Clipboard.SetDataObject(New DataObject())
             End If
         End If
