@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-''' <summary>The assessment f_39Assesse2 and the loot cards f_49Kakutoku2, from the battle's end back to the hub (issue 8).</summary>
+''' <summary>The assessment f_39Assesse2 and the loot cards f_49Kakutoku2, from the battle's end back to the hub.</summary>
 Public Class AssessmentTests
     <Fact>
     Public Sub AFoughtOutBattleEndsOnceInAVictoryThatShowsBothSidesLossesAndCreditsAndClaimsReparations()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports privaza.m_3DMapJikken
 
-''' <summary>The sortie from the hub and the real-time battle f_20Battle (issue 5).</summary>
+''' <summary>The sortie from the hub and the real-time battle f_20Battle.</summary>
 Public Class BattleTests
     <Fact>
     Public Sub TheSortieOpensTheBattleWithTheTwoDeployedFleetsAndTheObstacles()

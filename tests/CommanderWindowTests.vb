@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The commander and equipment window f_19TMado, opened from the hub (issue 7).</summary>
+''' <summary>The commander and equipment window f_19TMado, opened from the hub.</summary>
 Public Class CommanderWindowTests
     <Fact>
     Public Sub ChoosingACommanderFromTheStripKeepsHimForTheNextOpening()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The hub's debug tools: obstacle map editor, master-commander editor, old assessment (issue 11).</summary>
+''' <summary>The hub's debug tools: obstacle map editor, master-commander editor, old assessment.</summary>
 Public Class DebugToolTests
 
     ''' <summary>A new game in debug mode, set by the test after the start (nothing in the program sets it), up to the hub.</summary>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The title's game start and the small screens: commander list, login bonus, records board, story, music, reset, web link (issue 10).</summary>
+''' <summary>The title's game start and the small screens: commander list, login bonus, records board, story, music, reset, web link.</summary>
 Public Class DialogTests
 
     ''' <summary>The next fMsg box whose text starts with pStart runs pAct, then is answered with OK.</summary>

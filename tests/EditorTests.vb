@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Runtime.ExceptionServices
 
-''' <summary>The player's own commanders: title 新規提督登録, the list f_Editlist and the editor f_EditAd (issue 9).</summary>
+''' <summary>The player's own commanders: title 新規提督登録, the list f_Editlist and the editor f_EditAd.</summary>
 Public Class EditorTests
     ''' <summary>新規提督登録 shows once a commander is chosen: a new game, its hub closed, the title started again over that save.</summary>
     Private Sub StartWithACommander()

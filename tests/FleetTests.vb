@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The fleet screens the hub opens: organisation f_11Hensei, assignment f_12Assign, placement f_13Placement, sortie fleets f_14dispatch (issue 6).</summary>
+''' <summary>The fleet screens the hub opens: organisation f_11Hensei, assignment f_12Assign, placement f_13Placement, sortie fleets f_14dispatch.</summary>
 Public Class FleetTests
     ''' <summary>Centre of cell (pC, pR) on f_11Hensei's formation board.</summary>
     Private Function Cell(pC As Integer, pR As Integer) As Point

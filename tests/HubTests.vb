@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The strategy hub f_10First and the screens that only it opens (issue 4).</summary>
+''' <summary>The strategy hub f_10First and the screens that only it opens.</summary>
 Public Class HubTests
     <Fact>
     Public Sub ClosingTheHubSavesAndEndsAndContinueReturnsToIt()

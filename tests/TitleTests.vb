@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Start-up, the title screen, the licence dialog and the end of the program (issue 3).</summary>
+''' <summary>Start-up, the title screen, the licence dialog and the end of the program.</summary>
 Public Class TitleTests
     <Fact>
     Public Sub StartsWithAnEmptyKeyInFreeModeAndShowsTheTitle()
