@@ -52,8 +52,8 @@ Partial Public Class f_19TMado
         iple = IcDat(pUpi).D_InExp - IcDat(pUpi).B_GT.p(u)
         If iple < 0 Then iple = 0                            '　マイナス（消失分)は　０とする
         u = u + DLv
-        ' rMinMax limits u to 0..toLv before it indexes B_GT.p, so a large DLv stops at pIci's
-        ' level ceiling.
+        ' rMinMax limits u to 0..toLv before it indexes B_GT.p, so a large DLv stops at the
+        ' ceiling of pUpi, the icon the book is used on.
         rMinMax(u, 0, toLv)                                  'Minより小さいか？、Maxより大きいか
         IcDat(pUpi).D_InExp = IcDat(pUpi).B_GT.p(u)
 
