@@ -637,6 +637,8 @@ Public Class f_0TList
         ptm = fKaPos(drPos(1).Pos, drPos(0).Pos, -1)
 
         g = Graphics.FromImage(fImg)
+        ' p holds another screen's pen, which is left alone; a card's own pen is disposed when the
+        ' next card makes one, and the last stays in p.
         Dim svP As Pen = p
 
         ' The range runs to T_Dn.WH.X inclusive, and T_Dn.WH.X already includes 2 * YobunN spare

@@ -49,7 +49,7 @@ Partial Public Class f_20Battle
         ' The zoom icon takes the toggle's current image before that image is replaced.
         Dim oldZoom As Image = iZoom0.BackgroundImage
         iZoom0.BackgroundImage = iKirikae0.BackgroundImage
-        If oldZoom IsNot Nothing AndAlso oldZoom IsNot iZoom0.BackgroundImage Then oldZoom.Dispose()
+        If oldZoom IsNot Nothing Then oldZoom.Dispose()
 
         If iKirikae0.Tag = 0 Then
             iKirikae0.BackgroundImage = Image.FromFile("Gazo/turn.gif")
@@ -656,6 +656,8 @@ Partial Public Class f_20Battle
         Dim ShipFg(2) As Integer
 
         g = Graphics.FromImage(bmp)
+        ' p holds another screen's pen, which is left alone; a unit's own pen is disposed when the
+        ' next unit makes one, and the last stays in p.
         Dim svP As Pen = p
 
         Dim fm As Integer = UCoi0(clJFNo).st

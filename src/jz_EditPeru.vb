@@ -235,9 +235,9 @@ Public Class jz_EditPeru
     End Sub
 
     Public Sub SetFace(ByVal pFaceFile As String, ByVal pSide As Integer)
-        Dim tOldImg As Image = iFace.Image
+        Dim oldImg As Image = iFace.Image
         iFace.Image = LoadFaceImg(pFaceFile, pSide)
-        If tOldImg IsNot Nothing Then tOldImg.Dispose()
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
 
     Private Sub chk_CheckedChanged(sender As Object, e As EventArgs) Handles chk0.CheckedChanged, chk1.CheckedChanged

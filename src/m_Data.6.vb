@@ -192,7 +192,6 @@ Partial Module m_Data
         sKa(iChk, 1)
 
 L0:
-        sR.Close()
     End Sub
     ''' <summary>
     ''' An index past the end leaves rReturn unchanged, so missing trailing columns keep their

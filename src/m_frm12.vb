@@ -65,8 +65,6 @@ Module m_frm12
             Next i
             sKa(k, 1)
         Next sta
-
-        sr.Close()
     End Sub
     '' 水雷戦隊データ　Save <- pAssFlD()
     Sub Save_AssFlD(pAssFlD(,) As AssFlData)

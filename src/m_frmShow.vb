@@ -180,7 +180,7 @@ Module m_frmShow
     Sub BGDraw(pObj As Control, pFileName As String)
         Dim oldImg As Image = pObj.BackgroundImage
         pObj.BackgroundImage = Image.FromFile(pFileName)
-        If oldImg IsNot Nothing AndAlso Not Object.ReferenceEquals(oldImg, pObj.BackgroundImage) Then oldImg.Dispose()
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub
 
     'gif

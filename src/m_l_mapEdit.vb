@@ -52,7 +52,6 @@ Module m_l_mapEdit
         '読み込みよう、書き込み用ではない。読み書きが統一されたFileとして。
         Dim rader As New System.IO.StreamReader(fmFold & feAst,
             System.Text.Encoding.GetEncoding("shift_jis"))
-        Try
 
         ' CSVの内容をすべて読み込む
         Dim ALi As New ArrayList
@@ -60,6 +59,7 @@ Module m_l_mapEdit
             ' 一行読み込む
             ALi.Add(rader.ReadLine)
         Loop
+        rader.Close()
         Dim ArrSp() As String
         Dim i As Integer = 0 'Fileを行単位で捉えたIndexで、これは結構便利。
         For Each KKey In ALi
@@ -94,9 +94,6 @@ Module m_l_mapEdit
             End If
             i += 1
         Next
-        Finally
-            rader.Close()
-        End Try
     End Sub
 #Region "WriteFile"
     Public Sub Copy_AstDtolmAstD(ByVal pmArr() As m_Common.ObjVec, ByRef psArr() As m_Common.ObjVec)
