@@ -330,7 +330,11 @@ Partial Public Class f_11Hensei
                 End If
             End With
         Next
+        g.Dispose()
+        IBall.Dispose()
+        Dim oldImg As Image = iJin.Image
         iJin.Image = Bmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
         Calc_Hosei(SelSide, SelFi(SelSide))
         DispHosei(SelSide, SelFi(SelSide))

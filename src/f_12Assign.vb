@@ -312,7 +312,7 @@ Public Class f_12Assign
         AbiDisp(iAbi)
     End Sub
     Private Sub buClose_Click(sender As System.Object, e As System.EventArgs) Handles buClose.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub rbSide_Click(sender As Object, e As EventArgs) Handles rbSide0.Click, rbSide1.Click
@@ -480,7 +480,7 @@ Public Class f_12Assign
 
             End If
         Next
-        elN.Text = clOfI & " " & (clFB)
+        If GetFlg_PMode() Then elN.Text = clOfI & " " & (clFB)
     End Sub
     Public Function SerchArrInN(ByVal pArr() As Integer, ByVal pN As Long) As Long
         SerchArrInN = 0

@@ -60,11 +60,14 @@ Public Class FleetTests
                 OnScreen(Of f_11Hensei)(Forms.f_10First.buHensei,
                     Sub(f)
                         f.bu0.PerformClick()
+                        ' Each redraw of the board lets go of the picture it replaces.
+                        Dim boardImage = f.iJin.Image
                         Dim ud = ffiFD(SelSide, 0).UD
                         ' Two squadrons (slots 8 and 9) are taken off, then one of each of two types put back.
                         Board(f, At(ud(9)), MouseButtons.Right)
                         Board(f, At(ud(8)), MouseButtons.Right)
                         Assert.Equal(0, ffiFD(SelSide, 0).UD(8).D_Ships(0) + ffiFD(SelSide, 0).UD(9).D_Ships(0))
+                        Assert.Throws(Of ArgumentException)(Function() boardImage.Width)
                         Dim t1 = PickType(f, 0), left1 = SMst1(SelSide, t1).C_Hoyuu(2)
                         Board(f, Cell(1, 9))
                         Dim t2 = PickType(f, 1)
@@ -189,6 +192,10 @@ Public Class FleetTests
                 OnScreen(Of f_12Assign)(Forms.f_10First.buAssign,
                     Sub(f)
                         f.rbFNo0.PerformClick()
+                        ' The post label keeps the commander's post and name while the pointer is on his face.
+                        Dim postLabel = f.elN.Text, c = eiFaP(0).Ce
+                        Mouse(f.iPic, "Move", CInt(c.x), CInt(c.y))
+                        Assert.Equal(postLabel, f.elN.Text)
                         Preset(f, 1, True)
                         ' The staff are cleared post by post, then the preset brings them back.
                         Post(f, 1, MouseButtons.Right)
