@@ -32,6 +32,8 @@ Public Class f_00Title
     Dim img4 As Image = Image.FromFile("Gazo/logoLine.gif")
     Const minSokudo As Double = 0.1
     Dim mcCnt As Integer = 5
+    ' The route-line pen of the last DispPlanet, disposed when the next draw makes its own.
+    Dim prPen As Pen
 
     Public Sub New()
 
@@ -574,7 +576,9 @@ Public Class f_00Title
 
                 Dim j As Integer
 
-                p = New Pen(Color.DimGray, 1)
+                If prPen IsNot Nothing Then prPen.Dispose()
+                prPen = New Pen(Color.DimGray, 1)
+                p = prPen
 
                 If pLineFlg Then
 
@@ -660,7 +664,10 @@ Public Class f_00Title
                 '------------------------------------
             End If
             '------------------------
+            g.Dispose()
+            Dim oldImg As Image = iBack.Image
             iBack.Image = rBufBmap
+            If oldImg IsNot Nothing Then oldImg.Dispose()
         End With
     End Sub
 
@@ -960,7 +967,10 @@ Public Class f_00Title
         GDraw_Custam_Pos(g, RoObj(1).Ce, img1, 1, False)
         GDraw_Custam_Pos(g, RoObj(2).Ce, img2, 1, False)
         GDraw_Custam_Pos(g, RoObj(3).Ce, img3, 1, False)
+        g.Dispose()
+        Dim oldImg As Image = iBack.Image
         iBack.Image = rBufBmap
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
     Public Sub Rogo_002()
@@ -971,7 +981,10 @@ Public Class f_00Title
         GDraw_Custam_Pos(g, RoObj(1).Ce, img1, 1, False)
         GDraw_Custam_Pos(g, RoObj(2).Ce, img2, 1, False)
         GDraw_Custam_Pos(g, RoObj(3).Ce, img3, 1, False)
+        g.Dispose()
+        Dim oldImg As Image = iBack.Image
         iBack.Image = rBufBmap
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         ' Starting Timer1 here begins the spin timer during the logo animation. Planets are drawn
         ' only once TitleSet has set pr_3Dflg.
         Timer1.Enabled = True
@@ -982,7 +995,10 @@ Public Class f_00Title
         g = Graphics.FromImage(rBufBmap) 'オリジナル表
         GDraw_Custam_Pos(g, RoObj(1).Ce, img1, pi, False)
         GDraw_Custam_Pos(g, RoObj(2).Ce, img2, pi, False)
+        g.Dispose()
+        Dim oldImg As Image = iBack.Image
         iBack.Image = rBufBmap
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
     End Sub
     '新しいLogo

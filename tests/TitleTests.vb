@@ -22,12 +22,15 @@ Public Class TitleTests
                 StartTitle()
                 Dim before = oCamera.Vec.vRelat
                 With Forms.f_00Title
+                    ' Each redraw lets go of the picture it replaces.
+                    Dim shown = .iBack.Image
                     Mouse(.iBack, "Down", 200, 200)
                     For i = 1 To 40
                         Mouse(.iBack, "Move", 200 + i * 5, 200 + i * 3)
                         Threading.Thread.Sleep(2)
                     Next
                     Mouse(.iBack, "Up", 400, 320)
+                    Assert.Throws(Of ArgumentException)(Function() shown.Width)
                 End With
                 Assert.NotEqual(before.x, oCamera.Vec.vRelat.x)
             End Sub)
