@@ -555,7 +555,7 @@ Konk:
 
     Public Sub randomDousa(ByRef pPts As Single())
         For i = 0 To UBound(pPts)
-            pPts(i) = rRnd(0.1, 0)
+            sKa(pPts(i), rRnd(0.1, 0))
         Next
     End Sub
 
@@ -693,6 +693,7 @@ Konk:
 
                 pr_K_Pos = UD(UCoi0(.B_TarID).st).oVec.Vec.Now
                 xy1_2toAngle_Pos(.oVec.Vec.Now, pr_K_Pos, pr_K_Ang, pr_K_Kyori)
+                pr_K_plAng = 0
                 ' pr_K_Kyori starts as the distance to the enemy and pr_K_plAng turns the bearing
                 ' to it. Mae and Mae2 cover part of the gap, and Hidari and Migi do the same at
                 ' ±60 degrees. Usiro goes directly away. Tettai flees on a random bearing, and
@@ -1414,11 +1415,13 @@ Konk:
                                 Mei = 2
                         End Select
                     Case Else
-                        Select Case AstD(koB.uID).GID
-                            Case 0, 1
-                                Mei = 1
-                                shu = pKoBi : huk = pKoAi
-                        End Select
+                        If koB.oID = 1 Then
+                            Select Case AstD(koB.uID).GID
+                                Case 0, 1
+                                    Mei = 1
+                                    shu = pKoBi : huk = pKoAi
+                            End Select
+                        End If
                 End Select
             Case 2 'Mis
                 huk = pKoAi
@@ -2054,7 +2057,7 @@ RTR:
                     rFi = -1
                     UAS_UR = UDRnd(1 - tusn)
 
-                    If UAS_iU.B_AttPow(1) > 0 Then Exit For
+                    If UAS_iU.B_AttPow(1) > 0 Then Continue For
                     UAS_iU.B_AttPow(1) += GC.B_AttPMax
 
                     For erandi As Integer = 0 To UBound(UAS_UR.Ui)
@@ -2168,15 +2171,15 @@ ken:
 
     ''' <summary>
     ''' Every point of the segment lies within its own length of p2Pos. So an object farther than
-    ''' that from the end is rejected before the ray is solved. Callers read rPos only when True
-    ''' comes back.
+    ''' that from the end is rejected before the ray is solved, and a ray that enters the object
+    ''' past p2Pos is no hit. Callers read rPos only when True comes back.
     ''' </summary>
     Public Function CalcColPos_2DCircleRay_Bef(pOVec As VectorD, p1Pos As vXyz, p2Pos As vXyz, ByRef rPos As vXyz) As Boolean
         CCP_Vxy.x = p2Pos.x - p1Pos.x
         CCP_Vxy.y = p2Pos.y - p1Pos.y
         CCP_r = Math.Sqrt(CCP_Vxy.x * CCP_Vxy.x + CCP_Vxy.y * CCP_Vxy.y)
         If CircleColli_Pos(pOVec.Now, pOVec.r, p2Pos, CCP_r) = False Then Exit Function
-        CalcColPos_2DCircleRay_Bef = CalcColPos_2DCircleRay(pOVec.Now.x, pOVec.Now.y, pOVec.r, p1Pos.x, p1Pos.y, CCP_Vxy.x, CCP_Vxy.y, CCP_rP1.x, CCP_rP1.y, CCP_rP2.x, CCP_rP2.y)
+        CalcColPos_2DCircleRay_Bef = CalcColPos_2DCircleRay(pOVec.Now.x, pOVec.Now.y, pOVec.r, p1Pos.x, p1Pos.y, CCP_Vxy.x, CCP_Vxy.y, CCP_rP1.x, CCP_rP1.y, CCP_rP2.x, CCP_rP2.y) AndAlso R2D_t1 <= CCP_r
         rPos = CCP_rP1
     End Function
 

@@ -135,6 +135,40 @@ Public Class BattleTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub UnitsFireOnceTheirCountdownRunsOutAndBeamsAndGravityReachOnlyWhatTheyMeet()
+        Run(Sub()
+                Sortie()
+                ' The first unit in a side's firing order is still counting down; the others have run out, fire and count again.
+                Dim order = UDRnd(0).Ui
+                For i = 0 To UBound(order)
+                    UD(order(i)).B_AttPow(1) = If(i = 0, 1, 0)
+                Next
+                UnitAttackSerch()
+                Assert.All(order.Skip(1), Sub(u) Assert.True(UD(u).B_AttPow(1) > 0))
+                ' A beam from (0,0) to (10,0) meets a unit of radius 2 at (5,0), and none at (20,0), past its end.
+                Dim v As VectorD, hit As vXyz, tip As vXyz
+                tip.x = 10 : v.r = 2
+                v.Now.x = 5
+                Assert.True(CalcColPos_2DCircleRay_Bef(v, Nothing, tip, hit))
+                Assert.Equal(3.0F, hit.x, 3)
+                v.Now.x = 20
+                Assert.False(CalcColPos_2DCircleRay_Bef(v, Nothing, tip, hit))
+                ' An asteroid without gravity meeting a unit is not pulled, whatever asteroid has the unit's number.
+                AstD(0).GID = 0 : AstD(1).GID = 2
+                KoAr(0).oID = 1 : KoAr(0).uID = 1
+                KoAr(1).oID = 0 : KoAr(1).uID = 0
+                Dim now = AstD(1).Vec.Now
+                Coll_GarvOnAst_Bef(0, 1)
+                Assert.Equal(now, AstD(1).Vec.Now)
+                ' An auto fleet's choice keeps the weights its situation gave, with a little chance added.
+                Dim w(8) As Single
+                w(C_D_Toppa) = 5
+                randomDousa(w)
+                Assert.True(w(C_D_Toppa) >= 5)
+            End Sub)
+    End Sub
+
     ''' <summary>New game; fleet 2 withdrawn in the dispatch (a right click on its card), two deployed; pSetup, then 出撃 until the battle runs.</summary>
     Private Sub Sortie(Optional pSetup As Action = Nothing)
         NewGame()
