@@ -356,9 +356,7 @@ Public Class f_49Kakutoku2
         Next
         For i = 1 To GetNN
             maxID = ret_HairetunonakakaraIDSyutoku(tmp)
-            ' tCnt and bSyuCnt still hold the values of entry 5 from the loop above, so this test
-            ' is the same for every maxID drawn.
-            If tCnt < bSyuCnt Then
+            If SMst1(0, maxID).C_Hoyuu(0) < SMst1(0, maxID).C_Hoyuu(1) Then
                 NewShip_2(maxID)
             End If
         Next

@@ -65,13 +65,19 @@ Public Class AssessmentTests
 
     <Fact>
     Public Sub TheLootCardsAreDealtAfreshAndAFlippedCardsPrizeIsGrantedAndSaved()
-        Dim dealt = False, closed = False, yosan As Long, won As New List(Of GetItemData)
+        Dim dealt = False, closed = False, yosan As Long, won As New List(Of GetItemData), shipsShort As New List(Of Boolean)
         Run(Sub()
                 Fight(False, Sub()
+                                 ' The newest ship type is held in full, so the ship card is of a type short of its quota.
+                                 With SMst1(0, 5)
+                                     .B_CanDo = 1 : .C_Hoyuu(0) = .C_Hoyuu(1)
+                                 End With
+                                 DispNSeigen = 1
                                  ' The login bonus's cards were shown before; the battle's are dealt face down anew.
                                  OnForm(Of f_49Kakutoku2)(Sub(f)
                                                               dealt = GetI = 0 And GetID.All(Function(x) CInt(x) = -1) And Not f.buClose.Visible
                                                               yosan = GC.A_Yosan
+                                                              shipsShort = preGItem.Where(Function(c) c.I_ID = 0).Select(Function(c) SMst1(0, c.A_ID).C_Hoyuu(0) < SMst1(0, c.A_ID).C_Hoyuu(1)).ToList()
                                                               For Each n In {"CoD.dat", "SDat.dat", "ADat.dat", "IcDat.dat"}
                                                                   File.Delete(Saved(n))
                                                               Next
@@ -85,6 +91,7 @@ Public Class AssessmentTests
                              End Sub)
                 Assert.True(dealt, "not dealt afresh")
                 Assert.True(closed, "not closed")
+                Assert.Equal({True}, shipsShort)
                 Assert.NotEmpty(won)
                 won.ForEach(AddressOf Granted)
                 Assert.Equal(won.Where(Function(c) c.I_ID = 6).Sum(Function(c) c.C_Num * 100000000L), GC.A_Yosan - yosan)
