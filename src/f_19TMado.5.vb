@@ -342,7 +342,7 @@ Partial Public Class f_19TMado
             End With
         Next
 
-        Dim CCv As Int64 = MinV + MaxV
+        Dim CCv As Int64 = (MinV + MaxV) \ 2
 
         ' Cleared before Value is set, so anything reading vBarFlg during this change sees False.
         vBarFlg = False
