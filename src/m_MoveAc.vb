@@ -1415,13 +1415,14 @@ Konk:
                                 Mei = 2
                         End Select
                     Case Else
-                        If koB.oID = 1 Then
-                            Select Case AstD(koB.uID).GID
-                                Case 0, 1
-                                    Mei = 1
-                                    shu = pKoBi : huk = pKoAi
-                            End Select
-                        End If
+                        Select Case koB.oID
+                            Case 1 'Ast
+                                Select Case AstD(koB.uID).GID
+                                    Case 0, 1
+                                        Mei = 1
+                                        shu = pKoBi : huk = pKoAi
+                                End Select
+                        End Select
                 End Select
             Case 2 'Mis
                 huk = pKoAi

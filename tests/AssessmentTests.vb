@@ -68,7 +68,7 @@ Public Class AssessmentTests
         Dim dealt = False, closed = False, yosan As Long, won As New List(Of GetItemData), shipsShort As New List(Of Boolean)
         Run(Sub()
                 Fight(False, Sub()
-                                 ' The newest ship type is held in full, so the ship card is of a type short of its quota.
+                                 ' The newest ship type is held in full and one ship card is drawn: it is of a type short of its quota.
                                  With SMst1(0, 5)
                                      .B_CanDo = 1 : .C_Hoyuu(0) = .C_Hoyuu(1)
                                  End With
